@@ -1,0 +1,535 @@
+Option Explicit On
+
+Imports System.Data.OleDb
+Imports System.IO.Compression 'This namespace contains the System.IO.Compression.GZipStream class
+Imports System.IO
+
+Partial Module LunarCalendar
+
+    Public Sub ComputeMonthInfo(ByVal year As Short, ByVal month As Short, ByVal day As Short, ByVal hour As Short, ByVal minute As Short)
+        Dim termDay(3) As Short '节气日期
+        Dim termHour(3) As Short
+        Dim termMinute(3) As Short
+        Dim isLeap(3) As Boolean
+        Dim leapFlag As Short '是否闰月
+        Dim borrowed As Short
+        Dim afterStart As Short
+        Dim beforeStart As Short
+        Dim years(3) As Short '农历年号
+        Dim months(3) As Short '农历月份
+        Dim indexes(3) As Short '月索引号
+        months(1) = month - 1
+        months(2) = month
+        months(3) = month + 1
+        years(1) = year
+        years(2) = year
+        years(3) = year
+        ' At January or December the neighbouring month falls in another calendar year, so both
+        ' year and month are wrapped.
+        If months(1) = 0 Then
+            months(1) = "12"
+            years(1) = years(1) - 1
+        End If
+        If months(3) = 13 Then
+            months(3) = "1"
+            years(3) = years(3) + 1
+        End If
+        indexes(1) = MonthIndex(years(1), months(1)) '获得公历月对应的月索引号
+        indexes(2) = MonthIndex(years(2), months(2))
+        indexes(3) = MonthIndex(years(3), months(3))
+
+        ' The three rows are parsed in order (previous, current, next). Each call overwrites
+        ' DataValues, so each row's fields are copied out before the next call.
+        Call ParseDataLine(indexes(1)) '关键代码。取得农历XXXX年的数据
+
+        termDay(0) = DataValues(3) : termHour(0) = DataValues(6) : termMinute(0) = DataValues(7)
+        Dim prevMonthDays As Short
+        prevMonthDays = DataValues(11) '取得上月大小日数
+        If DataValues(13) = 1 Then isLeap(0) = True Else isLeap(0) = False
+
+        Call ParseDataLine(indexes(2))  '关键代码。取得农历XXXX年的数据
+        termDay(1) = DataValues(3) '节气日
+        Dim startMonth As Short
+        startMonth = DataValues(4)   '起始月份
+        Dim startOffset As Short
+        startOffset = DataValues(5)
+        termHour(1) = DataValues(6) '节气时
+        termMinute(1) = DataValues(7) '节气分
+        Dim midTermDay As Short
+        Dim midTermMinute As Short
+        Dim midTermHour As Short
+        midTermDay = DataValues(8) '中气日
+        midTermMinute = DataValues(9) '中气分
+        midTermHour = DataValues(10) '中气时
+        Dim monthDays As Short
+        monthDays = DataValues(11) '月大小日数
+        Dim altMonthDays As Short
+        altMonthDays = DataValues(12)
+        If DataValues(13) = 1 Then isLeap(1) = True Else isLeap(1) = False
+
+        Dim termName As String '节气名
+        ' StatusText is overwritten by every ParseDataLine call, so the current month's term name
+        ' has to be copied before the next-month row is parsed.
+        termName = StatusText
+        AlmanacRules.si = monthDays
+        CalendarTables.rx = termDay(1)
+
+        Call ParseDataLine(indexes(3))
+        termDay(2) = DataValues(3)
+        termHour(2) = DataValues(6)
+        termMinute(2) = DataValues(7)
+        If DataValues(13) = 1 Then isLeap(2) = True Else isLeap(2) = False
+
+        CalendarTables.sa = "节气:" & CalendarTables.a6(month) & CType(termDay(1), String) & "日" & CType(termHour(1), String) & ":" & CType(termMinute(1), String) '置节气信息字符串
+
+        CalendarTables.sb = " 中气:" & CalendarTables.a7(month) & CType(midTermDay, String) & "日" & CType(midTermHour, String) & ":" & CType(midTermMinute, String) '置中气信息字符串
+
+        If month = 2 Then AlmanacRules.ExtinctionPos1 = termDay(1)
+        If month = 3 Then AlmanacRules.LuckyPosition2 = midTermDay
+        If month = 5 Then AlmanacRules.ExtinctionPos2 = termDay(1)
+        If month = 6 Then AlmanacRules.LuckyPosition4 = midTermDay
+        If month = 8 Then AlmanacRules.ExtinctionPos3 = termDay(1)
+        If month = 9 Then AlmanacRules.LuckyPosition6 = midTermDay
+        If month = 11 Then AlmanacRules.ExtinctionPos4 = termDay(1)
+        If month = 12 Then AlmanacRules.LuckyPosition8 = midTermDay
+        If month = 2 Then AlmanacRules.sx = midTermDay
+        If month = 4 Then AlmanacRules.sy = midTermDay
+        If month = 8 Then AlmanacRules.sz = midTermDay
+        If month = 10 Then AlmanacRules.ta = midTermDay
+        FirstCounter = midTermDay
+        Dim yearIndex As Short
+        ' The year changes at this year's February term, compared down to the minute. The exact
+        ' term minute counts as after.
+        If month > 2 Or (month = 2 And day > termDay(1)) Or (month = 2 And day = termDay(1) And hour > termHour(1)) Or (month = 2 And day = termDay(1) And hour = termHour(1) And minute >= termMinute(1)) Then
+            yearIndex = year - 1882 + 19
+            CalendarTables.aa = year
+            afterStart = 1
+        End If
+        If month < 2 Or (month = 2 And day < termDay(1)) Or (month = 2 And day = termDay(1) And hour < termHour(1)) Or (month = 2 And day = termDay(1) And hour = termHour(1) And minute < termMinute(1)) Then
+            yearIndex = year - 1882 + 19 - 1
+            CalendarTables.aa = year - 1
+            beforeStart = 1
+        End If
+        '年干支与年份换算
+        yearIndex = yearIndex Mod 60
+        If yearIndex = 0 Then yearIndex = 60 '保证在1-60范围内
+        Dim yearGanZhi As String
+        yearGanZhi = CalendarTables.a0(yearIndex)
+        CalendarTables.ah(1) = Mid(yearGanZhi, 1, 1)
+        CalendarTables.ah(2) = Mid(yearGanZhi, 2, 1)
+        '年干支求法完毕
+        Dim monthNumber As Short
+        ' Before this month's term the date still belongs to the previous solar month. January
+        ' before its term gives 0, which becomes 12.
+        If day < termDay(1) Or (day = termDay(1) And hour < termHour(1)) Or (day = termDay(1) And hour = termHour(1) And minute < termMinute(1)) Then monthNumber = month - 1
+        If day > termDay(1) Or (day = termDay(1) And hour > termHour(1)) Or (day = termDay(1) And hour = termHour(1) And minute >= termMinute(1)) Then monthNumber = month
+        If monthNumber = 0 Then monthNumber = 12
+        Dim branchIndex As Short
+        ' For example, March after its term gives branch 4, and December after its term gives 13,
+        ' which wraps to 1.
+        branchIndex = monthNumber + 1
+        If branchIndex > 12 Then branchIndex = branchIndex - 12
+        CalendarTables.ah(4) = CalendarTables.az(branchIndex)
+        '月支求法完毕
+        Dim yearStem As String = CalendarTables.ah(1)
+        ' The year stem ah(1) must be set before this call, and al is read only after it.
+        Call CalendarTables.i(yearStem)
+        ' Branches 1 and 2 are counted after 12 so that the stem count below runs on from branch
+        ' 3.
+        If branchIndex = 1 Then branchIndex = 13 '月上起时要用
+        If branchIndex = 2 Then branchIndex = 14 '月上起时要用
+
+        '求月干支
+        Dim stemIndex As Short
+        ' For example, with al = 1, branch 3 gives (3 - 3 + 1) Mod 10 = 1. A remainder of 0 maps
+        ' to stem 10.
+        stemIndex = (branchIndex - 3 + CalendarTables.al) Mod 10 '求月干序数，0代表序数10
+        If stemIndex = 0 Then stemIndex = 10
+        CalendarTables.ah(3) = CalendarTables.ay(stemIndex) '求月干
+        '求月干支完毕
+        Dim dayOffset As Short
+        dayOffset = day - termDay(1)
+        ' startOffset is the lunar day number on the term day. For example, startOffset 5, term on
+        ' day 6 and day 1 give 5 + (1 - 6) = 0.
+        CalendarTables.ac = startOffset + dayOffset 'ac是当月将要排入的总数
+        ' A count of zero or less lies in the previous lunar month. Its length comes from
+        ' altMonthDays when that is non-zero, otherwise from the previous row, and its leap flag
+        ' comes from the previous row. With a 30-day previous month the count 0 above becomes day
+        ' 30.
+        If CalendarTables.ac <= 0 And altMonthDays <> 0 And isLeap(0) = False Then
+            CalendarTables.ab = startMonth - 1
+            CalendarTables.ac = altMonthDays + CalendarTables.ac
+            borrowed = 1
+        End If
+        If CalendarTables.ac <= 0 And altMonthDays <> 0 And isLeap(0) = True Then
+            CalendarTables.ab = startMonth - 1
+            CalendarTables.ac = altMonthDays + CalendarTables.ac
+            borrowed = 1
+            leapFlag = 1
+        End If
+        If CalendarTables.ac <= 0 And altMonthDays = 0 And isLeap(0) = False Then
+            CalendarTables.ab = startMonth - 1
+            CalendarTables.ac = prevMonthDays + CalendarTables.ac
+            borrowed = 1
+        End If
+        If CalendarTables.ac <= 0 And altMonthDays = 0 And isLeap(0) = True Then
+            CalendarTables.ab = startMonth - 1
+            CalendarTables.ac = prevMonthDays + CalendarTables.ac
+            borrowed = 1
+            leapFlag = 1
+        End If
+        If CalendarTables.ab = 0 Then CalendarTables.ab = 12
+
+        If CalendarTables.ac > 0 And CalendarTables.ac <= monthDays And borrowed = 0 And isLeap(1) = False Then CalendarTables.ab = startMonth
+        If CalendarTables.ac > 0 And CalendarTables.ac <= monthDays And borrowed = 0 And isLeap(1) = True Then CalendarTables.ab = startMonth : leapFlag = 1
+        ' A count past this month's length moves into the next lunar month. If the next row is
+        ' flagged leap, the month number stays the same, because a leap month repeats its number.
+        If CalendarTables.ac > 0 And CalendarTables.ac > monthDays And borrowed = 0 And isLeap(2) = False Then CalendarTables.ab = startMonth + 1 : CalendarTables.ac = CalendarTables.ac - monthDays
+        If CalendarTables.ac > 0 And CalendarTables.ac > monthDays And borrowed = 0 And isLeap(2) = True Then CalendarTables.ab = startMonth : CalendarTables.ac = CalendarTables.ac - monthDays : leapFlag = 1
+        If CalendarTables.ab > 12 Then CalendarTables.ab = CalendarTables.ab - 12
+        ' After the February term the lunar twelfth month still belongs to the previous lunar
+        ' year.
+        If afterStart = 1 And CalendarTables.ab = 12 And month = 2 Then CalendarTables.aa = year - 1 '如果是腊月，则年必须减1
+        ' Before the February term, lunar month 1 means the new lunar year has already begun.
+        If beforeStart = 1 And CalendarTables.ab = 1 Then CalendarTables.aa = CalendarTables.aa + 1 '上年腊月之后农历年加1
+        If leapFlag = 1 Then CalendarTables.u = True '闰月
+        If leapFlag = 0 Then CalendarTables.u = False
+
+        Dim termIndex As Short
+        termIndex = CalendarTables.m(termName)
+        Dim resultIndex As Short
+
+        ' rx holds this month's term day. From the term day on, one is subtracted, so the term day
+        ' repeats the previous day's entry. For example, termIndex 3 and day 10 before the term
+        ' give 12 Mod 12 = 0, which maps to 12.
+        If day < CalendarTables.rx Then
+            resultIndex = (termIndex + day - 1) Mod 12
+        End If
+        If resultIndex = 0 Then resultIndex = 12
+        If day >= CalendarTables.rx Then
+            resultIndex = (termIndex + day - 1 - 1) Mod 12
+        End If
+        If resultIndex = 0 Then resultIndex = 12
+        CalendarTables.ru = CalendarTables.ba(resultIndex)
+    End Sub
+
+
+    Public Function FormatLunarDate(ByVal year As Short, ByVal month As Short, ByVal day As Short) As String
+
+        Dim leapFlag As Short '是否闰月
+        Dim termDay(3) As Short '节气日期
+        Dim isLeap(3) As Boolean
+        Dim borrowed As Short
+        Dim afterStart As Short
+        Dim beforeStart As Short
+        Dim years(3) As Short '农历年号
+        Dim months(3) As Short '农历月份
+        Dim indexes(3) As Short '月索引号
+
+        months(1) = month - 1
+        months(2) = month
+        months(3) = month + 1
+        years(1) = year
+        years(2) = year
+        years(3) = year
+        If months(1) = 0 Then
+            months(1) = 12
+            years(1) = years(1) - 1
+        End If
+        If months(3) = 13 Then
+            months(3) = 1
+            years(3) = years(3) + 1
+        End If
+        indexes(1) = MonthIndex(years(1), months(1)) '获得公历月对应的月索引号
+        indexes(2) = MonthIndex(years(2), months(2))
+        indexes(3) = MonthIndex(years(3), months(3))
+        '获得公历月对应的月索引号完毕
+        Call ParseDataLine(indexes(1)) '关键代码。取得农历XXXX年的数据
+
+        termDay(0) = DataValues(3)
+
+        Dim prevMonthDays As Short
+        prevMonthDays = DataValues(11) '上月大小日数
+        If DataValues(13) = 1 Then isLeap(0) = True Else isLeap(0) = False
+
+
+        Call ParseDataLine(indexes(2))  '关键代码。取得农历XXXX年的数据
+        termDay(1) = DataValues(3)
+        Dim startMonth As Short
+        startMonth = DataValues(4)   '起始月份
+        Dim startOffset As Short
+        startOffset = DataValues(5)
+        Dim monthDays As Short
+        monthDays = DataValues(11)  '月大小日数
+        Dim altMonthDays As Short
+        altMonthDays = DataValues(12)
+        If DataValues(13) = 1 Then isLeap(1) = True Else isLeap(1) = False
+
+        Call ParseDataLine(indexes(3))
+        termDay(2) = DataValues(3)
+        If DataValues(13) = 1 Then isLeap(2) = True Else isLeap(2) = False
+        Dim lunarYear As Short
+        ' Unlike ComputeMonthInfo, this compares the day only, so the whole February term day
+        ' counts as the new year.
+        If month > 2 Or (month = 2 And day >= termDay(1)) Then lunarYear = year : afterStart = 1
+        If month < 2 Or (month = 2 And day < termDay(1)) Then lunarYear = year - 1 : beforeStart = 1
+        Dim dayOffset As Short
+        dayOffset = day - termDay(1)
+        Dim dayNumber As Short
+        dayNumber = startOffset + dayOffset
+        Dim lunarMonth As Short
+        ''' 开始进行月大小。并开始排月
+        If dayNumber <= 0 And altMonthDays <> 0 And isLeap(0) = False Then
+            lunarMonth = startMonth - 1
+            dayNumber = altMonthDays + dayNumber
+            borrowed = 1
+        End If
+        If dayNumber <= 0 And altMonthDays <> 0 And isLeap(0) = True Then
+            lunarMonth = startMonth - 1
+            dayNumber = altMonthDays + dayNumber
+            borrowed = 1
+            leapFlag = 1
+        End If
+        If dayNumber <= 0 And altMonthDays = 0 And isLeap(0) = False Then
+            lunarMonth = startMonth - 1
+            dayNumber = prevMonthDays + dayNumber
+            borrowed = 1
+        End If
+        If dayNumber <= 0 And altMonthDays = 0 And isLeap(0) = True Then
+            lunarMonth = startMonth - 1
+            dayNumber = prevMonthDays + dayNumber
+            borrowed = 1
+            leapFlag = 1
+        End If
+        If lunarMonth = 0 Then lunarMonth = 12
+        ''大小月排序
+        If dayNumber > 0 And dayNumber <= monthDays And borrowed = 0 And isLeap(1) = False Then lunarMonth = startMonth
+        If dayNumber > 0 And dayNumber <= monthDays And borrowed = 0 And isLeap(1) = True Then lunarMonth = startMonth : leapFlag = 1
+        If dayNumber > 0 And dayNumber > monthDays And borrowed = 0 And isLeap(2) = False Then lunarMonth = startMonth + 1 : dayNumber = dayNumber - monthDays
+        If dayNumber > 0 And dayNumber > monthDays And borrowed = 0 And isLeap(2) = True Then lunarMonth = startMonth : dayNumber = dayNumber - monthDays : leapFlag = 1
+        If lunarMonth > 12 Then lunarMonth = lunarMonth - 12
+        If afterStart = 1 And lunarMonth = 12 And month = 2 Then lunarYear = year - 1 '如果是腊月，则年必须减1
+        If beforeStart = 1 And lunarMonth = 1 Then lunarYear = lunarYear + 1 '上年腊月之后农历年加1
+
+        ' LunarDay is kept after the call as the day number of the last formatted date.
+        LunarDay = dayNumber
+
+        If leapFlag = 1 Then
+            FormatLunarDate = lunarYear.ToString & "年闰" & CalendarTables.a3(lunarMonth) & "月" & CalendarTables.a4(dayNumber)
+        Else
+            FormatLunarDate = lunarYear.ToString & "年" & CalendarTables.a3(lunarMonth) & "月" & CalendarTables.a4(dayNumber)
+        End If
+    End Function
+
+    Public Function GetLunarMansion(ByVal year As Short, ByVal month As Short, ByVal day As Short) As String '计算星宿
+        CalendarTables.d(year, month)
+        ' rw is read only after d has been called for this year and month. A remainder of 0 maps
+        ' to mansion 28.
+        AlmanacRules.ad = (CalendarTables.rw + day - 1) Mod 28
+        If AlmanacRules.ad = 0 Then AlmanacRules.ad = 28
+        GetLunarMansion = CalendarTables.a9(AlmanacRules.ad)
+    End Function
+
+    Public Function MonthIndex(ByVal year As Short, ByVal month As Short) As Short '返回月索引值
+        ' Row 1 is January 1882. For example, 1900-03 gives 18 * 12 + 3 = 219.
+        MonthIndex = (year - 1882) * 12 + month
+    End Function
+
+    ''' <summary>
+    ''' Splits on single spaces, so fields must be separated by exactly one space. Fields 1 to 13
+    ''' must be numeric and non-empty to convert to Short, and field 14 is the term name. DataValues
+    ''' must have at least 14 elements.
+    ''' </summary>
+    Public Sub ParseDataLine(ByVal index As Short) '分割数据行
+        Dim parts(14) As String
+        Dim line As String
+        line = Trim(DataLines(index)) '目标数据行
+        Dim partIndex As Short
+        partIndex = 1
+        Dim i As Short
+        For i = 1 To Len(line)
+            If Mid(line, i, 1) <> " " Then parts(partIndex) = parts(partIndex) & Mid(line, i, 1)
+            ' Every space starts a new field, so two adjacent spaces produce an empty field, and
+            ' more than 13 spaces push partIndex past parts(14).
+            If Mid(line, i, 1) = " " Then partIndex = partIndex + 1
+        Next
+        For i = 1 To 13
+            DataValues(i) = parts(i)
+        Next
+        StatusText = parts(14) '节气名称
+    End Sub
+End Module
+
+Module DatabaseSetup
+
+    Public DatabasePath As String
+
+    '信息初始化
+    ''' <summary>
+    ''' 检查更新资料库
+    ''' </summary>
+    ''' <remarks></remarks>
+    <CodeAnalysis.SuppressMessage("Microsoft.Performance", "CA1804")> _
+    <Runtime.CompilerServices.MethodImpl(Runtime.CompilerServices.MethodImplOptions.NoOptimization)> _
+    Public Sub EnsureDatabase()
+        Dim sourcePath As String
+        ' A drive root such as "C:\" already ends with a separator, so a backslash is added only
+        ' to longer paths.
+        sourcePath = IIf(Len(My.Application.Info.DirectoryPath) > 3, My.Application.Info.DirectoryPath + "\", My.Application.Info.DirectoryPath) + "ZijiCld.mdb"
+        DatabasePath = System.IO.Path.Combine(AppSettings.tv, "zjC6ale1ndar1.mdb")
+        ' The unpacked copy is created only when it is missing, and an existing copy is never
+        ' replaced.
+        If System.IO.File.Exists(DatabasePath) = False Then
+            If System.IO.File.Exists(sourcePath) = False Then
+                MessageBox.Show("找不到数据库文件。")
+            ElseIf sourcePath.Length <= 0 Or DatabasePath.Length <= 0 Then
+
+            Else
+                ' Any exception from unpacking, including I/O errors that DecompressDatabase does
+                ' not catch, ends in this message.
+                Try
+                    Call DecompressDatabase(sourcePath, DatabasePath)
+                Catch
+                    MessageBox.Show("处理数据库文件出错。")
+                End Try
+            End If
+
+        End If
+    End Sub
+
+
+    ''' <summary>
+    ''' 压缩一个文件
+    ''' </summary>
+    ''' <param name="sourceFile">需要压缩的文件，包括路径</param>
+    ''' <param name="targetFile">压缩后输出的文件名</param>
+    ''' <remarks></remarks>
+    Public Sub CompressDatabase(ByVal sourceFile As String, ByVal targetFile As String)
+        If File.Exists(sourceFile) = False Then
+            Throw New FileNotFoundException
+        End If
+
+        Dim fs As FileStream = Nothing
+        Dim fr As FileStream = Nothing
+        Dim sr As GZipStream = Nothing
+        Dim bin() As Byte = Nothing
+        Try
+            fr = New FileStream(sourceFile, FileMode.Open, FileAccess.Read, FileShare.Read)
+            ReDim bin(CInt(fr.Length) - 1)
+            fr.Read(bin, 0, bin.Length)
+            fs = New FileStream(targetFile, FileMode.OpenOrCreate, FileAccess.Write)
+            ' leaveOpen is True, so the GZipStream must be closed before fs to write the gzip
+            ' trailer, and fs is then closed separately.
+            sr = New GZipStream(fs, CompressionMode.Compress, True)
+            sr.Write(bin, 0, bin.Length)
+
+        Catch ex As ApplicationException
+            MessageBox.Show(ex.Message, "An Error occured during compression", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If fr IsNot Nothing Then
+                fr.Close()
+            End If
+            If sr IsNot Nothing Then
+                sr.Close()
+            End If
+            If fs IsNot Nothing Then
+                fs.Close()
+            End If
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' 解压一个压缩文件的函数
+    ''' </summary>
+    ''' <param name="gzFile">需要解压缩的文件名</param>
+    ''' <param name="sFile">解压缩后输出的文件名称</param>
+    ''' <remarks></remarks>
+    Public Sub DecompressDatabase(ByVal gzFile As String, ByVal sFile As String)
+
+        If File.Exists(gzFile) = False Then
+            Throw New FileNotFoundException
+        End If
+
+        Dim rfs As FileStream = Nothing
+        Dim s As GZipStream = Nothing
+        Dim sFileBS As FileStream = Nothing
+        Try
+            rfs = New FileStream(gzFile, FileMode.Open, FileAccess.Read)
+            s = New GZipStream(rfs, CompressionMode.Decompress, True)
+            Dim lengthBytes As Byte() = New Byte(4) {}
+            ' The last four bytes of a gzip file hold the uncompressed length modulo 2^32, in
+            ' little-endian order.
+            Dim position As Integer = CInt(rfs.Length) - 4
+            rfs.Position = position
+            rfs.Read(lengthBytes, 0, 4)
+            ' The position is rewound because the GZipStream reads from the same FileStream.
+            rfs.Position = 0
+            Dim l As Integer = BitConverter.ToInt32(lengthBytes, 0)
+            ' The array has l + 101 elements, so a 100-byte read starting at offset l still fits.
+            Dim bb As Byte() = New Byte(l + 100) {}
+            Dim offset As Integer = 0
+            Dim totalcount As Integer = 0
+            While (True)
+                Dim bytesRead As Integer = s.Read(bb, offset, 100)
+                If bytesRead = 0 Then
+                    Exit While
+                End If
+                offset += bytesRead
+                totalcount += bytesRead
+            End While
+            sFileBS = New FileStream(sFile, FileMode.Create)
+            sFileBS.Write(bb, 0, totalcount)
+            sFileBS.Flush()
+
+        Catch ex As ApplicationException
+            MessageBox.Show(ex.Message, "处理数据库文件出错", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If rfs IsNot Nothing Then
+                rfs.Close()
+            End If
+            If s IsNot Nothing Then
+                s.Close()
+            End If
+            If sFileBS IsNot Nothing Then
+                sFileBS.Close()
+            End If
+        End Try
+    End Sub
+End Module
+
+
+Module TextbookViewer
+
+    Public Sub ShowTextbook(ByRef title As String, ByRef textName As String)
+        Dim content As String = "" '获取到的内容
+        Dim viewer As New SearchForm
+        Dim connectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DatabaseSetup.DatabasePath & ";Jet OLEDB:Database Password=<database-password>;"
+        Dim query As String = "SELECT Ttext from textbook WHERE TName = ? " '查询语句
+        Using connection As New OleDbConnection(connectionString)
+            Dim command As New OleDbCommand(query, connection)
+            ' OleDb parameters are positional, so the empty name is ignored and only the order of
+            ' the ? placeholders matters.
+            command.Parameters.AddWithValue("", textName)
+            Try
+                connection.Open()
+                Dim reader As OleDbDataReader
+                reader = command.ExecuteReader '执行查询,取得内容
+                ' If several rows match, the last one is kept. If none match, the viewer shows
+                ' only a line break.
+                While reader.Read = True '一次读取一行
+                    content = reader.Item(0)
+                End While
+                reader.Close()
+            Catch ex As Exception
+                ' After a database error the viewer still opens, with whatever content was read.
+                MsgBox(ex.Message)
+            End Try
+        End Using
+        viewer.Text = title
+        viewer.n.Text = content & vbCrLf
+        viewer.Show()
+
+    End Sub
+
+
+End Module
