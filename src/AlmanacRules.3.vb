@@ -100,7 +100,7 @@ Partial Module AlmanacRules
         ' This reads the AlmanacStars flags and CalendarTables.Entries as they stand. They must
         ' already hold values for the same day, or the result mixes days. Days where entries 4 and
         ' 6 are equal are excluded.
-        If (A_0 = "甲子" Or A_0 = "癸酉" Or A_0 = "戊寅" Or A_0 = "己卯" Or A_0 = "庚辰" Or A_0 = "辛巳" Or A_0 = "甲申" Or A_0 = "丙戌" Or A_0 = "甲午" Or A_0 = "丙申" Or A_0 = "戊戌" Or A_0 = "己亥" Or A_0 = "庚子" Or A_0 = "甲辰" Or A_0 = "癸丑") And (A_1 = "除" Or A_1 = "定" Or A_1 = "执" Or A_1 = "成" Or A_1 = "开") And (AlmanacStars.HeavenlyGrace Or AlmanacStars.HeavenlyVirtue Or AlmanacStars.MoonVirtue) And Not AlmanacStars.EarthPalace And Not AlmanacStars.EarthPlague And Not AlmanacStars.EarthTaboo And Not AlmanacStars.HeavenEarthTurnSha And Not CalendarTables.Entries(4) = CalendarTables.Entries(6) Then
+        If (A_0 = "甲子" Or A_0 = "癸酉" Or A_0 = "戊寅" Or A_0 = "己卯" Or A_0 = "庚辰" Or A_0 = "辛巳" Or A_0 = "甲申" Or A_0 = "丙戌" Or A_0 = "甲午" Or A_0 = "丙申" Or A_0 = "戊戌" Or A_0 = "己亥" Or A_0 = "庚子" Or A_0 = "甲辰" Or A_0 = "癸丑") And (A_1 = "除" Or A_1 = "定" Or A_1 = "执" Or A_1 = "成" Or A_1 = "开") And (AlmanacStars.HeavenlyGrace Or AlmanacStars.HeavenlyVirtue Or AlmanacStars.MoonVirtue) And Not AlmanacStars.EarthPalace And Not AlmanacStars.EarthPlague And Not AlmanacStars.EarthTaboo And Not AlmanacStars.HeavenEarthTurnSha And Not CalendarTables.干支(4) = CalendarTables.干支(6) Then
             Activities += "动土 开基 " : End If
         ' None of these three names are in the list above, so this check never conflicts with it.
         If A_0 = "癸未" Or A_0 = "乙未" Or A_0 = "戊午" Then

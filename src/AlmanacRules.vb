@@ -13,6 +13,45 @@ Partial Module AlmanacRules
     ''' last decides its text.
     ''' </summary>
     Public DayEntries() As String
+    ''' <summary>
+    ''' The suitable list of the lunar day, indexed like DayEntries.
+    ''' </summary>
+    Public SuitableEntries() As String
+    ''' <summary>
+    ''' 旬空 is the day's mansion number 1 to 28, MansionIndex2 that of the lunar month's first day,
+    ''' TermMonth the length, 29 or 30, of the lunar month, StarIndexA and StarIndexB the year and
+    ''' month stars 1 to 9. sx, sy, sz and ta keep the 中气 day of February, April, August and October.
+    ''' </summary>
+    Public 旬空, MansionIndex2, TermMonth, StarIndexA, StarIndexB, sx, sy, sz, ta As Short
+    ''' <summary>
+    ''' The pillars of the days 1 to 30 of the lunar month on show, filled by UpdateLunarInfo.
+    ''' </summary>
+    Public ai(30) As String
+
+    ''' <summary>
+    ''' Clears what the modules leave to their caller before each day: the day lists, the
+    ''' activities, the bad-day labels and every star name and flag of AlmanacStars.
+    ''' </summary>
+    Public Sub ResetEntries()
+        ReDim DayEntries(30)
+        ReDim SuitableEntries(30)
+        ReDim DayConflicts(12)
+        Activities = "" : AvoidActivities = "" : LunarPhase = "" : EclipseLabel = ""
+        MonthBreakLabel = "" : YearBreakLabel = "" : FourSeparationLabel = "" : FourExtinctionLabel = "" : YangGongTabooLabel = "" : TenEvilDayLabel = ""
+        AlmanacStars.GoodStars = "" : AlmanacStars.BadStars = ""
+        For Each flag As Reflection.FieldInfo In GetType(AlmanacStars).GetFields()
+            If flag.FieldType Is GetType(Boolean) Then flag.SetValue(Nothing, False)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The first of the day's entries: the travel conflicts that SetConflictsByMonth lists for the
+    ''' lunar month, where dayNo is one of its days.
+    ''' </summary>
+    Public Sub ApplyMonthDayEntries(ByRef monthNo As Short, ByRef dayNo As Short)
+        SetConflictsByMonth(monthNo)
+        If dayNo <= 12 Then DayEntries(dayNo) = DayConflicts(dayNo)
+    End Sub
 
     ''' <summary>
     ''' Fills the slot for dayNo only when that day is listed for this month. Months six apart (1

@@ -6,456 +6,456 @@ Partial Module AlmanacStars
     ''' date's stars carry over.
     ''' </summary>
     Public Sub BuildStarNotes()
-        ' Or, unlike OrElse, evaluates both calls. The star applies when ab matches either the
-        ' ah(5) entry or the ah(6) entry.
-        If IsNumberedStemA(CalendarTables.ab, CalendarTables.ah(5)) Or IsNumberedStemA(CalendarTables.ab, CalendarTables.ah(6)) Then
+        ' Or, unlike OrElse, evaluates both calls. The star applies when LunarMonth matches either the
+        ' 干支(5) entry or the 干支(6) entry.
+        If IsNumberedStemA(CalendarTables.LunarMonth, CalendarTables.干支(5)) Or IsNumberedStemA(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             ' The order of these checks is the order the names appear in GoodStars. Moving a block
             ' changes the displayed text but not the flags.
             GoodStars += "天德 "
             HeavenlyVirtue = True
         End If
-        If IsTriadicStem(CalendarTables.ab, CalendarTables.ah(5)) Then
+        If IsTriadicStem(CalendarTables.LunarMonth, CalendarTables.干支(5)) Then
             GoodStars += "月德 "
             MoonVirtue = True
         End If
         ' Same either-entry rule as 天德: both calls run, and one match is enough.
-        If IsNumberedStemB(CalendarTables.ab, CalendarTables.ah(5)) Or IsNumberedStemB(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsNumberedStemB(CalendarTables.LunarMonth, CalendarTables.干支(5)) Or IsNumberedStemB(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "天德合 "
             HeavenlyVirtueCombination = True
         End If
-        If IsTriadicStemB(CalendarTables.ab, CalendarTables.ah(5)) Then
+        If IsTriadicStemB(CalendarTables.LunarMonth, CalendarTables.干支(5)) Then
             GoodStars += "月德合 "
             MoonVirtueCombination = True
         End If
-        If IsNumberedBranch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsNumberedBranch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "天喜 "
             HeavenlyJoy = True
         End If
-        If IsSixBranchPairA(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsSixBranchPairA(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "天成 "
             HeavenlyAccomplishment = True
         End If
-        If IsSixBranchPairB(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsSixBranchPairB(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "天官 "
             HeavenlyOfficial = True
         End If
-        If IsReverseBranch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsReverseBranch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "天医 "
             HeavenlyPhysician = True
         End If
-        If IsSixBranchPairC(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsSixBranchPairC(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "天马 "
             HeavenlyHorse = True
         End If
-        If IsSixBranchPairD(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsSixBranchPairD(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "天财 "
             HeavenlyWealth = True
         End If
-        If IsStemBranchTriad(CalendarTables.ah(4), CalendarTables.ah(5)) Then
+        If IsStemBranchTriad(CalendarTables.干支(4), CalendarTables.干支(5)) Then
             GoodStars += "月空 "
             MoonEmpty = True
         End If
-        If IsReverseBranchB(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsReverseBranchB(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "生气 "
             LifeBreath = True
         End If
-        ' ah(5) & ah(6) joins the two entries into one string, so tests that match a whole
+        ' 干支(5) & 干支(6) joins the two entries into one string, so tests that match a whole
         ' two-part value see both at once. The later pillar tests get the same joined value.
-        If IsSixtyCycleFirstHalf(CalendarTables.ah(5) & CalendarTables.ah(6)) Then
+        If IsSixtyCycleFirstHalf(CalendarTables.干支(5) & CalendarTables.干支(6)) Then
             GoodStars += "天恩 "
             HeavenlyGrace = True
         End If
-        If IsSixtyCycleSecondHalf(CalendarTables.ah(5) & CalendarTables.ah(6)) Then
+        If IsSixtyCycleSecondHalf(CalendarTables.干支(5) & CalendarTables.干支(6)) Then
             GoodStars += "神在 "
             GodPresent = True
         End If
-        If IsNumberedBranchB(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsNumberedBranchB(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "天富 "
             HeavenlyRiches = True
         End If
-        If IsStemBranchPairSet(CalendarTables.ah(4), CalendarTables.ah(5)) Then
+        If IsStemBranchPairSet(CalendarTables.干支(4), CalendarTables.干支(5)) Then
             GoodStars += "天贵 "
             HeavenlyNobility = True
         End If
-        ' This test gets the ah(4) entry on its own plus the joined ah(5) & ah(6) value, not the
+        ' This test gets the 干支(4) entry on its own plus the joined 干支(5) & 干支(6) value, not the
         ' two day entries separately.
-        If IsStemBranchPairSetB(CalendarTables.ah(4), CalendarTables.ah(5) & CalendarTables.ah(6)) Then
+        If IsStemBranchPairSetB(CalendarTables.干支(4), CalendarTables.干支(5) & CalendarTables.干支(6)) Then
             GoodStars += "天赦 "
             HeavenlyPardon = True
         End If
-        If IsNumberedBranchC(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsNumberedBranchC(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "月财 "
             MoonWealth = True
         End If
-        If IsMonthStemMatch(CalendarTables.ab, CalendarTables.ah(5)) Then
+        If IsMonthStemMatch(CalendarTables.LunarMonth, CalendarTables.干支(5)) Then
             GoodStars += "月恩 "
             MoonGrace = True
         End If
-        If IsBranchPairClash(CalendarTables.ah(4), CalendarTables.ah(6)) Then
+        If IsBranchPairClash(CalendarTables.干支(4), CalendarTables.干支(6)) Then
             GoodStars += "母仓 "
             MotherGranary = True
         End If
-        If IsMonthBranchMatch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsMonthBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "圣心 "
             RuleFlag21 = True
         End If
-        If IsMonthBranchCycleMatch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsMonthBranchCycleMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "五富 "
             FiveRiches = True
         End If
-        If IsBranchPairHarmony(CalendarTables.ah(4), CalendarTables.ah(6)) Then
+        If IsBranchPairHarmony(CalendarTables.干支(4), CalendarTables.干支(6)) Then
             GoodStars += "福厚 "
             AbundantBlessing = True
         End If
-        If IsMonthBranchSixMatch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsMonthBranchSixMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "阴德 "
             HiddenVirtue = True
         End If
-        If IsMonthBranchTwelveShift(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsMonthBranchTwelveShift(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "活曜 "
             LivingLuminary = True
         End If
-        If IsMonthBranchPairMatch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsMonthBranchPairMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "解神 "
             ReleaseGod = True
         End If
-        If IsMonthBranchInverseMatch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsMonthBranchInverseMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "益后 "
             BenefitAfter = True
         End If
-        If IsMonthBranchOrderMatch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsMonthBranchOrderMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "要安 "
             KeySafety = True
         End If
-        If IsMonthBranchTriadMatch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsMonthBranchTriadMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "驿马 "
             PostHorse = True
         End If
-        If IsBranchPairOpposition(CalendarTables.ah(4), CalendarTables.ah(6)) Then
+        If IsBranchPairOpposition(CalendarTables.干支(4), CalendarTables.干支(6)) Then
             GoodStars += "六合 "
             RuleFlag30 = True
         End If
-        ' Three arguments: ah(4), the ah(6) entry alone, and the joined ah(5) & ah(6). The branch
+        ' Three arguments: 干支(4), the 干支(6) entry alone, and the joined 干支(5) & 干支(6). The branch
         ' is passed twice, alone and inside the joined value.
-        If IsPillarCombination(CalendarTables.ah(4), CalendarTables.ah(6), CalendarTables.ah(5) & CalendarTables.ah(6)) Then
+        If IsPillarCombination(CalendarTables.干支(4), CalendarTables.干支(6), CalendarTables.干支(5) & CalendarTables.干支(6)) Then
             GoodStars += "大红砂 "
             GreatRedSand = True
         End If
-        If IsSpecialPillar(CalendarTables.ah(5) & CalendarTables.ah(6)) Then
+        If IsSpecialPillar(CalendarTables.干支(5) & CalendarTables.干支(6)) Then
             GoodStars += "天瑞 "
             HeavenlyAuspice = True
         End If
-        ' The only good-star test that reads ah(1); it is compared against the ah(5) entry.
-        If IsStemPairMatch(CalendarTables.ah(1), CalendarTables.ah(5)) Then
+        ' The only good-star test that reads 干支(1); it is compared against the 干支(5) entry.
+        If IsStemPairMatch(CalendarTables.干支(1), CalendarTables.干支(5)) Then
             GoodStars += "岁德 "
             RuleFlag33 = True
         End If
-        ' Two joined values are compared here: ah(3) & ah(4) against ah(5) & ah(6).
-        If IsPillarPairMatch2(CalendarTables.ah(3) & CalendarTables.ah(4), CalendarTables.ah(5) & CalendarTables.ah(6)) Then
+        ' Two joined values are compared here: 干支(3) & 干支(4) against 干支(5) & 干支(6).
+        If IsPillarPairMatch2(CalendarTables.干支(3) & CalendarTables.干支(4), CalendarTables.干支(5) & CalendarTables.干支(6)) Then
             GoodStars += "五合 "
             FiveHarmony = True
         End If
-        If IsSpecialPillarSetA(CalendarTables.ah(5) & CalendarTables.ah(6)) Then
+        If IsSpecialPillarSetA(CalendarTables.干支(5) & CalendarTables.干支(6)) Then
             ' 旺日, 相日, 煞贡, 直星 and 人专 have no flag. They appear only in the text, so rules that test
             ' flags cannot see them.
             GoodStars += "旺日 "
         End If
-        If IsCombinedBranchPairSet(CalendarTables.ah(4), CalendarTables.ah(6)) Then
+        If IsCombinedBranchPairSet(CalendarTables.干支(4), CalendarTables.干支(6)) Then
             GoodStars += "相日 "
         End If
-        ' 煞贡, 直星 and 人专 all take ab plus the joined day value. Each is tested on its own, so more
+        ' 煞贡, 直星 and 人专 all take LunarMonth plus the joined day value. Each is tested on its own, so more
         ' than one can be listed for the same date.
-        If IsPillarFromGroupOne(CalendarTables.ab, CalendarTables.ah(5) & CalendarTables.ah(6)) Then
+        If IsPillarFromGroupOne(CalendarTables.LunarMonth, CalendarTables.干支(5) & CalendarTables.干支(6)) Then
             GoodStars += "煞贡 "
         End If
-        If IsPillarFromGroupTwo(CalendarTables.ab, CalendarTables.ah(5) & CalendarTables.ah(6)) Then
+        If IsPillarFromGroupTwo(CalendarTables.LunarMonth, CalendarTables.干支(5) & CalendarTables.干支(6)) Then
             GoodStars += "直星 "
         End If
-        If IsPillarFromGroupThree(CalendarTables.ab, CalendarTables.ah(5) & CalendarTables.ah(6)) Then
+        If IsPillarFromGroupThree(CalendarTables.LunarMonth, CalendarTables.干支(5) & CalendarTables.干支(6)) Then
             GoodStars += "人专 "
         End If
         ' From here on every match goes to BadStars, again in check order.
-        If IsBranchForMonthOne(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsBranchForMonthOne(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "天罡 "
             HeavenlyDipper = True
         End If
-        If IsBranchForMonthTwo(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsBranchForMonthTwo(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "天吏 "
             HeavenlyClerk = True
         End If
-        If IsBranchForMonthThree(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsBranchForMonthThree(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "天瘟 "
             HeavenlyPlague = True
         End If
-        If IsBranchForMonthFour(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsBranchForMonthFour(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "天狱 "
             HeavenlyPrison = True
         End If
-        If IsBranchPairMatchOne(CalendarTables.ah(4), CalendarTables.ah(5) & CalendarTables.ah(6)) Then
+        If IsBranchPairMatchOne(CalendarTables.干支(4), CalendarTables.干支(5) & CalendarTables.干支(6)) Then
             BadStars += "天地转煞 "
             HeavenEarthTurnSha = True
         End If
-        If IsBranchForMonthFive(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsBranchForMonthFive(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "受死 "
             ReceiveDeath = True
         End If
-        If IsBranchForMonthSix(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsBranchForMonthSix(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "死气 "
             DeathBreath = True
         End If
-        ' 月破 compares ah(4) with ah(6) directly. ab is not used.
-        If IsOpposedBranchPair(CalendarTables.ah(4), CalendarTables.ah(6)) Then
+        ' 月破 compares 干支(4) with 干支(6) directly. LunarMonth is not used.
+        If IsOpposedBranchPair(CalendarTables.干支(4), CalendarTables.干支(6)) Then
             BadStars += "月破 "
             MoonBreak = True
         End If
-        If IsBranchPairMatchTwo(CalendarTables.ah(4), CalendarTables.ah(5) & CalendarTables.ah(6)) Then
+        If IsBranchPairMatchTwo(CalendarTables.干支(4), CalendarTables.干支(5) & CalendarTables.干支(6)) Then
             BadStars += "正四废 "
             FourFallenMain = True
         End If
-        If IsStemBranchPairMatch(CalendarTables.ah(4), CalendarTables.ah(5)) Then
+        If IsStemBranchPairMatch(CalendarTables.干支(4), CalendarTables.干支(5)) Then
             BadStars += "傍四废 "
             FourFallenSide = True
         End If
-        If IsBranchForMonthSeven(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsBranchForMonthSeven(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "大耗 "
             GreatLoss = True
         End If
-        If IsBranchForMonthEight(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsBranchForMonthEight(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "小耗 "
             MinorLoss = True
         End If
-        If IsBranchForMonthNine(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsBranchForMonthNine(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "白虎 "
             RuleFlag47 = True
         End If
-        If IsBranchForMonthTen(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsBranchForMonthTen(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "玄武 "
             BlackTortoise = True
         End If
-        If MatchesSixCycleBranch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If MatchesSixCycleBranch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "勾陈 "
             GouChen = True
         End If
-        If MatchesTriadBranch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If MatchesTriadBranch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "披麻 "
             DrapedHemp = True
         End If
-        If MatchesIndexedBranchA(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If MatchesIndexedBranchA(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "五鬼 "
             FiveGhosts = True
         End If
-        If ArePairedBranchesA(CalendarTables.ah(4), CalendarTables.ah(6)) Then
+        If ArePairedBranchesA(CalendarTables.干支(4), CalendarTables.干支(6)) Then
             BadStars += "勾绞 "
             HookStrangle = True
         End If
-        If ArePairedBranchesB(CalendarTables.ah(4), CalendarTables.ah(6)) Then
+        If ArePairedBranchesB(CalendarTables.干支(4), CalendarTables.干支(6)) Then
             BadStars += "当梁 "
             BeamBlock = True
         End If
-        If MatchesIndexedBranchB(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If MatchesIndexedBranchB(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "冰消瓦解 "
             IceMeltTileBreak = True
         End If
-        If MatchesIndexedBranchC(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If MatchesIndexedBranchC(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "飞廉 "
             FeiLian = True
         End If
-        If MatchesIndexedBranchD(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If MatchesIndexedBranchD(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "往亡 "
             PastDeath = True
         End If
-        If MatchesIndexedBranchE(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If MatchesIndexedBranchE(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "九空 "
             NineEmpty = True
         End If
-        If MatchesHeavenlyStem(CalendarTables.ab, CalendarTables.ah(5)) Then
+        If MatchesHeavenlyStem(CalendarTables.LunarMonth, CalendarTables.干支(5)) Then
             BadStars += "重丧 "
             DoubleMourning = True
         End If
-        If MatchesIndexedBranchF(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If MatchesIndexedBranchF(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "土府 "
             EarthPalace = True
         End If
-        If MatchesIndexedBranchG(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If MatchesIndexedBranchG(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "土瘟 "
             EarthPlague = True
         End If
-        ' ab and ac go in together. 土忌 and 大小空亡日 depend on both values, not on ah.
-        If MatchesNumberPairA(CalendarTables.ab, CalendarTables.ac) Then
+        ' LunarMonth and LunarDay go in together. 土忌 and 大小空亡日 depend on both values, not on ah.
+        If MatchesNumberPairA(CalendarTables.LunarMonth, CalendarTables.LunarDay) Then
             BadStars += "土忌 "
             EarthTaboo = True
         End If
-        If MatchesNumberPairB(CalendarTables.ab, CalendarTables.ac) Then
+        If MatchesNumberPairB(CalendarTables.LunarMonth, CalendarTables.LunarDay) Then
             BadStars += "大小空亡日 "
             GreatSmallEmptyDay = True
         End If
-        ' This test gets ah(5) twice, once alone and once inside the joined value, plus ah(6)
+        ' This test gets 干支(5) twice, once alone and once inside the joined value, plus 干支(6)
         ' alone.
-        If MatchesPillarCombination(CalendarTables.ab, CalendarTables.ah(5), CalendarTables.ah(5) & CalendarTables.ah(6), CalendarTables.ah(6)) Then
+        If MatchesPillarCombination(CalendarTables.LunarMonth, CalendarTables.干支(5), CalendarTables.干支(5) & CalendarTables.干支(6), CalendarTables.干支(6)) Then
             BadStars += "木呼煞 "
             RuleFlag63 = True
         End If
-        If MatchesIndexedBranchH(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If MatchesIndexedBranchH(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "木髓煞 "
             RuleFlag64 = True
         End If
-        If IsSpecialPillarA(CalendarTables.ah(5) & CalendarTables.ah(6)) Then
+        If IsSpecialPillarA(CalendarTables.干支(5) & CalendarTables.干支(6)) Then
             BadStars += "魁罡 "
             KuiGang = True
         End If
-        If IsSpecialPillarB(CalendarTables.ah(5) & CalendarTables.ah(6)) Then
+        If IsSpecialPillarB(CalendarTables.干支(5) & CalendarTables.干支(6)) Then
             BadStars += "破群日 "
             BreakCrowdDay = True
         End If
-        If MatchesIndexedBranchI(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If MatchesIndexedBranchI(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "天狗 "
             HeavenlyDog = True
         End If
-        If IsCardinalBranchMatch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsCardinalBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "天火 "
             HeavenlyFire = True
         End If
-        If IsTombBranchMatch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsTombBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "地火 "
             EarthFire = True
         End If
-        If IsSecondaryBranchMatch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsSecondaryBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "月火 "
             MoonFire = True
         End If
-        If IsEmptyBranchMatch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsEmptyBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "月厌 "
             MoonLoathe = True
         End If
-        If IsAnimalPairMatch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsAnimalPairMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "月杀 "
             MoonSha = True
         End If
-        ' From 荒鞠 on, tests that take ah(4) with ah(6) compare two entries directly. The others
-        ' take ab with one entry.
-        If IsPunishmentPair(CalendarTables.ah(4), CalendarTables.ah(6)) Then
+        ' From 荒鞠 on, tests that take 干支(4) with 干支(6) compare two entries directly. The others
+        ' take LunarMonth with one entry.
+        If IsPunishmentPair(CalendarTables.干支(4), CalendarTables.干支(6)) Then
             BadStars += "荒鞠 "
             RuleFlag73 = True
         End If
-        If IsSixBranchMatch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsSixBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "小红沙 "
             MinorRedSand = True
         End If
-        If IsPairedBranchMatch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsPairedBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "黄沙 "
             RuleFlag75 = True
         End If
-        If IsOppositeBranchMatch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsOppositeBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "六不成 "
             RuleFlag76 = True
         End If
-        If IsTriadBranchMatch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsTriadBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "神隔 "
             GodBarrier = True
         End If
-        If IsMonthBranchMatch2(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsMonthBranchMatch2(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "人隔 "
             PersonBarrier = True
         End If
-        If IsHourBranchMatch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsHourBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "朱雀 "
             RuleFlag79 = True
         End If
-        If IsHarmonyPair(CalendarTables.ah(4), CalendarTables.ah(6)) Then
+        If IsHarmonyPair(CalendarTables.干支(4), CalendarTables.干支(6)) Then
             BadStars += "鲁班杀 "
             LuBanSha = True
         End If
-        If IsClashPair(CalendarTables.ah(4), CalendarTables.ah(6)) Then
+        If IsClashPair(CalendarTables.干支(4), CalendarTables.干支(6)) Then
             BadStars += "斧头杀 "
             AxeSha = True
         End If
-        If IsFlowBranchMatch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsFlowBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "木马杀 "
             RuleFlag82 = True
         End If
-        If IsHarmPair(CalendarTables.ah(4), CalendarTables.ah(6)) Then
+        If IsHarmPair(CalendarTables.干支(4), CalendarTables.干支(6)) Then
             BadStars += "万砍杀 "
             RuleFlag83 = True
         End If
-        If IsHarmonicBranchMatch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsHarmonicBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "殃败 "
             CalamityDefeat = True
         End If
-        If IsTravelingStarByMonth(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsTravelingStarByMonth(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "雷公 "
             RuleFlag85 = True
         End If
-        If IsSeasonalTriadPair(CalendarTables.ah(4), CalendarTables.ah(6)) Then
+        If IsSeasonalTriadPair(CalendarTables.干支(4), CalendarTables.干支(6)) Then
             BadStars += "五虚 "
             FiveVoid = True
         End If
-        If IsMonthTombBranch(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsMonthTombBranch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "枯鱼 "
             DryFish = True
         End If
-        If IsMonthBranchFromHai(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsMonthBranchFromHai(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "八座 "
             EightSeats = True
         End If
-        If IsMonthBranchFromChou(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsMonthBranchFromChou(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "血忌 "
             BloodTaboo = True
         End If
-        If IsMonthStemMatch2(CalendarTables.ab, CalendarTables.ah(5)) Then
+        If IsMonthStemMatch2(CalendarTables.LunarMonth, CalendarTables.干支(5)) Then
             BadStars += "重复 "
             Repeat = True
         End If
-        If IsBranchCombinePair(CalendarTables.ah(4), CalendarTables.ah(6)) Then
+        If IsBranchCombinePair(CalendarTables.干支(4), CalendarTables.干支(6)) Then
             BadStars += "土禁 "
             EarthProhibition = True
         End If
-        If IsPillarPairMatch(CalendarTables.ah(4), CalendarTables.ah(5) & CalendarTables.ah(6)) Then
+        If IsPillarPairMatch(CalendarTables.干支(4), CalendarTables.干支(5) & CalendarTables.干支(6)) Then
             BadStars += "四时大墓 "
             FourSeasonsGreatTomb = True
         End If
-        If IsMonthBranchSetThree(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsMonthBranchSetThree(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "临日 "
             ApproachDay = True
         End If
-        If IsMonthBranchSetFour(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsMonthBranchSetFour(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "河魁 "
             RiverKui = True
         End If
-        ' AlmanacRules.si comes from another module and must already hold the value for this date
+        ' AlmanacRules.TermMonth comes from another module and must already hold the value for this date
         ' when this runs.
-        If IsSpecialDayOfMonth(AlmanacRules.si, CalendarTables.ac) Then
+        If IsSpecialDayOfMonth(AlmanacRules.TermMonth, CalendarTables.LunarDay) Then
             BadStars += "水痕 "
             RuleFlag95 = True
         End If
-        ' 四不祥日 depends only on ac.
-        If IsSpecialDayNumber(CalendarTables.ac) Then
+        ' 四不祥日 depends only on LunarDay.
+        If IsSpecialDayNumber(CalendarTables.LunarDay) Then
             BadStars += "四不祥日 "
             FourUnluckyDays = True
         End If
-        ' 四逆日 mixes the ah(6) entry with ac.
-        If IsMetalBranchOrCode(CalendarTables.ah(6), CalendarTables.ac) Then
+        ' 四逆日 mixes the 干支(6) entry with LunarDay.
+        If IsMetalBranchOrCode(CalendarTables.干支(6), CalendarTables.LunarDay) Then
             BadStars += "四逆日 "
             FourReverseDay = True
         End If
-        If IsOpposingBranchPair(CalendarTables.ah(4), CalendarTables.ah(6)) Then
+        If IsOpposingBranchPair(CalendarTables.干支(4), CalendarTables.干支(6)) Then
             BadStars += "月害 "
             MoonHarm = True
         End If
-        ' 岁破 has no flag and shows only in the text. This is the only test that reads ah(2).
-        If AlmanacRules.IsYearBreak(CalendarTables.ah(2), CalendarTables.ah(6)) Then
+        ' 岁破 has no flag and shows only in the text. This is the only test that reads 干支(2).
+        If AlmanacRules.IsYearBreak(CalendarTables.干支(2), CalendarTables.干支(6)) Then
             BadStars += "岁破 "
         End If
-        ' AlmanacRules.ad picks the entry of CalendarTables.a9, so it must hold a valid index of
-        ' a9 when this runs. 金神七煞 sets no flag.
-        If IsLunarMansionSet(CalendarTables.a9(AlmanacRules.ad)) Then
+        ' AlmanacRules.旬空 picks the entry of CalendarTables.MansionNames, so it must hold a valid index of
+        ' MansionNames when this runs. 金神七煞 sets no flag.
+        If IsLunarMansionSet(CalendarTables.MansionNames(AlmanacRules.旬空)) Then
             BadStars += "金神七煞 "
         End If
-        If IsMonthBranchSetFive(CalendarTables.ab, CalendarTables.ah(6)) Then
+        If IsMonthBranchSetFive(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "天贼日 "
             HeavenlyThiefDay = True
         End If
         ' 白虎入中宫 sets no flag and shows only in the text.
-        If IsSpecialPillarSetB(CalendarTables.ah(5) & CalendarTables.ah(6)) Then
+        If IsSpecialPillarSetB(CalendarTables.干支(5) & CalendarTables.干支(6)) Then
             BadStars += "白虎入中宫 "
         End If
         ' FireStarDay, RuleFlag99, DownWuDay, MoonTabooDay, LongShortStarDay and RedMouthDay are
@@ -480,7 +480,7 @@ Partial Module AlmanacStars
             BadStars += "赤口日 "
         End If
         ' 鬼哭日 sets no flag and shows only in the text.
-        If IsDogBranch(CalendarTables.ah(6)) Then
+        If IsDogBranch(CalendarTables.干支(6)) Then
             BadStars += "鬼哭日 "
         End If
     End Sub

@@ -7,6 +7,40 @@ Partial Module AlmanacTaboos
     Public FuDates(4) As Date
     Public FuNames(4) As String
 
+    ''' <summary>
+    ''' The sixty pillars, 1 甲子 to 60 癸亥.
+    ''' </summary>
+    Public GanzhiNames() As String = (" 甲子 乙丑 丙寅 丁卯 戊辰 己巳 庚午 辛未 壬申 癸酉 甲戌 乙亥 丙子 丁丑 戊寅 己卯 庚辰 辛巳 壬午 癸未" &
+        " 甲申 乙酉 丙戌 丁亥 戊子 己丑 庚寅 辛卯 壬辰 癸巳 甲午 乙未 丙申 丁酉 戊戌 己亥 庚子 辛丑 壬寅 癸卯" &
+        " 甲辰 乙巳 丙午 丁未 戊申 己酉 庚戌 辛亥 壬子 癸丑 甲寅 乙卯 丙辰 丁巳 戊午 己未 庚申 辛酉 壬戌 癸亥").Split(" "c)
+
+    ''' <summary>
+    ''' The number 1 to 60 of a pillar.
+    ''' </summary>
+    Public Function GanzhiIndex(ByVal pillar As String) As Short
+        Return Array.IndexOf(GanzhiNames, pillar)
+    End Function
+
+    ''' <summary>
+    ''' The place 1 to 12 of a branch from 子: ComputeFuDays counts days in the twelve-day round of
+    ''' the branches.
+    ''' </summary>
+    Public Function StemIndex(ByVal branch As String) As Short
+        Return Array.IndexOf(CalendarTables.az, branch)
+    End Function
+
+    ''' <summary>
+    ''' Sets BaseDate and SexagenaryDay to the date and pillar of the year's 节 or 中气 named termName.
+    ''' </summary>
+    Public Sub FindTermDay(ByVal year As Integer, ByVal termName As String)
+        Dim month As Short = Array.IndexOf(CalendarTables.a6, termName)
+        Dim field As Short = 3
+        If month < 1 Then month = Array.IndexOf(CalendarTables.a7, termName) : field = 8
+        LunarCalendar.ParseDataLine(LunarCalendar.MonthIndex(year, month))
+        BaseDate = DateSerial(year, month, LunarCalendar.DataValues(field))
+        SexagenaryDay = GanzhiNames(CalendarTables.PillarNumber(BaseDate))
+    End Sub
+
     Public Sub ComputeFuDays(ByVal year As Integer, ByVal termName As String, ByVal stem As String)
         Dim H As Short
 

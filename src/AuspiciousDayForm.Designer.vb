@@ -1,5 +1,21 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class AuspiciousDayForm
     Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -8,15 +24,15 @@ Partial Class AuspiciousDayForm
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(AuspiciousDayForm))
-        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.BalloonTips = New System.Windows.Forms.ToolTip(Me.components)
         Me.GanzhiLabel = New System.Windows.Forms.Label
         Me.ConflictLabel = New System.Windows.Forms.Label
         Me.AdviceLabel = New System.Windows.Forms.Label
         Me.SuitableLabel = New System.Windows.Forms.Label
         Me.TipLabel = New System.Windows.Forms.Label
         Me.HintLabel = New System.Windows.Forms.Label
-        Me.HelpProvider1 = New System.Windows.Forms.HelpProvider
-        Me.MainMenu1 = New System.Windows.Forms.MenuStrip
+        Me.HelpHints = New System.Windows.Forms.HelpProvider
+        Me.MainMenu = New System.Windows.Forms.MenuStrip
         Me.Menu_Zeji = New System.Windows.Forms.ToolStripMenuItem
         Me.Menu_fenleiZeji = New System.Windows.Forms.ToolStripMenuItem
         Me.Menu_Jiehunjiri = New System.Windows.Forms.ToolStripMenuItem
@@ -203,7 +219,7 @@ Partial Class AuspiciousDayForm
         Me.CalcButton = New System.Windows.Forms.Button
         Me.ResultPanel = New System.Windows.Forms.Panel
         Me.FooterLabel = New System.Windows.Forms.Label
-        Me.MainMenu1.SuspendLayout()
+        Me.MainMenu.SuspendLayout()
         Me.Panel1.SuspendLayout()
         Me.Panel2.SuspendLayout()
         Me.Panel3.SuspendLayout()
@@ -226,7 +242,7 @@ Partial Class AuspiciousDayForm
         Me.GanzhiLabel.Size = New System.Drawing.Size(26, 22)
         Me.GanzhiLabel.TabIndex = 83
         Me.GanzhiLabel.Text = "→"
-        Me.ToolTip1.SetToolTip(Me.GanzhiLabel, "增加日期")
+        Me.BalloonTips.SetToolTip(Me.GanzhiLabel, "增加日期")
         '
         'ConflictLabel
         '
@@ -241,7 +257,7 @@ Partial Class AuspiciousDayForm
         Me.ConflictLabel.Size = New System.Drawing.Size(26, 22)
         Me.ConflictLabel.TabIndex = 82
         Me.ConflictLabel.Text = "←"
-        Me.ToolTip1.SetToolTip(Me.ConflictLabel, "减少日期")
+        Me.BalloonTips.SetToolTip(Me.ConflictLabel, "减少日期")
         '
         'AdviceLabel
         '
@@ -256,7 +272,7 @@ Partial Class AuspiciousDayForm
         Me.AdviceLabel.Size = New System.Drawing.Size(26, 22)
         Me.AdviceLabel.TabIndex = 81
         Me.AdviceLabel.Text = "→"
-        Me.ToolTip1.SetToolTip(Me.AdviceLabel, "增加月份")
+        Me.BalloonTips.SetToolTip(Me.AdviceLabel, "增加月份")
         '
         'SuitableLabel
         '
@@ -271,7 +287,7 @@ Partial Class AuspiciousDayForm
         Me.SuitableLabel.Size = New System.Drawing.Size(26, 22)
         Me.SuitableLabel.TabIndex = 80
         Me.SuitableLabel.Text = "←"
-        Me.ToolTip1.SetToolTip(Me.SuitableLabel, "减少月份")
+        Me.BalloonTips.SetToolTip(Me.SuitableLabel, "减少月份")
         '
         'TipLabel
         '
@@ -286,7 +302,7 @@ Partial Class AuspiciousDayForm
         Me.TipLabel.Size = New System.Drawing.Size(26, 22)
         Me.TipLabel.TabIndex = 79
         Me.TipLabel.Text = "→"
-        Me.ToolTip1.SetToolTip(Me.TipLabel, "增加年份")
+        Me.BalloonTips.SetToolTip(Me.TipLabel, "增加年份")
         '
         'HintLabel
         '
@@ -301,19 +317,19 @@ Partial Class AuspiciousDayForm
         Me.HintLabel.Size = New System.Drawing.Size(26, 22)
         Me.HintLabel.TabIndex = 78
         Me.HintLabel.Text = "←"
-        Me.ToolTip1.SetToolTip(Me.HintLabel, "减少年份")
+        Me.BalloonTips.SetToolTip(Me.HintLabel, "减少年份")
         '
-        'HelpProvider1
+        'HelpHints
         '
-        Me.HelpProvider1.HelpNamespace = "Zeji.chm"
+        Me.HelpHints.HelpNamespace = "Zeji.chm"
         '
-        'MainMenu1
+        'MainMenu
         '
-        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Zeji, Me.Menu_ZejiZhishi, Me.Menu_Ziliao, Me.Menu_ruanjian, Me.MenuItem4})
-        Me.MainMenu1.Location = New System.Drawing.Point(0, 0)
-        Me.MainMenu1.Name = "MainMenu1"
-        Me.MainMenu1.Size = New System.Drawing.Size(584, 25)
-        Me.MainMenu1.TabIndex = 65
+        Me.MainMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Zeji, Me.Menu_ZejiZhishi, Me.Menu_Ziliao, Me.Menu_ruanjian, Me.MenuItem4})
+        Me.MainMenu.Location = New System.Drawing.Point(0, 0)
+        Me.MainMenu.Name = "MainMenu"
+        Me.MainMenu.Size = New System.Drawing.Size(584, 25)
+        Me.MainMenu.TabIndex = 65
         '
         'Menu_Zeji
         '
@@ -2016,14 +2032,14 @@ Partial Class AuspiciousDayForm
         Me.Controls.Add(Me.Panel3)
         Me.Controls.Add(Me.Panel2)
         Me.Controls.Add(Me.Panel1)
-        Me.Controls.Add(Me.MainMenu1)
+        Me.Controls.Add(Me.MainMenu)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
         Me.Name = "frmZeji"
-        Me.HelpProvider1.SetShowHelp(Me, True)
+        Me.HelpHints.SetShowHelp(Me, True)
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.MainMenu1.ResumeLayout(False)
-        Me.MainMenu1.PerformLayout()
+        Me.MainMenu.ResumeLayout(False)
+        Me.MainMenu.PerformLayout()
         Me.Panel1.ResumeLayout(False)
         Me.Panel1.PerformLayout()
         Me.Panel2.ResumeLayout(False)
@@ -2041,4 +2057,175 @@ Partial Class AuspiciousDayForm
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents Menu_Zeji As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_fenleiZeji As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Jiehunjiri As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_ShierJiehou As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Yuandanyinqing As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_YuandanZhishigan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_ZhengyueShx As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_SijiJianzi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Leiming As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Lichun As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Lixia As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Liqiu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Lidong As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Liushijiazi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Nianzhan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Yuezhan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Rizhan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Zhantian As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Zhanyun As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Zhanfeng As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Zhanri As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Zhanhong As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Zhanwu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Zhandian As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_gengduo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Mianre As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Yantiao As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Erre As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Erming As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Fuming As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Huoyi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_quanhao As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Yiliu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Pengti As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Rouzhan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Xinjing As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Quezao As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zazhan_Denghua As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_ZejiZhishi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zerifa As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Mingcijsh As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Ershibaxiu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Shizhairi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_ShezHuanyuan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Shidianyanluo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_ShengdanRiqi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_WangmingAnzang As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_DonggongZeri As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Yinqing As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Jinfujing As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_PengzuBaiji As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Gengduozhishi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Hunjia As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Shenxiang As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Gongsi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_XingZao As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Jinzhai As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zhengwuxing As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zeribuzou As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zerikoujue As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Ruliandehu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Dalianjishi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Ruoganwuxing As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zhujiawuxing As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Guirenluma As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Bushanxiangzhu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Shuzaolunyong As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Anzangyonglunyong As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Xiuchu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Yulisui As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Hunjialunyong As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Zhuquerugong As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Ziliao As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Ziliao_Youzhengbianma As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Sanzijing As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Ziliao_Daodejing As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Ziliao_Sunzibingfa As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Ziliao_Lishijinian1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Ziliao_Lishijinian2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Ziliao_Zhougong As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_ruanjian As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Liaofan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem13 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi1ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi2ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi3ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi4ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi5ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi6ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi7ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi8ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi9ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi10ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi11ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi12ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi13ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi14ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi15ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi16ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi17ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi18ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi19ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi20ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi21ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi22ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi23ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi24ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi25ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Wangfengyi26ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Sanshiyinguo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Xinming As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Ershisixiao As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
 End Class

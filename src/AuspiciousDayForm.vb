@@ -110,7 +110,7 @@ Partial Friend Class AuspiciousDayForm
             Dim weekdayIndex As Short = (CalendarTables.MonthFirstWeekday + CalendarTables.日 - 1) Mod 7
             If weekdayIndex = 0 Then weekdayIndex = 7
             LunarCalendar.ComputeMonthInfo(CalendarTables.年, CalendarTables.月, CalendarTables.日, CalendarTables.時, CalendarTables.分)
-            CalendarTable.ApplyMonthOverride(CalendarTables.LunarYear, CalendarTables.LunarMonth, CalendarTables.IsLeapMonth)
+            CalendarTables.ApplyMonthOverride(CalendarTables.LunarYear, CalendarTables.LunarMonth, CalendarTables.IsLeapMonth)
             AlmanacRules.ApplyMonthDayEntries(CalendarTables.LunarMonth, CalendarTables.LunarDay)
             AlmanacRules.ApplyYinYangEntries(CalendarTables.干支(1), CalendarTables.LunarMonth, CalendarTables.LunarDay)
             AlmanacRules.ApplyFavorableDayEntries(CalendarTables.LunarMonth, CalendarTables.LunarDay)
@@ -274,7 +274,7 @@ Partial Friend Class AuspiciousDayForm
                 Label20.Text = yearPillar & "年闰" & CalendarTables.LunarMonthNames(CalendarTables.LunarMonth) & "月" & CalendarTables.LunarDayNames(CalendarTables.LunarDay)
             End If
             Label19.Text = CalendarTables.WeekdayNames(weekdayIndex)
-            Label18.Text = dayPillar & "日(" & CalendarTables.GetPillarNote(dayPillar) & ")"
+            Label18.Text = dayPillar & "日(" & AlmanacTaboos.GetGanzhiPhrase(dayPillar) & ")"
 
             Label23.Text = i
             ' Rating colours: 大吉 and 中吉 are red, 平日 is dark red, and 不吉 is black.
@@ -323,5 +323,47 @@ Partial Friend Class AuspiciousDayForm
     ''' </summary>
     Private Sub OnRefreshClick(sender As Object, e As EventArgs)
         Label3_Click(Label3, New EventArgs())
+    End Sub
+    ''' <summary>
+    ''' Start-up: loads the calendar data and the month-length table, unpacks the database, fills
+    ''' the date boxes with the years the data covers and shows today's almanac.
+    ''' </summary>
+    Private Sub AuspiciousDayForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        LunarCalendar.LoadCalendarData()
+        CalendarTables.InitDates()
+        CalendarTables.InitLaterDates()
+        IO.Directory.CreateDirectory(AppSettings.tv)
+        DatabaseSetup.EnsureDatabase()
+        _statusMessage = "未注册版本只能查询当天的日期。"
+        For year As Short = 1883 To 2060
+            YearBox.Items.Add(year)
+        Next
+        For day As Short = 1 To 31
+            If day <= 12 Then MonthBox.Items.Add(day)
+            DayBox.Items.Add(day)
+        Next
+        YearBox.Text = Today.Year
+        MonthBox.Text = Today.Month
+        DayBox.Text = Today.Day
+        OnCalcButtonClick(CalcButton, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Reads the three date boxes into CalendarTables.年, 月 and 日.
+    ''' </summary>
+    Private Sub cal2()
+        CalendarTables.年 = Val(YearBox.Text)
+        CalendarTables.月 = Val(MonthBox.Text)
+        CalendarTables.日 = Val(DayBox.Text)
+    End Sub
+
+    ''' <summary>
+    ''' Shows the hour table of the day on show.
+    ''' </summary>
+    Private Sub Label3_Click(sender As Object, e As EventArgs) Handles Label3.Click
+        Dim viewer As New SearchForm
+        viewer.Text = CalendarTables.干支(5) & CalendarTables.干支(6) & "日时辰吉凶"
+        viewer.n.Text = AlmanacTaboos.GetHourFortune(CalendarTables.干支(5) & CalendarTables.干支(6))
+        viewer.Show()
     End Sub
 End Class

@@ -338,7 +338,7 @@ Module MarriageCalendar
             ' day pillar, but is still not empty, so the emptiness test below does not skip it.
             If sddf = True Then MonthPillars(X) = "1"
         Next
-        ' Days run from 1 to 30, so AlmanacRules.ai and CalendarTables.a4 must accept indexes 1
+        ' Days run from 1 to 30, so AlmanacRules.ai and CalendarTables.LunarDayNames must accept indexes 1
         ' through 30.
         For X = 1 To 30
             Dim a1 As Short = 0
@@ -346,7 +346,7 @@ Module MarriageCalendar
                 ' The emptiness test stops unused slots from matching a day whose entry is also
                 ' empty. Each matching day appends its label and a space. The pillars within each
                 ' month are distinct, so a day is listed at most once.
-                If AlmanacRules.ai(X) = MonthPillars(a1) And Not MonthPillars(a1) = "" Then org &= CalendarTables.a4(X) & " "
+                If AlmanacRules.ai(X) = MonthPillars(a1) And Not MonthPillars(a1) = "" Then org &= CalendarTables.LunarDayNames(X) & " "
             Next
         Next
         If Not org = "" Then

@@ -71,7 +71,7 @@ Partial Module LunarCalendar
         ' StatusText is overwritten by every ParseDataLine call, so the current month's term name
         ' has to be copied before the next-month row is parsed.
         termName = StatusText
-        AlmanacRules.si = monthDays
+        AlmanacRules.TermMonth = monthDays
         CalendarTables.rx = termDay(1)
 
         Call ParseDataLine(indexes(3))
@@ -80,9 +80,9 @@ Partial Module LunarCalendar
         termMinute(2) = DataValues(7)
         If DataValues(13) = 1 Then isLeap(2) = True Else isLeap(2) = False
 
-        CalendarTables.sa = "节气:" & CalendarTables.a6(month) & CType(termDay(1), String) & "日" & CType(termHour(1), String) & ":" & CType(termMinute(1), String) '置节气信息字符串
+        CalendarTables.DayNote1 = "节气:" & CalendarTables.a6(month) & CType(termDay(1), String) & "日" & CType(termHour(1), String) & ":" & CType(termMinute(1), String) '置节气信息字符串
 
-        CalendarTables.sb = " 中气:" & CalendarTables.a7(month) & CType(midTermDay, String) & "日" & CType(midTermHour, String) & ":" & CType(midTermMinute, String) '置中气信息字符串
+        CalendarTables.DayNote2 = " 中气:" & CalendarTables.a7(month) & CType(midTermDay, String) & "日" & CType(midTermHour, String) & ":" & CType(midTermMinute, String) '置中气信息字符串
 
         If month = 2 Then AlmanacRules.ExtinctionPos1 = termDay(1)
         If month = 3 Then AlmanacRules.LuckyPosition2 = midTermDay
@@ -102,21 +102,21 @@ Partial Module LunarCalendar
         ' term minute counts as after.
         If month > 2 Or (month = 2 And day > termDay(1)) Or (month = 2 And day = termDay(1) And hour > termHour(1)) Or (month = 2 And day = termDay(1) And hour = termHour(1) And minute >= termMinute(1)) Then
             yearIndex = year - 1882 + 19
-            CalendarTables.aa = year
+            CalendarTables.LunarYear = year
             afterStart = 1
         End If
         If month < 2 Or (month = 2 And day < termDay(1)) Or (month = 2 And day = termDay(1) And hour < termHour(1)) Or (month = 2 And day = termDay(1) And hour = termHour(1) And minute < termMinute(1)) Then
             yearIndex = year - 1882 + 19 - 1
-            CalendarTables.aa = year - 1
+            CalendarTables.LunarYear = year - 1
             beforeStart = 1
         End If
         '年干支与年份换算
         yearIndex = yearIndex Mod 60
         If yearIndex = 0 Then yearIndex = 60 '保证在1-60范围内
         Dim yearGanZhi As String
-        yearGanZhi = CalendarTables.a0(yearIndex)
-        CalendarTables.ah(1) = Mid(yearGanZhi, 1, 1)
-        CalendarTables.ah(2) = Mid(yearGanZhi, 2, 1)
+        yearGanZhi = AlmanacTaboos.GanzhiNames(yearIndex)
+        CalendarTables.干支(1) = Mid(yearGanZhi, 1, 1)
+        CalendarTables.干支(2) = Mid(yearGanZhi, 2, 1)
         '年干支求法完毕
         Dim monthNumber As Short
         ' Before this month's term the date still belongs to the previous solar month. January
@@ -129,10 +129,10 @@ Partial Module LunarCalendar
         ' which wraps to 1.
         branchIndex = monthNumber + 1
         If branchIndex > 12 Then branchIndex = branchIndex - 12
-        CalendarTables.ah(4) = CalendarTables.az(branchIndex)
+        CalendarTables.干支(4) = CalendarTables.az(branchIndex)
         '月支求法完毕
-        Dim yearStem As String = CalendarTables.ah(1)
-        ' The year stem ah(1) must be set before this call, and al is read only after it.
+        Dim yearStem As String = CalendarTables.干支(1)
+        ' The year stem 干支(1) must be set before this call, and al is read only after it.
         Call CalendarTables.i(yearStem)
         ' Branches 1 and 2 are counted after 12 so that the stem count below runs on from branch
         ' 3.
@@ -145,55 +145,55 @@ Partial Module LunarCalendar
         ' to stem 10.
         stemIndex = (branchIndex - 3 + CalendarTables.al) Mod 10 '求月干序数，0代表序数10
         If stemIndex = 0 Then stemIndex = 10
-        CalendarTables.ah(3) = CalendarTables.ay(stemIndex) '求月干
+        CalendarTables.干支(3) = CalendarTables.ay(stemIndex) '求月干
         '求月干支完毕
         Dim dayOffset As Short
         dayOffset = day - termDay(1)
         ' startOffset is the lunar day number on the term day. For example, startOffset 5, term on
         ' day 6 and day 1 give 5 + (1 - 6) = 0.
-        CalendarTables.ac = startOffset + dayOffset 'ac是当月将要排入的总数
+        CalendarTables.LunarDay = startOffset + dayOffset 'ac是当月将要排入的总数
         ' A count of zero or less lies in the previous lunar month. Its length comes from
         ' altMonthDays when that is non-zero, otherwise from the previous row, and its leap flag
         ' comes from the previous row. With a 30-day previous month the count 0 above becomes day
         ' 30.
-        If CalendarTables.ac <= 0 And altMonthDays <> 0 And isLeap(0) = False Then
-            CalendarTables.ab = startMonth - 1
-            CalendarTables.ac = altMonthDays + CalendarTables.ac
+        If CalendarTables.LunarDay <= 0 And altMonthDays <> 0 And isLeap(0) = False Then
+            CalendarTables.LunarMonth = startMonth - 1
+            CalendarTables.LunarDay = altMonthDays + CalendarTables.LunarDay
             borrowed = 1
         End If
-        If CalendarTables.ac <= 0 And altMonthDays <> 0 And isLeap(0) = True Then
-            CalendarTables.ab = startMonth - 1
-            CalendarTables.ac = altMonthDays + CalendarTables.ac
-            borrowed = 1
-            leapFlag = 1
-        End If
-        If CalendarTables.ac <= 0 And altMonthDays = 0 And isLeap(0) = False Then
-            CalendarTables.ab = startMonth - 1
-            CalendarTables.ac = prevMonthDays + CalendarTables.ac
-            borrowed = 1
-        End If
-        If CalendarTables.ac <= 0 And altMonthDays = 0 And isLeap(0) = True Then
-            CalendarTables.ab = startMonth - 1
-            CalendarTables.ac = prevMonthDays + CalendarTables.ac
+        If CalendarTables.LunarDay <= 0 And altMonthDays <> 0 And isLeap(0) = True Then
+            CalendarTables.LunarMonth = startMonth - 1
+            CalendarTables.LunarDay = altMonthDays + CalendarTables.LunarDay
             borrowed = 1
             leapFlag = 1
         End If
-        If CalendarTables.ab = 0 Then CalendarTables.ab = 12
+        If CalendarTables.LunarDay <= 0 And altMonthDays = 0 And isLeap(0) = False Then
+            CalendarTables.LunarMonth = startMonth - 1
+            CalendarTables.LunarDay = prevMonthDays + CalendarTables.LunarDay
+            borrowed = 1
+        End If
+        If CalendarTables.LunarDay <= 0 And altMonthDays = 0 And isLeap(0) = True Then
+            CalendarTables.LunarMonth = startMonth - 1
+            CalendarTables.LunarDay = prevMonthDays + CalendarTables.LunarDay
+            borrowed = 1
+            leapFlag = 1
+        End If
+        If CalendarTables.LunarMonth = 0 Then CalendarTables.LunarMonth = 12
 
-        If CalendarTables.ac > 0 And CalendarTables.ac <= monthDays And borrowed = 0 And isLeap(1) = False Then CalendarTables.ab = startMonth
-        If CalendarTables.ac > 0 And CalendarTables.ac <= monthDays And borrowed = 0 And isLeap(1) = True Then CalendarTables.ab = startMonth : leapFlag = 1
+        If CalendarTables.LunarDay > 0 And CalendarTables.LunarDay <= monthDays And borrowed = 0 And isLeap(1) = False Then CalendarTables.LunarMonth = startMonth
+        If CalendarTables.LunarDay > 0 And CalendarTables.LunarDay <= monthDays And borrowed = 0 And isLeap(1) = True Then CalendarTables.LunarMonth = startMonth : leapFlag = 1
         ' A count past this month's length moves into the next lunar month. If the next row is
         ' flagged leap, the month number stays the same, because a leap month repeats its number.
-        If CalendarTables.ac > 0 And CalendarTables.ac > monthDays And borrowed = 0 And isLeap(2) = False Then CalendarTables.ab = startMonth + 1 : CalendarTables.ac = CalendarTables.ac - monthDays
-        If CalendarTables.ac > 0 And CalendarTables.ac > monthDays And borrowed = 0 And isLeap(2) = True Then CalendarTables.ab = startMonth : CalendarTables.ac = CalendarTables.ac - monthDays : leapFlag = 1
-        If CalendarTables.ab > 12 Then CalendarTables.ab = CalendarTables.ab - 12
+        If CalendarTables.LunarDay > 0 And CalendarTables.LunarDay > monthDays And borrowed = 0 And isLeap(2) = False Then CalendarTables.LunarMonth = startMonth + 1 : CalendarTables.LunarDay = CalendarTables.LunarDay - monthDays
+        If CalendarTables.LunarDay > 0 And CalendarTables.LunarDay > monthDays And borrowed = 0 And isLeap(2) = True Then CalendarTables.LunarMonth = startMonth : CalendarTables.LunarDay = CalendarTables.LunarDay - monthDays : leapFlag = 1
+        If CalendarTables.LunarMonth > 12 Then CalendarTables.LunarMonth = CalendarTables.LunarMonth - 12
         ' After the February term the lunar twelfth month still belongs to the previous lunar
         ' year.
-        If afterStart = 1 And CalendarTables.ab = 12 And month = 2 Then CalendarTables.aa = year - 1 '如果是腊月，则年必须减1
+        If afterStart = 1 And CalendarTables.LunarMonth = 12 And month = 2 Then CalendarTables.LunarYear = year - 1 '如果是腊月，则年必须减1
         ' Before the February term, lunar month 1 means the new lunar year has already begun.
-        If beforeStart = 1 And CalendarTables.ab = 1 Then CalendarTables.aa = CalendarTables.aa + 1 '上年腊月之后农历年加1
-        If leapFlag = 1 Then CalendarTables.u = True '闰月
-        If leapFlag = 0 Then CalendarTables.u = False
+        If beforeStart = 1 And CalendarTables.LunarMonth = 1 Then CalendarTables.LunarYear = CalendarTables.LunarYear + 1 '上年腊月之后农历年加1
+        If leapFlag = 1 Then CalendarTables.IsLeapMonth = True '闰月
+        If leapFlag = 0 Then CalendarTables.IsLeapMonth = False
 
         Dim termIndex As Short
         termIndex = CalendarTables.m(termName)
@@ -210,7 +210,7 @@ Partial Module LunarCalendar
             resultIndex = (termIndex + day - 1 - 1) Mod 12
         End If
         If resultIndex = 0 Then resultIndex = 12
-        CalendarTables.ru = CalendarTables.ba(resultIndex)
+        CalendarTables.DayOfficer = CalendarTables.ba(resultIndex)
     End Sub
 
 
@@ -315,19 +315,19 @@ Partial Module LunarCalendar
         LunarDay = dayNumber
 
         If leapFlag = 1 Then
-            FormatLunarDate = lunarYear.ToString & "年闰" & CalendarTables.a3(lunarMonth) & "月" & CalendarTables.a4(dayNumber)
+            FormatLunarDate = lunarYear.ToString & "年闰" & CalendarTables.LunarMonthNames(lunarMonth) & "月" & CalendarTables.LunarDayNames(dayNumber)
         Else
-            FormatLunarDate = lunarYear.ToString & "年" & CalendarTables.a3(lunarMonth) & "月" & CalendarTables.a4(dayNumber)
+            FormatLunarDate = lunarYear.ToString & "年" & CalendarTables.LunarMonthNames(lunarMonth) & "月" & CalendarTables.LunarDayNames(dayNumber)
         End If
     End Function
 
     Public Function GetLunarMansion(ByVal year As Short, ByVal month As Short, ByVal day As Short) As String '计算星宿
         CalendarTables.d(year, month)
-        ' rw is read only after d has been called for this year and month. A remainder of 0 maps
+        ' 日旬 is read only after d has been called for this year and month. A remainder of 0 maps
         ' to mansion 28.
-        AlmanacRules.ad = (CalendarTables.rw + day - 1) Mod 28
-        If AlmanacRules.ad = 0 Then AlmanacRules.ad = 28
-        GetLunarMansion = CalendarTables.a9(AlmanacRules.ad)
+        AlmanacRules.旬空 = (CalendarTables.日旬 + day - 1) Mod 28
+        If AlmanacRules.旬空 = 0 Then AlmanacRules.旬空 = 28
+        GetLunarMansion = CalendarTables.MansionNames(AlmanacRules.旬空)
     End Function
 
     Public Function MonthIndex(ByVal year As Short, ByVal month As Short) As Short '返回月索引值
