@@ -342,6 +342,13 @@ Partial Friend Class AuspiciousDayForm
             If day <= 12 Then MonthBox.Items.Add(day)
             DayBox.Items.Add(day)
         Next
+        HandleTextMenus(Menu_Zazhan.DropDownItems)
+        HandleTextMenus(Menu_ZejiZhishi.DropDownItems)
+        HandleTextMenus(Menu_Ziliao.DropDownItems)
+        HandleTextMenus(Menu_ruanjian.DropDownItems)
+        For Each item As ToolStripMenuItem In {ToolStripMenuItem1, ToolStripMenuItem2, ToolStripMenuItem3, ToolStripMenuItem4}
+            AddHandler item.Click, AddressOf OnTextMenuClick
+        Next
         YearBox.Text = Today.Year
         MonthBox.Text = Today.Month
         DayBox.Text = Today.Day
@@ -365,5 +372,34 @@ Partial Friend Class AuspiciousDayForm
         viewer.Text = CalendarTables.干支(5) & CalendarTables.干支(6) & "日时辰吉凶"
         viewer.n.Text = AlmanacTaboos.GetHourFortune(CalendarTables.干支(5) & CalendarTables.干支(6))
         viewer.Show()
+    End Sub
+    ''' <summary>
+    ''' Every leaf item under these items opens the text of its own Name from the database.
+    ''' </summary>
+    Private Sub HandleTextMenus(ByVal items As ToolStripItemCollection)
+        For Each item As ToolStripMenuItem In items.OfType(Of ToolStripMenuItem)()
+            If item.HasDropDownItems Then
+                HandleTextMenus(item.DropDownItems)
+            Else
+                AddHandler item.Click, AddressOf OnTextMenuClick
+            End If
+        Next
+    End Sub
+
+    Private Sub OnTextMenuClick(sender As Object, e As EventArgs)
+        Dim item As ToolStripMenuItem = sender
+        TextbookViewer.ShowTextbook(Split(item.Text, "(&")(0), item.Name)
+    End Sub
+
+    ''' <summary>
+    ''' Asks for the two partners' birth-year branches and lists the days of the lunar month on show
+    ''' that suit their marriage.
+    ''' </summary>
+    Private Sub Menu_Jiehunjiri_Click(sender As Object, e As EventArgs) Handles Menu_Jiehunjiri.Click
+        Dim branch1 As String = InputBox("男方出生年的地支（子至亥）：", "结婚吉日-玉匣记法")
+        If Array.IndexOf(CalendarTables.az, branch1) < 1 Then Return
+        Dim branch2 As String = InputBox("女方出生年的地支（子至亥）：", "结婚吉日-玉匣记法")
+        If Array.IndexOf(CalendarTables.az, branch2) < 1 Then Return
+        MsgBox(MarriageCalendar.FindMarriageDays(CalendarTables.LunarMonth, branch1, branch2), , "结婚吉日-玉匣记法")
     End Sub
 End Class
