@@ -324,6 +324,7 @@ Partial Friend Class AuspiciousDayForm
     Private Sub OnRefreshClick(sender As Object, e As EventArgs)
         Label3_Click(Label3, New EventArgs())
     End Sub
+
     ''' <summary>
     ''' Start-up: loads the calendar data and the month-length table, unpacks the database, fills
     ''' the date boxes with the years the data covers and shows today's almanac.
@@ -373,6 +374,7 @@ Partial Friend Class AuspiciousDayForm
         viewer.n.Text = AlmanacTaboos.GetHourFortune(CalendarTables.干支(5) & CalendarTables.干支(6))
         viewer.Show()
     End Sub
+
     ''' <summary>
     ''' Every leaf item under these items opens the text of its own Name from the database.
     ''' </summary>
