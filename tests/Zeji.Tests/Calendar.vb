@@ -92,4 +92,20 @@ Public Class CalendarTests
         Assert.True(CalendarTables.d("丑", "午"))
         Assert.False(CalendarTables.d("丑", "未"))
     End Sub
+    <Fact>
+    Public Sub DayEntriesOpenWithTheMonthsTravelConflictsAndResetEachDay()
+        AlmanacRules.ResetEntries()
+        AlmanacRules.ApplyMonthDayEntries(1, 12)
+        Assert.Equal("行军 出行 ", AlmanacRules.DayEntries(12))
+        AlmanacRules.ApplyMonthDayEntries(1, 13)
+        Assert.Null(AlmanacRules.DayEntries(13))
+        AlmanacStars.GodPresent = True
+        AlmanacRules.Activities &= "祭祀 "
+        AlmanacRules.ResetEntries()
+        Assert.False(AlmanacStars.GodPresent)
+        Assert.Equal("", AlmanacRules.Activities)
+        Assert.Null(AlmanacRules.DayEntries(12))
+        AlmanacRules.ApplyMonthDayEntries(2, 12)
+        Assert.Null(AlmanacRules.DayEntries(12))
+    End Sub
 End Class
