@@ -207,11 +207,10 @@ Partial Module CalendarTables
 
     ''' <summary>
     ''' The day's star in the ascending half year: 一白 on the 甲子 day nearest 冬至, one more each
-    ''' day. The count since that day is its whole 60-day cycles plus the pillar's place.
+    ''' day.
     ''' </summary>
     Public Sub ComputeDayStarA(ByVal dayPillar As String, ByVal month As Short, ByVal day As Short)
-        Dim cycles As Integer = DateDiff(DateInterval.Day, StarPeriodStart(12, DateSerial(年, month, day)), DateSerial(年, month, day)) \ 60
-        AlmanacRules.CurrentDay = (cycles * 60 + AlmanacTaboos.GanzhiIndex(dayPillar) - 1) Mod 9 + 1
+        AlmanacRules.CurrentDay = DaysSinceStarStart(12, dayPillar, month, day) Mod 9 + 1
     End Sub
 
     ''' <summary>
@@ -219,9 +218,16 @@ Partial Module CalendarTables
     ''' day.
     ''' </summary>
     Public Sub ComputeDayStarB(ByVal dayPillar As String, ByVal month As Short, ByVal day As Short)
-        Dim cycles As Integer = DateDiff(DateInterval.Day, StarPeriodStart(6, DateSerial(年, month, day)), DateSerial(年, month, day)) \ 60
-        AlmanacRules.CurrentDay = 9 - (cycles * 60 + AlmanacTaboos.GanzhiIndex(dayPillar) - 1) Mod 9
+        AlmanacRules.CurrentDay = 9 - DaysSinceStarStart(6, dayPillar, month, day) Mod 9
     End Sub
+
+    ''' <summary>
+    ''' The days since the half year's 甲子 day: its whole 60-day cycles plus the pillar's place.
+    ''' </summary>
+    Private Function DaysSinceStarStart(ByVal termMonth As Short, ByVal dayPillar As String, ByVal month As Short, ByVal day As Short) As Integer
+        Dim cycles As Integer = DateDiff(DateInterval.Day, StarPeriodStart(termMonth, DateSerial(年, month, day)), DateSerial(年, month, day)) \ 60
+        Return cycles * 60 + AlmanacTaboos.GanzhiIndex(dayPillar) - 1
+    End Function
 
     ''' <summary>
     ''' The stars of the day's first two hours, 子 and 丑, e.g. "子七 丑八". From 冬至 to 夏至 they
