@@ -366,6 +366,30 @@ Partial Friend Class AuspiciousDayForm
     End Sub
 
     ''' <summary>
+    ''' The arrows beside the date boxes: ← and → step the date in the boxes one year (beside 年),
+    ''' one month (beside 月) or one day (beside 日) back or on, always to a real date.
+    ''' </summary>
+    Private Sub OnDateArrowClick(sender As Object, e As EventArgs) Handles HintLabel.Click, TipLabel.Click, SuitableLabel.Click, AdviceLabel.Click, ConflictLabel.Click, GanzhiLabel.Click
+        Dim d As Date
+        cal2()
+        Try
+            d = CDate(CalendarTables.年 & "-" & CalendarTables.月 & "-" & CalendarTables.日)
+        Catch
+            MessageBox.Show("日期不对，请重新输入。")
+            Return
+        End Try
+        If sender Is HintLabel Then d = d.AddYears(-1)
+        If sender Is TipLabel Then d = d.AddYears(1)
+        If sender Is SuitableLabel Then d = d.AddMonths(-1)
+        If sender Is AdviceLabel Then d = d.AddMonths(1)
+        If sender Is ConflictLabel Then d = d.AddDays(-1)
+        If sender Is GanzhiLabel Then d = d.AddDays(1)
+        YearBox.Text = d.Year
+        MonthBox.Text = d.Month
+        DayBox.Text = d.Day
+    End Sub
+
+    ''' <summary>
     ''' Shows the hour table of the day on show.
     ''' </summary>
     Private Sub Label3_Click(sender As Object, e As EventArgs) Handles Label3.Click

@@ -124,6 +124,22 @@ Public Class AlmanacWindowTests
     End Sub
 
     <Fact>
+    Public Sub ArrowsStepTheDateInTheBoxesToARealDate()
+        Using window As AuspiciousDayForm = StartWindow()
+            Dim click = Sub(arrow As Label) window.GetType().GetMethod("InvokeOnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(window, {arrow, EventArgs.Empty})
+            window.YearBox.Text = "2026" : window.MonthBox.Text = "12" : window.DayBox.Text = "31"
+            click(window.GanzhiLabel)
+            Assert.Equal({"2027", "1", "1"}, {window.YearBox.Text, window.MonthBox.Text, window.DayBox.Text})
+            window.YearBox.Text = "2026" : window.MonthBox.Text = "3" : window.DayBox.Text = "31"
+            click(window.SuitableLabel)
+            Assert.Equal({"2026", "2", "28"}, {window.YearBox.Text, window.MonthBox.Text, window.DayBox.Text})
+            window.MonthBox.Text = "2" : window.DayBox.Text = "30"
+            Assert.Equal("日期不对，请重新输入。", MessageOf(Sub() click(window.TipLabel)))
+            Assert.Equal({"2026", "2", "30"}, {window.YearBox.Text, window.MonthBox.Text, window.DayBox.Text})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Label3OpensTheHourTableOfTheDayOnShow()
         Using window As AuspiciousDayForm = StartWindow()
             Dim dayPillar As String = AlmanacTaboos.GanzhiNames(CalendarTables.PillarNumber(Today))
