@@ -14,7 +14,7 @@ Partial Module AlmanacRules
     Public Function IsTenEvilDay(ByRef yearStem As String, ByRef month As Short, ByRef dayPillar As String) As Boolean
         ' VB's And binds tighter than Or, so each month test pairs only with the pillar beside it.
         ' Or and And here evaluate every operand.
-        If (yearStem = "甲" Or yearStem = "己") And (month = 3 And dayPillar = "戊戌" Or month = 7 And dayPillar = "癸亥" Or month = 10 And dayPillar = "丙申" Or month = 12 And dayPillar = "丁亥") Or _
+        If (yearStem = "甲" Or yearStem = "己") And (month = 3 And dayPillar = "戊戌" Or month = 7 And dayPillar = "癸亥" Or month = 10 And dayPillar = "丙申" Or month = 11 And dayPillar = "丁亥") Or _
                 (yearStem = "乙" Or yearStem = "庚") And (month = 4 And dayPillar = "壬申" Or month = 9 And dayPillar = "乙巳") Or _
                 (yearStem = "丙" Or yearStem = "辛") And (month = 3 And dayPillar = "辛巳" Or month = 9 And dayPillar = "庚辰" Or month = 10 And dayPillar = "甲辰") Or _
                 (yearStem = "戊" Or yearStem = "癸") And (month = 6 And dayPillar = "己丑") Then
@@ -100,7 +100,7 @@ Go_a:
             month = 2 And (dayPillar = "甲寅" Or dayPillar = "丙寅" Or dayPillar = "壬寅" Or dayPillar = "乙未" Or dayPillar = "丁未" Or dayPillar = "己未" Or dayPillar = "乙亥" Or dayPillar = "丁亥") Or _
             month = 3 And (dayPillar = "甲子" Or dayPillar = "丙子" Or dayPillar = "庚子" Or dayPillar = "壬子" Or dayPillar = "乙巳" Or dayPillar = "丁巳" Or dayPillar = "癸卯" Or dayPillar = "乙卯" Or dayPillar = "己卯" Or dayPillar = "辛卯") Or _
             month = 4 And (dayPillar = "甲子" Or dayPillar = "丙子" Or dayPillar = "庚子" Or dayPillar = "丁丑" Or dayPillar = "丙辰" Or dayPillar = "丙午" Or dayPillar = "乙卯" Or dayPillar = "辛卯" Or dayPillar = "庚午" Or dayPillar = "甲辰") Or _
-            month = 5 And (dayPillar = "甲寅" Or dayPillar = "丙寅" Or dayPillar = "庚寅" Or dayPillar = "壬寅" Or dayPillar = "壬辰" Or dayPillar = "甲辰" Or dayPillar = "丙辰" Or dayPillar = "丑未") Or _
+            month = 5 And (dayPillar = "甲寅" Or dayPillar = "丙寅" Or dayPillar = "庚寅" Or dayPillar = "壬寅" Or dayPillar = "壬辰" Or dayPillar = "甲辰" Or dayPillar = "丙辰" Or dayPillar = "丁未") Or _
             month = 6 And (dayPillar = "甲寅" Or dayPillar = "丙寅" Or dayPillar = "壬寅" Or dayPillar = "乙亥" Or dayPillar = "丁亥") Or _
             month = 7 And (dayPillar = "甲子" Or dayPillar = "丙子" Or dayPillar = "壬子" Or dayPillar = "庚子" Or dayPillar = "丙辰" Or dayPillar = "庚辰") Or _
             month = 8 And (dayPillar = "乙丑" Or dayPillar = "丁丑" Or dayPillar = "辛丑" Or dayPillar = "癸丑" Or dayPillar = "庚辰" Or dayPillar = "己丑" Or dayPillar = "甲辰" Or dayPillar = "丙辰" Or dayPillar = "壬辰") Or _

@@ -101,8 +101,8 @@ Partial Module AlmanacRules
                     If dayNo = 16 Then DayEntries(16) = t : AlmanacStars.DownWuDay = True
                     If dayNo = 20 Then DayEntries(20) = t : AlmanacStars.RuleFlag99 = True
                     If dayNo = 22 Then DayEntries(22) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 27 Then DayEntries(27) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 29 Then DayEntries(29) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 26 Then DayEntries(26) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 28 Then DayEntries(28) = t : AlmanacStars.DownWuDay = True
                 End If
                 If monthNo = 4 Or monthNo = 10 Then
                     If dayNo = 1 Then DayEntries(1) = t : AlmanacStars.RuleFlag99 = True
@@ -147,9 +147,8 @@ Partial Module AlmanacRules
                 If monthNo = 1 Or monthNo = 7 Then
                     If dayNo = 1 Then DayEntries(1) = t : AlmanacStars.RuleFlag99 = True
                     If dayNo = 3 Then DayEntries(3) = t : AlmanacStars.DownWuDay = True
-                    ' Day 7 sets both flags at once, so a caller that checks each flag separately
-                    ' sees this day under both.
-                    If dayNo = 7 Then DayEntries(7) = t : AlmanacStars.RuleFlag99 = True : AlmanacStars.DownWuDay = True
+                    If dayNo = 7 Then DayEntries(7) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 9 Then DayEntries(9) = t : AlmanacStars.DownWuDay = True
                     If dayNo = 13 Then DayEntries(13) = t : AlmanacStars.RuleFlag99 = True
                     If dayNo = 15 Then DayEntries(15) = t : AlmanacStars.DownWuDay = True
                     If dayNo = 19 Then DayEntries(19) = t : AlmanacStars.RuleFlag99 = True
@@ -206,10 +205,10 @@ Partial Module AlmanacRules
                     If dayNo = 29 Then DayEntries(29) = t : AlmanacStars.DownWuDay = True
                 End If
                 If monthNo = 6 Or monthNo = 12 Then
-                    ' Day 2 likewise sets both flags.
-                    If dayNo = 2 Then DayEntries(2) = t : AlmanacStars.RuleFlag99 = True : AlmanacStars.DownWuDay = True
+                    If dayNo = 2 Then DayEntries(2) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 4 Then DayEntries(4) = t : AlmanacStars.DownWuDay = True
                     If dayNo = 8 Then DayEntries(8) = t : AlmanacStars.RuleFlag99 = True
-                    If dayNo = 7 Then DayEntries(7) = t : AlmanacStars.DownWuDay = True
+                    If dayNo = 10 Then DayEntries(10) = t : AlmanacStars.DownWuDay = True
                     If dayNo = 14 Then DayEntries(14) = t : AlmanacStars.RuleFlag99 = True
                     If dayNo = 16 Then DayEntries(16) = t : AlmanacStars.DownWuDay = True
                     If dayNo = 20 Then DayEntries(20) = t : AlmanacStars.RuleFlag99 = True

@@ -8,7 +8,7 @@ Partial Module AlmanacStars
     Public Function IsPillarFromGroupOne(ByRef month As Int16, ByRef pillar As String) As Boolean
         If (month = 1 Or month = 4 Or month = 7 Or month = 10) And (pillar = "丁卯" Or pillar = "丙子" Or pillar = "乙酉" Or pillar = "甲午" Or pillar = "癸卯" Or pillar = "壬子" Or pillar = "辛酉") _
          Or (month = 2 Or month = 5 Or month = 8 Or month = 11) And (pillar = "丙寅" Or pillar = "乙亥" Or pillar = "甲申" Or pillar = "癸巳" Or pillar = "壬寅" Or pillar = "辛亥" Or pillar = "庚申") _
-         Or (month = 3 Or month = 6 Or month = 9 Or month = 12) And (pillar = "己丑" Or pillar = "甲戌" Or pillar = "癸未" Or pillar = "壬辰" Or pillar = "辛丑" Or pillar = "庚戌" Or pillar = "己未") Then
+         Or (month = 3 Or month = 6 Or month = 9 Or month = 12) And (pillar = "乙丑" Or pillar = "甲戌" Or pillar = "癸未" Or pillar = "壬辰" Or pillar = "辛丑" Or pillar = "庚戌" Or pillar = "己未") Then
             IsPillarFromGroupOne = True
         Else
             IsPillarFromGroupOne = False
@@ -21,7 +21,7 @@ Partial Module AlmanacStars
     Public Function IsPillarFromGroupTwo(ByRef month As Int16, ByRef pillar As String) As Boolean
         If (month = 1 Or month = 4 Or month = 7 Or month = 10) And (pillar = "戊辰" Or pillar = "丁丑" Or pillar = "丙戌" Or pillar = "乙未" Or pillar = "甲辰" Or pillar = "癸丑" Or pillar = "壬戌") _
          Or (month = 2 Or month = 5 Or month = 8 Or month = 11) And (pillar = "丁卯" Or pillar = "丙子" Or pillar = "乙酉" Or pillar = "甲午" Or pillar = "癸卯" Or pillar = "壬子" Or pillar = "辛酉") _
-         Or (month = 3 Or month = 6 Or month = 9 Or month = 12) And (pillar = "丙寅" Or pillar = "乙亥" Or pillar = "甲申" Or pillar = "癸巳" Or pillar = "壬寅" Or pillar = "辛卯" Or pillar = "庚申") Then
+         Or (month = 3 Or month = 6 Or month = 9 Or month = 12) And (pillar = "丙寅" Or pillar = "乙亥" Or pillar = "甲申" Or pillar = "癸巳" Or pillar = "壬寅" Or pillar = "辛亥" Or pillar = "庚申") Then
             IsPillarFromGroupTwo = True
         Else
             IsPillarFromGroupTwo = False
@@ -30,7 +30,7 @@ Partial Module AlmanacStars
     Public Function IsPillarFromGroupThree(ByRef month As Int16, ByRef pillar As String) As Boolean
         If (month = 1 Or month = 4 Or month = 7 Or month = 10) And (pillar = "辛未" Or pillar = "庚辰" Or pillar = "己丑" Or pillar = "戊戌" Or pillar = "丁未" Or pillar = "丙辰") _
          Or (month = 2 Or month = 5 Or month = 8 Or month = 11) And (pillar = "庚午" Or pillar = "己卯" Or pillar = "戊子" Or pillar = "丁酉" Or pillar = "丙午" Or pillar = "乙卯") _
-         Or (month = 3 Or month = 6 Or month = 9 Or month = 12) And (pillar = "己巳" Or pillar = "戊寅" Or pillar = "己亥" Or pillar = "丙申" Or pillar = "乙巳" Or pillar = "甲寅" Or pillar = "癸亥") Then
+         Or (month = 3 Or month = 6 Or month = 9 Or month = 12) And (pillar = "己巳" Or pillar = "戊寅" Or pillar = "丁亥" Or pillar = "丙申" Or pillar = "乙巳" Or pillar = "甲寅" Or pillar = "癸亥") Then
             IsPillarFromGroupThree = True
         Else
             IsPillarFromGroupThree = False

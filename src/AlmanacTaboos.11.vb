@@ -385,7 +385,7 @@ Partial Module AlmanacTaboos
                 If A_1 = "辛丑" Then result &= "冷地空亡 "
                 If A_1 = "辛未" Then result &= "冷地空亡 "
                 If A_1 = "癸丑" Then result &= "又冷地空 "
-                If A_1 = "乙酉" Or A_1 = "癸酉" Then result &= "六甲旬空 "
+                If A_1 = "乙酉" Or A_1 = "癸巳" Then result &= "六甲旬空 "
                 If A_1 = "壬寅" Then result &= "缠身官符 "
             Case "丁巳"
                 If t = "亥" Then result &= "与仙命犯相冲 "
@@ -578,7 +578,7 @@ Partial Module AlmanacTaboos
                 If A_1 = "丙子" Then result &= "冷地空亡 "
                 If A_1 = "丙午" Then result &= "冷地空亡 "
                 If A_1 = "壬午" Then result &= "又冷地空 "
-                If A_1 = "己酉" Or A_1 = "癸巳" Then result &= "六甲旬空 "
+                If A_1 = "乙酉" Or A_1 = "癸巳" Then result &= "六甲旬空 "
                 If A_1 = "丙寅" Then result &= "缠身官符 "
             ' The six 庚 cases share 箭刃双全 on 卯 or 酉 and 入地空亡 on 庚辰. Both 禄去空亡 and 又冷地空 are keyed to
             ' 甲申. For 庚午, 甲申 also hits 六甲旬空, giving "禄去空亡 又冷地空 六甲旬空 ".

@@ -41,7 +41,7 @@ Partial Module AlmanacTaboos
          Case "辛卯" : strRet = "的呼辛未人"
          Case "壬辰" : strRet = "的呼壬申人"
          Case "癸巳" : strRet = "的呼甲午人"
-         Case "甲午" : strRet = "的呼辛丁酉、庚子人"
+         Case "甲午" : strRet = "的呼辛酉、庚子人"
          Case "乙未" : strRet = "的呼丙子、丙申人"
          Case "丙申" : strRet = "的呼乙丑人"
          Case "丁酉" : strRet = "的呼丁酉人"

@@ -417,7 +417,7 @@ Module DatabaseSetup
             fr = New FileStream(sourceFile, FileMode.Open, FileAccess.Read, FileShare.Read)
             ReDim bin(CInt(fr.Length) - 1)
             fr.Read(bin, 0, bin.Length)
-            fs = New FileStream(targetFile, FileMode.OpenOrCreate, FileAccess.Write)
+            fs = New FileStream(targetFile, FileMode.Create, FileAccess.Write)
             ' leaveOpen is True, so the GZipStream must be closed before fs to write the gzip
             ' trailer, and fs is then closed separately.
             sr = New GZipStream(fs, CompressionMode.Compress, True)

@@ -108,4 +108,42 @@ Public Class CalendarTests
         AlmanacRules.ApplyMonthDayEntries(2, 12)
         Assert.Null(AlmanacRules.DayEntries(12))
     End Sub
+
+    <Fact>
+    Public Sub 上兀And下兀DaysStepSixDaysFromTheMonthsFirst()
+        ' In a yang year the 上兀 days of month m are the days equal to 5 - m modulo 6, in a yin
+        ' year those of the yang year's month m + 3; each 下兀 day comes two days after a 上兀 day.
+        For Each stem As String In {"甲", "乙"}
+            For month As Short = 1 To 12
+                Dim first As Integer = ((5 - month - IIf(stem = "乙", 3, 0)) Mod 6 + 12) Mod 6
+                For day As Short = 1 To 30
+                    AlmanacRules.ResetEntries()
+                    AlmanacRules.ApplyYinYangEntries(stem, month, day)
+                    Dim expected As String = stem & month & "/" & day & (day Mod 6 = first) & (day Mod 6 = (first + 2) Mod 6)
+                    Assert.Equal(expected, stem & month & "/" & day & AlmanacStars.RuleFlag99 & AlmanacStars.DownWuDay)
+                    Assert.Equal(AlmanacStars.RuleFlag99 Or AlmanacStars.DownWuDay, AlmanacRules.DayEntries(day) IsNot Nothing)
+                Next
+            Next
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub DayListsHoldThePillarsTheirRulesName()
+        AlmanacRules.ResetEntries()
+        Assert.True(AlmanacRules.IsTenEvilDay("甲", 11, "丁亥"))
+        Assert.False(AlmanacRules.IsTenEvilDay("己", 12, "丁亥"))
+        AlmanacRules.AppendBedSettingAdvice(5, "丁未", "开", "角")
+        AlmanacRules.AppendTravelNote(12, "癸酉")
+        Assert.Equal("设帐 安床 出行 ", AlmanacRules.Activities)
+        ' Each star group's list steps nine pillars from its month's first, one pillar earlier a month.
+        Dim groups As Func(Of Short, String, Boolean)() = {Function(m, p) AlmanacStars.IsPillarFromGroupOne(m, p), Function(m, p) AlmanacStars.IsPillarFromGroupTwo(m, p), Function(m, p) AlmanacStars.IsPillarFromGroupThree(m, p)}
+        For group As Integer = 0 To 2
+            For month As Short = 1 To 12
+                Dim first As Integer = {4, 5, 8}(group) - (month - 1) Mod 3
+                For n As Integer = 1 To 60
+                    Assert.Equal(group & "/" & month & AlmanacTaboos.GanzhiNames(n) & (n >= first And (n - first) Mod 9 = 0), group & "/" & month & AlmanacTaboos.GanzhiNames(n) & groups(group)(month, AlmanacTaboos.GanzhiNames(n)))
+                Next
+            Next
+        Next
+    End Sub
 End Class

@@ -52,6 +52,17 @@ Public Class TextTests
             AppSettings.tv = folder
         End Try
     End Sub
+
+    <Fact>
+    Public Sub PackingOverALargerFileLeavesJustTheNewArchive()
+        StartModules()
+        Dim source As String = IO.Path.Combine(AppSettings.tv, "pack.db")
+        IO.File.WriteAllText(source, "textbook")
+        DatabaseSetup.CompressDatabase(source, source & ".new")
+        IO.File.WriteAllBytes(source & ".gz", New Byte(4095) {})
+        DatabaseSetup.CompressDatabase(source, source & ".gz")
+        Assert.Equal(IO.File.ReadAllBytes(source & ".new"), IO.File.ReadAllBytes(source & ".gz"))
+    End Sub
 End Class
 
 ''' <summary>
@@ -103,5 +114,26 @@ Public Class TabooTests
         Assert.Equal("癸亥", AlmanacTaboos.GetSexagenaryName("甲子", -1))
         Assert.Equal("甲子", AlmanacTaboos.GetSexagenaryName(1984))
         Assert.Equal("", AlmanacTaboos.GetHourFortune("甲丑"))
+    End Sub
+
+    <Fact>
+    Public Sub BirthWarningsHourNotesAndDayPhrasesKeepTheirCycles()
+        ' A 未 birth's 六甲旬空 days are 乙酉 and 癸巳, whatever its stem.
+        For Each birth As String In {"乙未", "丁未", "己未", "辛未", "癸未"}
+            Assert.Equal({"六甲旬空", "六甲旬空", ""}, {"乙酉", "癸巳", "癸酉"}.Select(Function(day) If(AlmanacTaboos.GetWarnings(birth, day).Contains("六甲旬空"), "六甲旬空", "")))
+        Next
+        ' 天兵日 hours run 丁亥 丙申 丁巳 丙寅 from the 寅 block on, four blocks at a time.
+        Dim hours As String() = {"丁亥", "丙申", "丁巳", "丙寅"}
+        For n As Integer = 0 To 11
+            Dim branch As String = CalendarTables.az((n + 2) Mod 12 + 1)
+            For Each hour As String In hours
+                Assert.Equal(branch & hour & (hour = hours(n Mod 4)), branch & hour & AlmanacTaboos.GetTabooNotes("", branch, hour, 0, "").Contains("天兵日"))
+            Next
+        Next
+        For n As Integer = 1 To 60
+            Dim phrase As String = AlmanacTaboos.GetGanzhiPhrase(AlmanacTaboos.GanzhiNames(n))
+            Assert.Matches("^的呼..(、..)?人$", phrase)
+            Assert.All(phrase.Substring(2, phrase.Length - 3).Split("、"c), Sub(pair) Assert.Contains(pair, AlmanacTaboos.GanzhiNames))
+        Next
     End Sub
 End Class
