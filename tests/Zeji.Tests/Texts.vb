@@ -120,7 +120,7 @@ Public Class TabooTests
     Public Sub BirthWarningsHourNotesAndDayPhrasesKeepTheirCycles()
         ' A 未 birth's 六甲旬空 days are 乙酉 and 癸巳, whatever its stem.
         For Each birth As String In {"乙未", "丁未", "己未", "辛未", "癸未"}
-            Assert.Equal({"六甲旬空", "六甲旬空", ""}, {"乙酉", "癸巳", "癸酉"}.Select(Function(day) If(AlmanacTaboos.GetWarnings(birth, day).Contains("六甲旬空"), "六甲旬空", "")))
+            Assert.Equal({True, True, False}, {"乙酉", "癸巳", "癸酉"}.Select(Function(day) AlmanacTaboos.GetWarnings(birth, day).Contains("六甲旬空")))
         Next
         ' 天兵日 hours run 丁亥 丙申 丁巳 丙寅 from the 寅 block on, four blocks at a time.
         Dim hours As String() = {"丁亥", "丙申", "丁巳", "丙寅"}
