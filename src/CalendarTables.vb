@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The name tables and the day-level computations that the form, LunarCalendar.ComputeMonthInfo
 ''' and the rule modules read. The month-length table and ApplyMonthOverride are the other part of
-''' this module, in Module.Holiday.Chinese.vb.
+''' this module, in CalendarTables.MonthLengths.vb.
 ''' </summary>
 Partial Module CalendarTables
     ''' <summary>
