@@ -57,7 +57,7 @@ Partial Module AlmanacRules
     ''' This uses the same table test as IsMonthBreak. Only the label that is set differs.
     ''' </summary>
     Public Function IsYearBreak(ByRef firstBranch As String, ByRef secondBranch As String) As Boolean
-        If CalendarTables.f(firstBranch, secondBranch) Then
+        If CalendarTables.IsClashingPair(firstBranch, secondBranch) Then
             YearBreakLabel = "岁破"
             Return True
         Else
@@ -65,7 +65,7 @@ Partial Module AlmanacRules
         End If
     End Function
     Public Function IsMonthBreak(ByRef firstBranch As String, ByRef secondBranch As String) As Boolean
-        If CalendarTables.f(firstBranch, secondBranch) Then
+        If CalendarTables.IsClashingPair(firstBranch, secondBranch) Then
             MonthBreakLabel = "月破"
             Return True
         Else

@@ -63,7 +63,7 @@ Partial Module AlmanacRules
         Dim t As String = "上官 赴任 临政 亲民 入学 "
         ' Only the results "阳" and "阴" do anything. Any other value leaves the slot and both flags
         ' untouched.
-        Select Case CalendarTables.f(pillar)
+        Select Case CalendarTables.StemPolarity(pillar)
             Case "阳"
                 ' Within a table the two flags alternate on days two apart and repeat every six
                 ' days. For example, in months 1 and 7, days 4, 10, 16, 22 and 28 set RuleFlag99,

@@ -26,16 +26,16 @@ Partial Module AlmanacTaboos
     ''' the branches.
     ''' </summary>
     Public Function StemIndex(ByVal branch As String) As Short
-        Return Array.IndexOf(CalendarTables.az, branch)
+        Return Array.IndexOf(CalendarTables.BranchNames, branch)
     End Function
 
     ''' <summary>
     ''' Sets BaseDate and SexagenaryDay to the date and pillar of the year's 节 or 中气 named termName.
     ''' </summary>
     Public Sub FindTermDay(ByVal year As Integer, ByVal termName As String)
-        Dim month As Short = Array.IndexOf(CalendarTables.a6, termName)
+        Dim month As Short = Array.IndexOf(CalendarTables.MonthTermNames, termName)
         Dim field As Short = 3
-        If month < 1 Then month = Array.IndexOf(CalendarTables.a7, termName) : field = 8
+        If month < 1 Then month = Array.IndexOf(CalendarTables.MidTermNames, termName) : field = 8
         LunarCalendar.ParseDataLine(LunarCalendar.MonthIndex(year, month))
         BaseDate = DateSerial(year, month, LunarCalendar.DataValues(field))
         SexagenaryDay = GanzhiNames(CalendarTables.PillarNumber(BaseDate))

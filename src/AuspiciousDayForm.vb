@@ -95,11 +95,11 @@ Partial Friend Class AuspiciousDayForm
         If Not AppSettings.大事不宜 And d <> Today Then
             MsgBox(_statusMessage, , Nothing)
         Else
-            CalendarTables.rl(CalendarTables.年, CalendarTables.月)
+            CalendarTables.FillDayPillars(CalendarTables.年, CalendarTables.月)
             ' Mansion index in the range 1 to 28. Mod 28 yields 0 to 27, and 0 maps to 28. For
-            ' example, 日旬 = 5 and 日 = 24 gives 28 Mod 28 = 0, so the index is 28. MansionNames is
+            ' example, FirstDayMansion = 5 and 日 = 24 gives 28 Mod 28 = 0, so the index is 28. MansionNames is
             ' indexed from 1 to 28.
-            AlmanacRules.旬空 = (CalendarTables.日旬 + CalendarTables.日 - 1) Mod 28
+            AlmanacRules.旬空 = (CalendarTables.FirstDayMansion + CalendarTables.日 - 1) Mod 28
             If AlmanacRules.旬空 = 0 Then AlmanacRules.旬空 = 28
             ' Splits the two-character day pillar into stem (5) and branch (6). Mid is 1-based.
             CalendarTables.干支(5) = Mid(CalendarTables.DayPillars(0), 1, 1)
@@ -423,9 +423,9 @@ Partial Friend Class AuspiciousDayForm
     ''' </summary>
     Private Sub Menu_Jiehunjiri_Click(sender As Object, e As EventArgs) Handles Menu_Jiehunjiri.Click
         Dim branch1 As String = InputBox("男方出生年的地支（子至亥）：", "结婚吉日-玉匣记法")
-        If Array.IndexOf(CalendarTables.az, branch1) < 1 Then Return
+        If Array.IndexOf(CalendarTables.BranchNames, branch1) < 1 Then Return
         Dim branch2 As String = InputBox("女方出生年的地支（子至亥）：", "结婚吉日-玉匣记法")
-        If Array.IndexOf(CalendarTables.az, branch2) < 1 Then Return
+        If Array.IndexOf(CalendarTables.BranchNames, branch2) < 1 Then Return
         MsgBox(MarriageCalendar.FindMarriageDays(CalendarTables.LunarMonth, branch1, branch2), , "结婚吉日-玉匣记法")
     End Sub
 End Class

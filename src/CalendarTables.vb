@@ -22,26 +22,28 @@ Partial Module CalendarTables
     ''' </summary>
     Public DayOfficer, DayNote1, DayNote2, MonthNote As String
     ''' <summary>
-    ''' 日旬 is the mansion number of day 1 of the month (d), rx this month's 节 day, al the stem
-    ''' number of the 寅 month's stem in this year (i), ItemCount the size of the last list that
-    ''' RemoveDuplicates or RemoveConflicts returned.
+    ''' FirstDayMansion is the mansion number of day 1 of the month (SetFirstDayMansion), TermDay
+    ''' this month's 节 day, FirstMonthStem the stem number of the 寅 month's stem in this year
+    ''' (SetFirstMonthStem), ItemCount the size of the last list that RemoveDuplicates or
+    ''' RemoveConflicts returned.
     ''' </summary>
-    Public 日旬, rx, al, MonthFirstWeekday, ItemCount As Short
+    Public FirstDayMansion, TermDay, FirstMonthStem, MonthFirstWeekday, ItemCount As Short
     ''' <summary>
     ''' Set by ComputeDateStar: A for the ascending (阳遁) half year of the day stars, B for the
     ''' descending (阴遁) half.
     ''' </summary>
     Public UseStarRuleA, UseStarRuleB As Boolean
     ''' <summary>
-    ''' Slots 1 to 31 hold the pillars of the month's days after rl, slot 0 the chosen day's.
+    ''' Slots 1 to 31 hold the pillars of the month's days after FillDayPillars, slot 0 the chosen
+    ''' day's.
     ''' </summary>
     Public DayPillars(31) As String
 
-    Public ay() As String = " 甲 乙 丙 丁 戊 己 庚 辛 壬 癸".Split(" "c)
-    Public az() As String = " 子 丑 寅 卯 辰 巳 午 未 申 酉 戌 亥".Split(" "c)
-    Public ba() As String = " 建 除 满 平 定 执 破 危 成 收 开 闭".Split(" "c)
-    Public a6() As String = " 小寒 立春 惊蛰 清明 立夏 芒种 小暑 立秋 白露 寒露 立冬 大雪".Split(" "c)
-    Public a7() As String = " 大寒 雨水 春分 谷雨 小满 夏至 大暑 处暑 秋分 霜降 小雪 冬至".Split(" "c)
+    Public StemNames() As String = " 甲 乙 丙 丁 戊 己 庚 辛 壬 癸".Split(" "c)
+    Public BranchNames() As String = " 子 丑 寅 卯 辰 巳 午 未 申 酉 戌 亥".Split(" "c)
+    Public OfficerNames() As String = " 建 除 满 平 定 执 破 危 成 收 开 闭".Split(" "c)
+    Public MonthTermNames() As String = " 小寒 立春 惊蛰 清明 立夏 芒种 小暑 立秋 白露 寒露 立冬 大雪".Split(" "c)
+    Public MidTermNames() As String = " 大寒 雨水 春分 谷雨 小满 夏至 大暑 处暑 秋分 霜降 小雪 冬至".Split(" "c)
     Public LunarMonthNames() As String = " 正 二 三 四 五 六 七 八 九 十 十一 十二".Split(" "c)
     Public LunarDayNames() As String = (" 初一 初二 初三 初四 初五 初六 初七 初八 初九 初十 十一 十二 十三 十四 十五 十六 十七 十八 十九 二十" &
         " 廿一 廿二 廿三 廿四 廿五 廿六 廿七 廿八 廿九 三十").Split(" "c)
@@ -65,60 +67,60 @@ Partial Module CalendarTables
 
     ''' <summary>
     ''' Fills DayPillars for the month, DayPillars(0) for the chosen day 日, MonthFirstWeekday
-    ''' (1 Sunday to 7 Saturday) and, through d, 日旬.
+    ''' (1 Sunday to 7 Saturday) and, through SetFirstDayMansion, FirstDayMansion.
     ''' </summary>
-    Public Sub rl(ByVal year As Short, ByVal month As Short)
+    Public Sub FillDayPillars(ByVal year As Short, ByVal month As Short)
         For k As Short = 1 To Date.DaysInMonth(year, month)
             DayPillars(k) = AlmanacTaboos.GanzhiNames(PillarNumber(DateSerial(year, month, k)))
         Next
         DayPillars(0) = DayPillars(日)
         MonthFirstWeekday = Weekday(DateSerial(year, month, 1))
-        d(year, month)
+        SetFirstDayMansion(year, month)
     End Sub
 
-    Public Sub d(ByVal year As Short, ByVal month As Short)
-        日旬 = MansionNumber(DateSerial(year, month, 1))
+    Public Sub SetFirstDayMansion(ByVal year As Short, ByVal month As Short)
+        FirstDayMansion = MansionNumber(DateSerial(year, month, 1))
     End Sub
 
     ''' <summary>
     ''' True where the two branches harm each other (六害).
     ''' </summary>
-    Public Function d(ByVal branch1 As String, ByVal branch2 As String) As Boolean
-        Dim n1 As Short = Array.IndexOf(az, branch1), n2 As Short = Array.IndexOf(az, branch2)
+    Public Function IsHarmingPair(ByVal branch1 As String, ByVal branch2 As String) As Boolean
+        Dim n1 As Short = Array.IndexOf(BranchNames, branch1), n2 As Short = Array.IndexOf(BranchNames, branch2)
         Return n1 > 0 And n2 > 0 And (n1 + n2) Mod 12 = 9
     End Function
 
     ''' <summary>
     ''' True where the two branches clash (六冲).
     ''' </summary>
-    Public Function f(ByVal branch1 As String, ByVal branch2 As String) As Boolean
-        Dim n1 As Short = Array.IndexOf(az, branch1), n2 As Short = Array.IndexOf(az, branch2)
+    Public Function IsClashingPair(ByVal branch1 As String, ByVal branch2 As String) As Boolean
+        Dim n1 As Short = Array.IndexOf(BranchNames, branch1), n2 As Short = Array.IndexOf(BranchNames, branch2)
         Return n1 > 0 And n2 > 0 And Math.Abs(n1 - n2) = 6
     End Function
 
     ''' <summary>
     ''' "阳" for the odd stems 甲 丙 戊 庚 壬, "阴" for the even ones, "" for anything else.
     ''' </summary>
-    Public Function f(ByVal stem As String) As String
-        Dim n As Short = Array.IndexOf(ay, stem)
+    Public Function StemPolarity(ByVal stem As String) As String
+        Dim n As Short = Array.IndexOf(StemNames, stem)
         If n < 1 Then Return ""
         Return IIf(n Mod 2 = 1, "阳", "阴")
     End Function
 
     ''' <summary>
-    ''' Sets al to the stem number of the 寅 month's stem in a year of this stem (甲 and 己 give 丙).
+    ''' Sets FirstMonthStem to the stem number of the 寅 month's stem in a year of this stem (甲 and 己 give 丙).
     ''' </summary>
-    Public Sub i(ByVal yearStem As String)
-        al = (2 * Array.IndexOf(ay, yearStem) + 1) Mod 10
+    Public Sub SetFirstMonthStem(ByVal yearStem As String)
+        FirstMonthStem = (2 * Array.IndexOf(StemNames, yearStem) + 1) Mod 10
     End Sub
 
     ''' <summary>
     ''' The officer number (1 建 to 12 闭) of day 1 of the month whose 节 is termName: day 1 lies in
-    ''' the solar month before that 节. Reads DayPillars(1), so rl must have run for the month.
+    ''' the solar month before that 节. Reads DayPillars(1), so FillDayPillars must have run for the month.
     ''' </summary>
-    Public Function m(ByVal termName As String) As Short
-        Dim monthBranch As Short = Array.IndexOf(a6, termName)
-        Dim dayBranch As Short = Array.IndexOf(az, Mid(DayPillars(1), 2, 1))
+    Public Function FirstDayOfficer(ByVal termName As String) As Short
+        Dim monthBranch As Short = Array.IndexOf(MonthTermNames, termName)
+        Dim dayBranch As Short = Array.IndexOf(BranchNames, Mid(DayPillars(1), 2, 1))
         Return (dayBranch - monthBranch + 12) Mod 12 + 1
     End Function
 
@@ -144,11 +146,11 @@ Partial Module CalendarTables
     End Function
 
     Public Function GetZodiacAnimal(ByVal branch As String) As String
-        Return Mid("鼠牛虎兔龙蛇马羊猴鸡狗猪", Array.IndexOf(az, branch), 1)
+        Return Mid("鼠牛虎兔龙蛇马羊猴鸡狗猪", Array.IndexOf(BranchNames, branch), 1)
     End Function
 
     Public Function GetClashBranch(ByVal branch As String) As String
-        Return az((Array.IndexOf(az, branch) + 5) Mod 12 + 1)
+        Return BranchNames((Array.IndexOf(BranchNames, branch) + 5) Mod 12 + 1)
     End Function
 
     ''' <summary>
@@ -185,8 +187,8 @@ Partial Module CalendarTables
     ''' 辰戌丑未 year 五黄, of a 寅申巳亥 year 二黑, one less each month after.
     ''' </summary>
     Public Sub ComputePillarStar(ByVal yearBranch As String, ByVal monthBranch As String)
-        Dim start As Short = Choose(Array.IndexOf(az, yearBranch) Mod 3 + 1, 2, 8, 5)
-        Dim months As Short = (Array.IndexOf(az, monthBranch) + 9) Mod 12
+        Dim start As Short = Choose(Array.IndexOf(BranchNames, yearBranch) Mod 3 + 1, 2, 8, 5)
+        Dim months As Short = (Array.IndexOf(BranchNames, monthBranch) + 9) Mod 12
         AlmanacRules.StarIndexB = (start - 1 - months + 18) Mod 9 + 1
     End Sub
 
@@ -237,7 +239,7 @@ Partial Module CalendarTables
     Public Function GetDayBranchNote(ByVal dayBranch As String, ByVal month As Short, ByVal day As Short) As String
         LunarCalendar.ParseDataLine(LunarCalendar.MonthIndex(年, month))
         Dim ascending As Boolean = month < 6 Or (month = 6 And day < LunarCalendar.DataValues(8)) Or (month = 12 And day >= LunarCalendar.DataValues(8))
-        Dim group As Short = (Array.IndexOf(az, dayBranch) - 1) Mod 3
+        Dim group As Short = (Array.IndexOf(BranchNames, dayBranch) - 1) Mod 3
         Dim first As Short = IIf(ascending, 1 + 3 * group, 9 - 3 * group)
         Dim second As Short = IIf(ascending, first Mod 9 + 1, (first + 7) Mod 9 + 1)
         Return "子" & Left(StarNames(first), 1) & " 丑" & Left(StarNames(second), 1)
@@ -250,13 +252,13 @@ Partial Module CalendarTables
     Public Sub ComputeMonthNote(ByVal month As Short, ByVal lunarMonth As Short)
         Dim virtue, moonVirtue, virtueCombination, moonCombination As String
         virtue = "" : moonVirtue = "" : virtueCombination = "" : moonCombination = ""
-        For Each sign As String In ay.Concat(az)
+        For Each sign As String In StemNames.Concat(BranchNames)
             If AlmanacStars.IsNumberedStemA(lunarMonth, sign) Then virtue &= sign
             If AlmanacStars.IsTriadicStem(lunarMonth, sign) Then moonVirtue &= sign
             If AlmanacStars.IsNumberedStemB(lunarMonth, sign) Then virtueCombination &= sign
             If AlmanacStars.IsTriadicStemB(lunarMonth, sign) Then moonCombination &= sign
         Next
         MonthNote = "农历" & LunarMonthNames(lunarMonth) & "月：" & vbCrLf & "天德在" & virtue & "，月德在" & moonVirtue & "；" & vbCrLf &
-            "天德合在" & virtueCombination & "，月德合在" & moonCombination & "。" & vbCrLf & "本月节气：" & a6(month) & "、" & a7(month) & "。"
+            "天德合在" & virtueCombination & "，月德合在" & moonCombination & "。" & vbCrLf & "本月节气：" & MonthTermNames(month) & "、" & MidTermNames(month) & "。"
     End Sub
 End Module

@@ -68,7 +68,7 @@ Partial Module LunarCalendar
         ' has to be copied before the next-month row is parsed.
         termName = StatusText
         AlmanacRules.TermMonth = monthDays
-        CalendarTables.rx = termDay(1)
+        CalendarTables.TermDay = termDay(1)
 
         Call ParseDataLine(indexes(3))
         termDay(2) = DataValues(3)
@@ -76,9 +76,9 @@ Partial Module LunarCalendar
         termMinute(2) = DataValues(7)
         If DataValues(13) = 1 Then isLeap(2) = True Else isLeap(2) = False
 
-        CalendarTables.DayNote1 = "节气:" & CalendarTables.a6(month) & CType(termDay(1), String) & "日" & CType(termHour(1), String) & ":" & CType(termMinute(1), String) '置节气信息字符串
+        CalendarTables.DayNote1 = "节气:" & CalendarTables.MonthTermNames(month) & CType(termDay(1), String) & "日" & CType(termHour(1), String) & ":" & CType(termMinute(1), String) '置节气信息字符串
 
-        CalendarTables.DayNote2 = " 中气:" & CalendarTables.a7(month) & CType(midTermDay, String) & "日" & CType(midTermHour, String) & ":" & CType(midTermMinute, String) '置中气信息字符串
+        CalendarTables.DayNote2 = " 中气:" & CalendarTables.MidTermNames(month) & CType(midTermDay, String) & "日" & CType(midTermHour, String) & ":" & CType(midTermMinute, String) '置中气信息字符串
 
         If month = 2 Then AlmanacRules.ExtinctionPos1 = termDay(1)
         If month = 3 Then AlmanacRules.LuckyPosition2 = midTermDay
@@ -125,11 +125,12 @@ Partial Module LunarCalendar
         ' which wraps to 1.
         branchIndex = monthNumber + 1
         If branchIndex > 12 Then branchIndex = branchIndex - 12
-        CalendarTables.干支(4) = CalendarTables.az(branchIndex)
+        CalendarTables.干支(4) = CalendarTables.BranchNames(branchIndex)
         '月支求法完毕
         Dim yearStem As String = CalendarTables.干支(1)
-        ' The year stem 干支(1) must be set before this call, and al is read only after it.
-        Call CalendarTables.i(yearStem)
+        ' The year stem 干支(1) must be set before this call, and FirstMonthStem is read only after
+        ' it.
+        Call CalendarTables.SetFirstMonthStem(yearStem)
         ' Branches 1 and 2 are counted after 12 so that the stem count below runs on from branch
         ' 3.
         If branchIndex = 1 Then branchIndex = 13 '月上起时要用
@@ -137,11 +138,11 @@ Partial Module LunarCalendar
 
         '求月干支
         Dim stemIndex As Short
-        ' For example, with al = 1, branch 3 gives (3 - 3 + 1) Mod 10 = 1. A remainder of 0 maps
-        ' to stem 10.
-        stemIndex = (branchIndex - 3 + CalendarTables.al) Mod 10 '求月干序数，0代表序数10
+        ' For example, with FirstMonthStem = 1, branch 3 gives (3 - 3 + 1) Mod 10 = 1. A remainder
+        ' of 0 maps to stem 10.
+        stemIndex = (branchIndex - 3 + CalendarTables.FirstMonthStem) Mod 10 '求月干序数，0代表序数10
         If stemIndex = 0 Then stemIndex = 10
-        CalendarTables.干支(3) = CalendarTables.ay(stemIndex) '求月干
+        CalendarTables.干支(3) = CalendarTables.StemNames(stemIndex) '求月干
         '求月干支完毕
         Dim dayOffset As Short
         dayOffset = day - termDay(1)
@@ -192,21 +193,21 @@ Partial Module LunarCalendar
         If leapFlag = 0 Then CalendarTables.IsLeapMonth = False
 
         Dim termIndex As Short
-        termIndex = CalendarTables.m(termName)
+        termIndex = CalendarTables.FirstDayOfficer(termName)
         Dim resultIndex As Short
 
-        ' rx holds this month's term day. From the term day on, one is subtracted, so the term day
-        ' repeats the previous day's entry. For example, termIndex 3 and day 10 before the term
+        ' TermDay holds this month's term day. From the term day on, one is subtracted, so the term
+        ' day repeats the previous day's entry. For example, termIndex 3 and day 10 before the term
         ' give 12 Mod 12 = 0, which maps to 12.
-        If day < CalendarTables.rx Then
+        If day < CalendarTables.TermDay Then
             resultIndex = (termIndex + day - 1) Mod 12
         End If
         If resultIndex = 0 Then resultIndex = 12
-        If day >= CalendarTables.rx Then
+        If day >= CalendarTables.TermDay Then
             resultIndex = (termIndex + day - 1 - 1) Mod 12
         End If
         If resultIndex = 0 Then resultIndex = 12
-        CalendarTables.DayOfficer = CalendarTables.ba(resultIndex)
+        CalendarTables.DayOfficer = CalendarTables.OfficerNames(resultIndex)
     End Sub
 
 
@@ -318,10 +319,10 @@ Partial Module LunarCalendar
     End Function
 
     Public Function GetLunarMansion(ByVal year As Short, ByVal month As Short, ByVal day As Short) As String '计算星宿
-        CalendarTables.d(year, month)
-        ' 日旬 is read only after d has been called for this year and month. A remainder of 0 maps
-        ' to mansion 28.
-        AlmanacRules.旬空 = (CalendarTables.日旬 + day - 1) Mod 28
+        CalendarTables.SetFirstDayMansion(year, month)
+        ' FirstDayMansion is read only after SetFirstDayMansion has been called for this year and
+        ' month. A remainder of 0 maps to mansion 28.
+        AlmanacRules.旬空 = (CalendarTables.FirstDayMansion + day - 1) Mod 28
         If AlmanacRules.旬空 = 0 Then AlmanacRules.旬空 = 28
         GetLunarMansion = CalendarTables.MansionNames(AlmanacRules.旬空)
     End Function

@@ -333,7 +333,7 @@ Module MarriageCalendar
             ' Mid(…, 2, 1) takes the second character, the branch, of a two-character pillar. A_1
             ' and A_2 must each be a single branch character. If any one of the eight checks is
             ' true, the slot is excluded, so both partners are tested on equal terms.
-            Dim sddf As Boolean = CalendarTables.f(Mid(MonthPillars(X), 2, 1), A_1) Or CalendarTables.d(Mid(MonthPillars(X), 2, 1), A_1) Or CalendarTables.f(Mid(MonthPillars(X), 2, 1), A_2) Or CalendarTables.d(Mid(MonthPillars(X), 2, 1), A_2) Or AlmanacStars.ArePairedBranchesA(A_1, Mid(MonthPillars(X), 2, 1)) Or AlmanacStars.ArePairedBranchesB(A_1, Mid(MonthPillars(X), 2, 1)) Or AlmanacStars.ArePairedBranchesA(A_2, Mid(MonthPillars(X), 2, 1)) Or AlmanacStars.ArePairedBranchesB(A_2, Mid(MonthPillars(X), 2, 1))
+            Dim sddf As Boolean = CalendarTables.IsClashingPair(Mid(MonthPillars(X), 2, 1), A_1) Or CalendarTables.IsHarmingPair(Mid(MonthPillars(X), 2, 1), A_1) Or CalendarTables.IsClashingPair(Mid(MonthPillars(X), 2, 1), A_2) Or CalendarTables.IsHarmingPair(Mid(MonthPillars(X), 2, 1), A_2) Or AlmanacStars.ArePairedBranchesA(A_1, Mid(MonthPillars(X), 2, 1)) Or AlmanacStars.ArePairedBranchesB(A_1, Mid(MonthPillars(X), 2, 1)) Or AlmanacStars.ArePairedBranchesA(A_2, Mid(MonthPillars(X), 2, 1)) Or AlmanacStars.ArePairedBranchesB(A_2, Mid(MonthPillars(X), 2, 1))
             ' A marked slot is overwritten with "1" rather than cleared. It stops matching a real
             ' day pillar, but is still not empty, so the emptiness test below does not skip it.
             If sddf = True Then MonthPillars(X) = "1"

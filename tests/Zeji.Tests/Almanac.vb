@@ -28,7 +28,7 @@ Friend Module TestSupport
         CalendarTables.年 = year : CalendarTables.月 = month : CalendarTables.日 = day
         CalendarTables.時 = hour : CalendarTables.分 = minute
         AlmanacRules.ResetEntries()
-        CalendarTables.rl(year, month)
+        CalendarTables.FillDayPillars(year, month)
         LunarCalendar.ComputeMonthInfo(year, month, day, hour, minute)
         CalendarTables.ApplyMonthOverride(CalendarTables.LunarYear, CalendarTables.LunarMonth, CalendarTables.IsLeapMonth)
     End Sub
@@ -106,8 +106,8 @@ Public Class AlmanacWindowTests
             Assert.Equal(CalendarTables.WeekdayNames(Weekday(Today)), window.Label19.Text)
             Assert.Equal("属" & CalendarTables.GetZodiacAnimal(CalendarTables.GetClashBranch(dayPillar.Substring(1))) & "犯冲", window.Label22.Text)
             Assert.Contains(window.Label23.Text, {"大吉", "中吉", "平日", "不吉"})
-            Assert.Contains(window.Label14.Text, CalendarTables.ba)
-            Assert.StartsWith("节气:" & CalendarTables.a6(Today.Month), window.Label2.Text)
+            Assert.Contains(window.Label14.Text, CalendarTables.OfficerNames)
+            Assert.StartsWith("节气:" & CalendarTables.MonthTermNames(Today.Month), window.Label2.Text)
         End Using
     End Sub
 

@@ -89,8 +89,8 @@ Public Class CalendarTests
         Assert.Equal("岁破", AlmanacRules.YearBreakLabel)
         Assert.False(AlmanacRules.IsMonthBreak("子", "丑"))
         Assert.Equal("", AlmanacRules.MonthBreakLabel)
-        Assert.True(CalendarTables.d("丑", "午"))
-        Assert.False(CalendarTables.d("丑", "未"))
+        Assert.True(CalendarTables.IsHarmingPair("丑", "午"))
+        Assert.False(CalendarTables.IsHarmingPair("丑", "未"))
     End Sub
     <Fact>
     Public Sub DayEntriesOpenWithTheMonthsTravelConflictsAndResetEachDay()

@@ -125,7 +125,7 @@ Public Class TabooTests
         ' 天兵日 hours run 丁亥 丙申 丁巳 丙寅 from the 寅 block on, four blocks at a time.
         Dim hours As String() = {"丁亥", "丙申", "丁巳", "丙寅"}
         For n As Integer = 0 To 11
-            Dim branch As String = CalendarTables.az((n + 2) Mod 12 + 1)
+            Dim branch As String = CalendarTables.BranchNames((n + 2) Mod 12 + 1)
             For Each hour As String In hours
                 Assert.Equal(branch & hour & (hour = hours(n Mod 4)), branch & hour & AlmanacTaboos.GetTabooNotes("", branch, hour, 0, "").Contains("天兵日"))
             Next
