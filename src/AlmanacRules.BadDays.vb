@@ -38,7 +38,7 @@ Partial Module AlmanacRules
         End If
     End Function
     Public Function IsFourSeparation(ByRef month As Short, ByRef day As Short) As Boolean
-        If day = LuckyPosition2 - 1 And month = 3 Or day = LuckyPosition4 - 1 And month = 6 Or day = LuckyPosition6 - 1 And month = 9 Or day = LuckyPosition8 - 1 And month = 12 Then
+        If day = SpringEquinoxDay - 1 And month = 3 Or day = SummerSolsticeDay - 1 And month = 6 Or day = AutumnEquinoxDay - 1 And month = 9 Or day = WinterSolsticeDay - 1 And month = 12 Then
             FourSeparationLabel = "四离"
             Return True
         Else
@@ -46,7 +46,7 @@ Partial Module AlmanacRules
         End If
     End Function
     Public Function IsFourExtinction(ByRef month As Short, ByRef day As Short) As Boolean
-        If day = ExtinctionPos1 - 1 And month = 2 Or day = ExtinctionPos2 - 1 And month = 5 Or day = ExtinctionPos3 - 1 And month = 8 Or day = ExtinctionPos4 - 1 And month = 11 Then
+        If day = SpringStartDay - 1 And month = 2 Or day = SummerStartDay - 1 And month = 5 Or day = AutumnStartDay - 1 And month = 8 Or day = WinterStartDay - 1 And month = 11 Then
             FourExtinctionLabel = "四绝"
             Return True
         Else

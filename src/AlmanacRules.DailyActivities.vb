@@ -2,7 +2,7 @@ Partial Module AlmanacRules
     ''' <summary>
     ''' These are read only by AddSeasonalAvoidances and must be filled before it runs.
     ''' </summary>
-    Public ExtinctionPos1 As Short, LuckyPosition2 As Short, ExtinctionPos2 As Short, LuckyPosition4 As Short, ExtinctionPos3 As Short, LuckyPosition6 As Short, ExtinctionPos4 As Short, LuckyPosition8 As Short
+    Public SpringStartDay As Short, SpringEquinoxDay As Short, SummerStartDay As Short, SummerSolsticeDay As Short, AutumnStartDay As Short, AutumnEquinoxDay As Short, WinterStartDay As Short, WinterSolsticeDay As Short
     ''' <summary>
     ''' Must be allocated with index 12 or higher before SetConflictsByMonth runs, or it throws
     ''' IndexOutOfRangeException.
@@ -67,11 +67,11 @@ Partial Module AlmanacRules
         If (month = 1 And (dayBranch = "子" Or dayBranch = "午")) Or (month = 2 And (dayBranch = "申" Or dayBranch = "丑" Or dayBranch = "辰")) Or (month = 3 And (dayBranch = "寅" Or dayBranch = "卯")) Or (month = 4 And (dayBranch = "子" Or dayBranch = "卯")) Or (month = 5 And (dayBranch = "寅" Or dayBranch = "申" Or dayBranch = "午")) Or (month = 6 And dayBranch = "未") Or (month = 7 And (dayBranch = "申" Or dayBranch = "子")) Or (month = 8 And (dayBranch = "未" Or dayBranch = "申" Or dayBranch = "酉" Or dayBranch = "亥")) Or (month = 9 And (dayBranch = "未" Or dayBranch = "午")) Or (month = 10 And (dayBranch = "子" Or dayBranch = "亥" Or dayBranch = "酉")) Or (month = 11 And (dayBranch = "子" Or dayBranch = "寅")) Or (month = 12 And dayBranch = "亥") Then Activities &= "出行 "
     End Sub
     ''' <summary>
-    ''' Each stored value is compared minus one, so ExtinctionPos1 = 10 matches position 9 in month
+    ''' Each stored value is compared minus one, so SpringStartDay = 10 matches position 9 in month
     ''' 2. Only months 2, 3, 5, 6, 8, 9, 11 and 12 are tested.
     ''' </summary>
     Public Sub AddSeasonalAvoidances(ByRef month As Short, ByRef position As Short)
-        If ((position = ExtinctionPos1 - 1 And month = 2) Or (position = LuckyPosition2 - 1 And month = 3) Or (position = ExtinctionPos2 - 1 And month = 5) Or (position = LuckyPosition4 - 1 And month = 6) Or (position = ExtinctionPos3 - 1 And month = 8) Or (position = LuckyPosition6 - 1 And month = 9) Or (position = ExtinctionPos4 - 1 And month = 11) Or (position = LuckyPosition8 - 1 And month = 12)) Then AvoidActivities &= "行军 出行 上官 赴任 嫁娶 迁移 房事 "
+        If ((position = SpringStartDay - 1 And month = 2) Or (position = SpringEquinoxDay - 1 And month = 3) Or (position = SummerStartDay - 1 And month = 5) Or (position = SummerSolsticeDay - 1 And month = 6) Or (position = AutumnStartDay - 1 And month = 8) Or (position = AutumnEquinoxDay - 1 And month = 9) Or (position = WinterStartDay - 1 And month = 11) Or (position = WinterSolsticeDay - 1 And month = 12)) Then AvoidActivities &= "行军 出行 上官 赴任 嫁娶 迁移 房事 "
     End Sub
     ''' <summary>
     ''' The two tests are independent. A 建 day on branch 申 gets 出行 in both lists.

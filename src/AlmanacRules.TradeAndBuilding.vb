@@ -1,6 +1,6 @@
 Partial Module AlmanacRules
 
-    Public CurrentDay As Int16
+    Public DayStar As Int16
 
     ''' <summary>
     ''' No method in this module assigns its ByRef arguments, so the caller's values never change.

@@ -18,15 +18,16 @@ Partial Module AlmanacRules
     ''' </summary>
     Public SuitableEntries() As String
     ''' <summary>
-    ''' 旬空 is the day's mansion number 1 to 28, MansionIndex2 that of the lunar month's first day,
-    ''' TermMonth the length, 29 or 30, of the lunar month, StarIndexA and StarIndexB the year and
-    ''' month stars 1 to 9. sx, sy, sz and ta keep the 中气 day of February, April, August and October.
+    ''' DayMansion is the day's mansion number 1 to 28, MonthMansion that of the lunar month's first
+    ''' day, LunarMonthDays the length, 29 or 30, of the lunar month, YearStar and MonthStar the
+    ''' year and month stars 1 to 9. RainWaterDay, GrainRainDay, HeatEndDay and FrostDescentDay keep
+    ''' the 中气 day of February, April, August and October.
     ''' </summary>
-    Public 旬空, MansionIndex2, TermMonth, StarIndexA, StarIndexB, sx, sy, sz, ta As Short
+    Public DayMansion, MonthMansion, LunarMonthDays, YearStar, MonthStar, RainWaterDay, GrainRainDay, HeatEndDay, FrostDescentDay As Short
     ''' <summary>
     ''' The pillars of the days 1 to 30 of the lunar month on show, filled by UpdateLunarInfo.
     ''' </summary>
-    Public ai(30) As String
+    Public LunarMonthPillars(30) As String
 
     ''' <summary>
     ''' Clears what the modules leave to their caller before each day: the day lists, the

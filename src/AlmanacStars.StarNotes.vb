@@ -421,9 +421,9 @@ Partial Module AlmanacStars
             BadStars += "河魁 "
             RiverKui = True
         End If
-        ' AlmanacRules.TermMonth comes from another module and must already hold the value for this date
-        ' when this runs.
-        If IsSpecialDayOfMonth(AlmanacRules.TermMonth, CalendarTables.LunarDay) Then
+        ' AlmanacRules.LunarMonthDays comes from another module and must already hold the value for
+        ' this date when this runs.
+        If IsSpecialDayOfMonth(AlmanacRules.LunarMonthDays, CalendarTables.LunarDay) Then
             BadStars += "水痕 "
             RuleFlag95 = True
         End If
@@ -445,9 +445,9 @@ Partial Module AlmanacStars
         If AlmanacRules.IsYearBreak(CalendarTables.干支(2), CalendarTables.干支(6)) Then
             BadStars += "岁破 "
         End If
-        ' AlmanacRules.旬空 picks the entry of CalendarTables.MansionNames, so it must hold a valid index of
-        ' MansionNames when this runs. 金神七煞 sets no flag.
-        If IsLunarMansionSet(CalendarTables.MansionNames(AlmanacRules.旬空)) Then
+        ' AlmanacRules.DayMansion picks the entry of CalendarTables.MansionNames, so it must hold a
+        ' valid index of MansionNames when this runs. 金神七煞 sets no flag.
+        If IsLunarMansionSet(CalendarTables.MansionNames(AlmanacRules.DayMansion)) Then
             BadStars += "金神七煞 "
         End If
         If IsMonthBranchSetFive(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then

@@ -97,10 +97,10 @@ Partial Friend Class AuspiciousDayForm
         Else
             CalendarTables.FillDayPillars(CalendarTables.年, CalendarTables.月)
             ' Mansion index in the range 1 to 28. Mod 28 yields 0 to 27, and 0 maps to 28. For
-            ' example, FirstDayMansion = 5 and 日 = 24 gives 28 Mod 28 = 0, so the index is 28. MansionNames is
-            ' indexed from 1 to 28.
-            AlmanacRules.旬空 = (CalendarTables.FirstDayMansion + CalendarTables.日 - 1) Mod 28
-            If AlmanacRules.旬空 = 0 Then AlmanacRules.旬空 = 28
+            ' example, FirstDayMansion = 5 and 日 = 24 gives 28 Mod 28 = 0, so the index is 28.
+            ' MansionNames is indexed from 1 to 28.
+            AlmanacRules.DayMansion = (CalendarTables.FirstDayMansion + CalendarTables.日 - 1) Mod 28
+            If AlmanacRules.DayMansion = 0 Then AlmanacRules.DayMansion = 28
             ' Splits the two-character day pillar into stem (5) and branch (6). Mid is 1-based.
             CalendarTables.干支(5) = Mid(CalendarTables.DayPillars(0), 1, 1)
             CalendarTables.干支(6) = Mid(CalendarTables.DayPillars(0), 2, 1)
@@ -114,7 +114,7 @@ Partial Friend Class AuspiciousDayForm
             AlmanacRules.ApplyMonthDayEntries(CalendarTables.LunarMonth, CalendarTables.LunarDay)
             AlmanacRules.ApplyYinYangEntries(CalendarTables.干支(1), CalendarTables.LunarMonth, CalendarTables.LunarDay)
             AlmanacRules.ApplyFavorableDayEntries(CalendarTables.LunarMonth, CalendarTables.LunarDay)
-            AlmanacRules.ApplyLateMonthEntries(AlmanacRules.TermMonth, CalendarTables.LunarDay)
+            AlmanacRules.ApplyLateMonthEntries(AlmanacRules.LunarMonthDays, CalendarTables.LunarDay)
             AlmanacRules.ApplyTravelDayEntries(CalendarTables.LunarDay)
             ' DayEntries holds the avoid list for the lunar day. It is later counted as avoidCount
             ' and shown in Label28.
@@ -147,7 +147,7 @@ Partial Friend Class AuspiciousDayForm
             AlmanacRules.AddSeasonalAvoidances(CalendarTables.月, CalendarTables.日)
             AlmanacRules.AddTravelByDayAndBranch(CalendarTables.干支(6), officer, CalendarTables.LunarDay)
             AlmanacRules.AddTradeSuitable(dayPillar, officer)
-            AlmanacRules.CheckBoatTravel(dayPillar, AlmanacRules.TermMonth, CalendarTables.LunarDay)
+            AlmanacRules.CheckBoatTravel(dayPillar, AlmanacRules.LunarMonthDays, CalendarTables.LunarDay)
             AlmanacRules.CheckAvoidBoatTravel(CalendarTables.LunarMonth, CalendarTables.LunarDay)
             AlmanacRules.CheckOpeningMarket(dayPillar, officer)
             AlmanacRules.CheckSignContract(dayPillar, officer)
@@ -190,8 +190,8 @@ Partial Friend Class AuspiciousDayForm
             AlmanacRules.AddCatAdoption(dayPillar)
             AlmanacRules.AddDogAdoption(dayPillar)
             AlmanacRules.AddBetrothal(dayPillar, officer)
-            AlmanacRules.AppendBedSettingAdvice(CalendarTables.LunarMonth, dayPillar, officer, CalendarTables.MansionNames(AlmanacRules.旬空))
-            AlmanacRules.AddGateAdvice(AlmanacRules.TermMonth, CalendarTables.LunarDay, dayPillar)
+            AlmanacRules.AppendBedSettingAdvice(CalendarTables.LunarMonth, dayPillar, officer, CalendarTables.MansionNames(AlmanacRules.DayMansion))
+            AlmanacRules.AddGateAdvice(AlmanacRules.LunarMonthDays, CalendarTables.LunarDay, dayPillar)
             ' These avoid items must be added before AvoidActivities is merged into DayEntries a
             ' few lines below. Anything added after the merge is not shown.
             If AlmanacStars.FourUnluckyDays Then
@@ -289,27 +289,27 @@ Partial Friend Class AuspiciousDayForm
             YearLabel.Text = MarriageCalendar.GetStemCompassDirection(CalendarTables.干支(5))
             Label37.Text = MarriageCalendar.GetStemDirection(CalendarTables.干支(5))
             Label36.Text = MarriageCalendar.GetStemSideDirection(CalendarTables.干支(5))
-            Label16.Text = CalendarTables.MansionNames(AlmanacRules.旬空)
+            Label16.Text = CalendarTables.MansionNames(AlmanacRules.DayMansion)
             Label14.Text = CalendarTables.DayOfficer
             Label26.Text = AlmanacStars.GoodStars
             Label24.Text = AlmanacStars.BadStars
             Label34.Text = MarriageCalendar.GetPillarDirection(dayPillar)
-            Label12.Text = CalendarTables.MansionNames(AlmanacRules.MansionIndex2)
-            ' Runs before StarIndexA is read on the next line, so keep this order.
-            CalendarTables.ComputeDateStar(CalendarTables.年, CalendarTables.月, CalendarTables.日)
-            Label9.Text = CalendarTables.StarNames(AlmanacRules.StarIndexA)
-            ' Runs before StarIndexB is read on the next line, so keep this order.
-            CalendarTables.ComputePillarStar(CalendarTables.干支(2), CalendarTables.干支(4))
-            Label7.Text = CalendarTables.StarNames(AlmanacRules.StarIndexB)
-            ' Both rules may run. When both flags are set, rule A runs last, before CurrentDay is
-            ' read for Label5.
-            If CalendarTables.UseStarRuleB Then
-                CalendarTables.ComputeDayStarB(CalendarTables.干支(5) & CalendarTables.干支(6), CalendarTables.月, CalendarTables.日)
+            Label12.Text = CalendarTables.MansionNames(AlmanacRules.MonthMansion)
+            ' Runs before YearStar is read on the next line, so keep this order.
+            CalendarTables.ComputeYearStar(CalendarTables.年, CalendarTables.月, CalendarTables.日)
+            Label9.Text = CalendarTables.StarNames(AlmanacRules.YearStar)
+            ' Runs before MonthStar is read on the next line, so keep this order.
+            CalendarTables.ComputeMonthStar(CalendarTables.干支(2), CalendarTables.干支(4))
+            Label7.Text = CalendarTables.StarNames(AlmanacRules.MonthStar)
+            ' Both rules may run. When both flags are set, the ascending rule runs last, before
+            ' DayStar is read for Label5.
+            If CalendarTables.DescendingDayStars Then
+                CalendarTables.ComputeDescendingDayStar(CalendarTables.干支(5) & CalendarTables.干支(6), CalendarTables.月, CalendarTables.日)
             End If
-            If CalendarTables.UseStarRuleA Then
-                CalendarTables.ComputeDayStarA(CalendarTables.干支(5) & CalendarTables.干支(6), CalendarTables.月, CalendarTables.日)
+            If CalendarTables.AscendingDayStars Then
+                CalendarTables.ComputeAscendingDayStar(CalendarTables.干支(5) & CalendarTables.干支(6), CalendarTables.月, CalendarTables.日)
             End If
-            Label5.Text = CalendarTables.StarNames(AlmanacRules.CurrentDay)
+            Label5.Text = CalendarTables.StarNames(AlmanacRules.DayStar)
             Label3.Text = CalendarTables.GetDayBranchNote(CalendarTables.干支(6), CalendarTables.月, CalendarTables.日)
             Label2.Text = CalendarTables.DayNote1
             Label1.Text = CalendarTables.DayNote2

@@ -264,14 +264,14 @@ Partial Module CalendarTables
         Next
     End Sub
     ''' <summary>
-    ''' Sets AlmanacRules.TermMonth to the length of the given lunar month. Leap months use the fixed lists
-    ''' below, and ordinary months read the table. The ByRef parameters are only read, never
-    ''' assigned, so the caller's variables come back unchanged.
+    ''' Sets AlmanacRules.LunarMonthDays to the length of the given lunar month. Leap months use the
+    ''' fixed lists below, and ordinary months read the table. The ByRef parameters are only read,
+    ''' never assigned, so the caller's variables come back unchanged.
     ''' </summary>
     Sub ApplyMonthOverride(ByRef year As Short, ByRef month As Short, ByRef isLeapMonth As Boolean)
         ' If isLeapMonth is True but the pair matches neither list, nothing is assigned.
-        ' AlmanacRules.TermMonth then keeps whatever value it held before the call, so every leap month a
-        ' caller may ask for has to be listed.
+        ' AlmanacRules.LunarMonthDays then keeps whatever value it held before the call, so every
+        ' leap month a caller may ask for has to be listed.
         If isLeapMonth Then
 
 
@@ -281,12 +281,12 @@ Partial Module CalendarTables
             ' each year and month test groups as a pair without parentheses. And and Or do not
             ' short-circuit, so every pair is tested on each call.
             If year = 1884 And month = 5 Or year = 1887 And month = 4 Or year = 1890 And month = 2 Or year = 1892 And month = 6 Or year = 1895 And month = 5 Or year = 1898 And month = 3 Or year = 1900 And month = 8 Or year = 1903 And month = 5 Or year = 1909 And month = 2 Or year = 1911 And month = 6 Or year = 1917 And month = 2 Or year = 1922 And month = 5 Or year = 1928 And month = 2 Or year = 1930 And month = 6 Or year = 1947 And month = 2 Or year = 1949 And month = 7 Or year = 1957 And month = 8 Or year = 1960 And month = 6 Or year = 1963 And month = 4 Or year = 1966 And month = 3 Or year = 1968 And month = 7 Or year = 1971 And month = 5 Or year = 1974 And month = 4 Or year = 1976 And month = 8 Or year = 1982 And month = 4 Or year = 1984 And month = 10 Or year = 1987 And month = 6 Or year = 1990 And month = 5 Or year = 1993 And month = 3 Or year = 1995 And month = 8 Or year = 1998 And month = 5 Or year = 2001 And month = 4 Or year = 2004 And month = 2 Or year = 2006 And month = 7 Or year = 2009 And month = 5 Or year = 2012 And month = 4 Or year = 2014 And month = 9 Or year = 2020 And month = 4 Or year = 2023 And month = 2 Or year = 2025 And month = 6 Or year = 2028 And month = 5 Or year = 2031 And month = 3 Or year = 2033 And month = 11 Or year = 2039 And month = 5 Or year = 2042 And month = 2 Or year = 2044 And month = 7 Or year = 2052 And month = 8 Then
-                AlmanacRules.TermMonth = 29
+                AlmanacRules.LunarMonthDays = 29
             End If
             ' This list shares no year and month pair with the one above. Because this test runs
             ' second, a pair added to both lists would end as 30.
             If year = 1914 And month = 5 Or year = 1919 And month = 7 Or year = 1925 And month = 4 Or year = 1933 And month = 5 Or year = 1936 And month = 3 Or year = 1938 And month = 7 Or year = 1941 And month = 6 Or year = 1944 And month = 4 Or year = 1906 And month = 4 Or year = 1952 And month = 5 Or year = 1955 And month = 3 Or year = 1979 And month = 6 Or year = 2017 And month = 6 Or year = 2036 And month = 6 Or year = 2047 And month = 5 Or year = 2050 And month = 3 Or year = 2055 And month = 6 Or year = 2058 And month = 4 Then
-                AlmanacRules.TermMonth = 30
+                AlmanacRules.LunarMonthDays = 30
             End If
 
         Else
@@ -300,7 +300,7 @@ Partial Module CalendarTables
             ParseDateParts(monthIdx)
             ' DateParts(3) is the third space-separated field of the entry, the month length. It
             ' is 29 or 30 in every table row.
-            AlmanacRules.TermMonth = DateParts(3)
+            AlmanacRules.LunarMonthDays = DateParts(3)
         End If
     End Sub
 End Module

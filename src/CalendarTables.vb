@@ -29,10 +29,10 @@ Partial Module CalendarTables
     ''' </summary>
     Public FirstDayMansion, TermDay, FirstMonthStem, MonthFirstWeekday, ItemCount As Short
     ''' <summary>
-    ''' Set by ComputeDateStar: A for the ascending (阳遁) half year of the day stars, B for the
-    ''' descending (阴遁) half.
+    ''' Set by ComputeYearStar: which half year of the day stars the date lies in, the ascending
+    ''' (阳遁) or the descending (阴遁).
     ''' </summary>
-    Public UseStarRuleA, UseStarRuleB As Boolean
+    Public AscendingDayStars, DescendingDayStars As Boolean
     ''' <summary>
     ''' Slots 1 to 31 hold the pillars of the month's days after FillDayPillars, slot 0 the chosen
     ''' day's.
@@ -108,7 +108,8 @@ Partial Module CalendarTables
     End Function
 
     ''' <summary>
-    ''' Sets FirstMonthStem to the stem number of the 寅 month's stem in a year of this stem (甲 and 己 give 丙).
+    ''' Sets FirstMonthStem to the stem number of the 寅 month's stem in a year of this stem (甲 and 己
+    ''' give 丙).
     ''' </summary>
     Public Sub SetFirstMonthStem(ByVal yearStem As String)
         FirstMonthStem = (2 * Array.IndexOf(StemNames, yearStem) + 1) Mod 10
@@ -116,7 +117,8 @@ Partial Module CalendarTables
 
     ''' <summary>
     ''' The officer number (1 建 to 12 闭) of day 1 of the month whose 节 is termName: day 1 lies in
-    ''' the solar month before that 节. Reads DayPillars(1), so FillDayPillars must have run for the month.
+    ''' the solar month before that 节. Reads DayPillars(1), so FillDayPillars must have run for the
+    ''' month.
     ''' </summary>
     Public Function FirstDayOfficer(ByVal termName As String) As Short
         Dim monthBranch As Short = Array.IndexOf(MonthTermNames, termName)
@@ -154,42 +156,42 @@ Partial Module CalendarTables
     End Function
 
     ''' <summary>
-    ''' Fills AlmanacRules.ai(1 to 30) with the pillars of the days of the lunar month that holds
-    ''' the chosen day (day 30 stays empty in a 29-day month), and AlmanacRules.MansionIndex2 with
-    ''' the mansion of its first day.
+    ''' Fills AlmanacRules.LunarMonthPillars(1 to 30) with the pillars of the days of the lunar
+    ''' month that holds the chosen day (day 30 stays empty in a 29-day month), and
+    ''' AlmanacRules.MonthMansion with the mansion of its first day.
     ''' </summary>
     Public Sub UpdateLunarInfo(ByVal lunarYear As Short, ByVal lunarMonth As Short)
         Dim first As Date = DateSerial(年, 月, 日).AddDays(1 - LunarDay)
         ApplyMonthOverride(lunarYear, lunarMonth, IsLeapMonth)
-        ReDim AlmanacRules.ai(30)
-        For k As Short = 1 To AlmanacRules.TermMonth
-            AlmanacRules.ai(k) = AlmanacTaboos.GanzhiNames(PillarNumber(first.AddDays(k - 1)))
+        ReDim AlmanacRules.LunarMonthPillars(30)
+        For k As Short = 1 To AlmanacRules.LunarMonthDays
+            AlmanacRules.LunarMonthPillars(k) = AlmanacTaboos.GanzhiNames(PillarNumber(first.AddDays(k - 1)))
         Next
-        AlmanacRules.MansionIndex2 = MansionNumber(first)
+        AlmanacRules.MonthMansion = MansionNumber(first)
     End Sub
 
     ''' <summary>
-    ''' The year's star (一白 in 2026, one less each year) into AlmanacRules.StarIndexA, the year
+    ''' The year's star (一白 in 2026, one less each year) into AlmanacRules.YearStar, the year
     ''' changing on the day of 立春, and which half year of the day stars the date lies in.
     ''' </summary>
-    Public Sub ComputeDateStar(ByVal year As Short, ByVal month As Short, ByVal day As Short)
+    Public Sub ComputeYearStar(ByVal year As Short, ByVal month As Short, ByVal day As Short)
         Dim today As Date = DateSerial(year, month, day)
         LunarCalendar.ParseDataLine(LunarCalendar.MonthIndex(year, 2))
         If month < 2 Or (month = 2 And day < LunarCalendar.DataValues(3)) Then year -= 1
-        AlmanacRules.StarIndexA = (11 - year Mod 9) Mod 9
-        If AlmanacRules.StarIndexA = 0 Then AlmanacRules.StarIndexA = 9
-        UseStarRuleA = StarPeriodStart(12, today) > StarPeriodStart(6, today)
-        UseStarRuleB = Not UseStarRuleA
+        AlmanacRules.YearStar = (11 - year Mod 9) Mod 9
+        If AlmanacRules.YearStar = 0 Then AlmanacRules.YearStar = 9
+        AscendingDayStars = StarPeriodStart(12, today) > StarPeriodStart(6, today)
+        DescendingDayStars = Not AscendingDayStars
     End Sub
 
     ''' <summary>
-    ''' The month's star into AlmanacRules.StarIndexB: the 寅 month of a 子午卯酉 year is 八白, of a
+    ''' The month's star into AlmanacRules.MonthStar: the 寅 month of a 子午卯酉 year is 八白, of a
     ''' 辰戌丑未 year 五黄, of a 寅申巳亥 year 二黑, one less each month after.
     ''' </summary>
-    Public Sub ComputePillarStar(ByVal yearBranch As String, ByVal monthBranch As String)
+    Public Sub ComputeMonthStar(ByVal yearBranch As String, ByVal monthBranch As String)
         Dim start As Short = Choose(Array.IndexOf(BranchNames, yearBranch) Mod 3 + 1, 2, 8, 5)
         Dim months As Short = (Array.IndexOf(BranchNames, monthBranch) + 9) Mod 12
-        AlmanacRules.StarIndexB = (start - 1 - months + 18) Mod 9 + 1
+        AlmanacRules.MonthStar = (start - 1 - months + 18) Mod 9 + 1
     End Sub
 
     ''' <summary>
@@ -211,16 +213,16 @@ Partial Module CalendarTables
     ''' The day's star in the ascending half year: 一白 on the 甲子 day nearest 冬至, one more each
     ''' day.
     ''' </summary>
-    Public Sub ComputeDayStarA(ByVal dayPillar As String, ByVal month As Short, ByVal day As Short)
-        AlmanacRules.CurrentDay = DaysSinceStarStart(12, dayPillar, month, day) Mod 9 + 1
+    Public Sub ComputeAscendingDayStar(ByVal dayPillar As String, ByVal month As Short, ByVal day As Short)
+        AlmanacRules.DayStar = DaysSinceStarStart(12, dayPillar, month, day) Mod 9 + 1
     End Sub
 
     ''' <summary>
     ''' The day's star in the descending half year: 九紫 on the 甲子 day nearest 夏至, one less each
     ''' day.
     ''' </summary>
-    Public Sub ComputeDayStarB(ByVal dayPillar As String, ByVal month As Short, ByVal day As Short)
-        AlmanacRules.CurrentDay = 9 - DaysSinceStarStart(6, dayPillar, month, day) Mod 9
+    Public Sub ComputeDescendingDayStar(ByVal dayPillar As String, ByVal month As Short, ByVal day As Short)
+        AlmanacRules.DayStar = 9 - DaysSinceStarStart(6, dayPillar, month, day) Mod 9
     End Sub
 
     ''' <summary>

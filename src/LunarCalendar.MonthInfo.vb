@@ -64,10 +64,10 @@ Partial Module LunarCalendar
         If DataValues(13) = 1 Then isLeap(1) = True Else isLeap(1) = False
 
         Dim termName As String '节气名
-        ' StatusText is overwritten by every ParseDataLine call, so the current month's term name
+        ' DataTermName is overwritten by every ParseDataLine call, so the current month's term name
         ' has to be copied before the next-month row is parsed.
-        termName = StatusText
-        AlmanacRules.TermMonth = monthDays
+        termName = DataTermName
+        AlmanacRules.LunarMonthDays = monthDays
         CalendarTables.TermDay = termDay(1)
 
         Call ParseDataLine(indexes(3))
@@ -80,19 +80,19 @@ Partial Module LunarCalendar
 
         CalendarTables.DayNote2 = " 中气:" & CalendarTables.MidTermNames(month) & CType(midTermDay, String) & "日" & CType(midTermHour, String) & ":" & CType(midTermMinute, String) '置中气信息字符串
 
-        If month = 2 Then AlmanacRules.ExtinctionPos1 = termDay(1)
-        If month = 3 Then AlmanacRules.LuckyPosition2 = midTermDay
-        If month = 5 Then AlmanacRules.ExtinctionPos2 = termDay(1)
-        If month = 6 Then AlmanacRules.LuckyPosition4 = midTermDay
-        If month = 8 Then AlmanacRules.ExtinctionPos3 = termDay(1)
-        If month = 9 Then AlmanacRules.LuckyPosition6 = midTermDay
-        If month = 11 Then AlmanacRules.ExtinctionPos4 = termDay(1)
-        If month = 12 Then AlmanacRules.LuckyPosition8 = midTermDay
-        If month = 2 Then AlmanacRules.sx = midTermDay
-        If month = 4 Then AlmanacRules.sy = midTermDay
-        If month = 8 Then AlmanacRules.sz = midTermDay
-        If month = 10 Then AlmanacRules.ta = midTermDay
-        FirstCounter = midTermDay
+        If month = 2 Then AlmanacRules.SpringStartDay = termDay(1)
+        If month = 3 Then AlmanacRules.SpringEquinoxDay = midTermDay
+        If month = 5 Then AlmanacRules.SummerStartDay = termDay(1)
+        If month = 6 Then AlmanacRules.SummerSolsticeDay = midTermDay
+        If month = 8 Then AlmanacRules.AutumnStartDay = termDay(1)
+        If month = 9 Then AlmanacRules.AutumnEquinoxDay = midTermDay
+        If month = 11 Then AlmanacRules.WinterStartDay = termDay(1)
+        If month = 12 Then AlmanacRules.WinterSolsticeDay = midTermDay
+        If month = 2 Then AlmanacRules.RainWaterDay = midTermDay
+        If month = 4 Then AlmanacRules.GrainRainDay = midTermDay
+        If month = 8 Then AlmanacRules.HeatEndDay = midTermDay
+        If month = 10 Then AlmanacRules.FrostDescentDay = midTermDay
+        MonthMidTermDay = midTermDay
         Dim yearIndex As Short
         ' The year changes at this year's February term, compared down to the minute. The exact
         ' term minute counts as after.
@@ -322,9 +322,9 @@ Partial Module LunarCalendar
         CalendarTables.SetFirstDayMansion(year, month)
         ' FirstDayMansion is read only after SetFirstDayMansion has been called for this year and
         ' month. A remainder of 0 maps to mansion 28.
-        AlmanacRules.旬空 = (CalendarTables.FirstDayMansion + day - 1) Mod 28
-        If AlmanacRules.旬空 = 0 Then AlmanacRules.旬空 = 28
-        GetLunarMansion = CalendarTables.MansionNames(AlmanacRules.旬空)
+        AlmanacRules.DayMansion = (CalendarTables.FirstDayMansion + day - 1) Mod 28
+        If AlmanacRules.DayMansion = 0 Then AlmanacRules.DayMansion = 28
+        GetLunarMansion = CalendarTables.MansionNames(AlmanacRules.DayMansion)
     End Function
 
     Public Function MonthIndex(ByVal year As Short, ByVal month As Short) As Short '返回月索引值
@@ -353,6 +353,6 @@ Partial Module LunarCalendar
         For i = 1 To 13
             DataValues(i) = parts(i)
         Next
-        StatusText = parts(14) '节气名称
+        DataTermName = parts(14) '节气名称
     End Sub
 End Module

@@ -1,6 +1,6 @@
 Module LunarCalendar
-    Public StatusText As String
-    Public FirstCounter As Short
+    Public DataTermName As String
+    Public MonthMidTermDay As Short
     Public LunarDay As Short
     ''' <summary>
     ''' Declares the upper bound, so 2150 lines, indexed 0 to 2149.

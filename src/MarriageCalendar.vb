@@ -338,15 +338,15 @@ Module MarriageCalendar
             ' day pillar, but is still not empty, so the emptiness test below does not skip it.
             If sddf = True Then MonthPillars(X) = "1"
         Next
-        ' Days run from 1 to 30, so AlmanacRules.ai and CalendarTables.LunarDayNames must accept indexes 1
-        ' through 30.
+        ' Days run from 1 to 30, so AlmanacRules.LunarMonthPillars and CalendarTables.LunarDayNames
+        ' must accept indexes 1 through 30.
         For X = 1 To 30
             Dim a1 As Short = 0
             For a1 = 0 To 12
                 ' The emptiness test stops unused slots from matching a day whose entry is also
                 ' empty. Each matching day appends its label and a space. The pillars within each
                 ' month are distinct, so a day is listed at most once.
-                If AlmanacRules.ai(X) = MonthPillars(a1) And Not MonthPillars(a1) = "" Then org &= CalendarTables.LunarDayNames(X) & " "
+                If AlmanacRules.LunarMonthPillars(X) = MonthPillars(a1) And Not MonthPillars(a1) = "" Then org &= CalendarTables.LunarDayNames(X) & " "
             Next
         Next
         If Not org = "" Then

@@ -14,11 +14,11 @@ Public Class CalendarTests
         Assert.Equal("蛇", CalendarTables.GetZodiacAnimal(CalendarTables.GetClashBranch("亥")))
         Assert.Equal("节气:大雪7日10:52", CalendarTables.DayNote1)
         Assert.Equal(" 中气:冬至22日4:50", CalendarTables.DayNote2)
-        CalendarTables.ComputeDateStar(2026, 12, 15)
-        CalendarTables.ComputePillarStar("午", "子")
-        Assert.True(CalendarTables.UseStarRuleB And Not CalendarTables.UseStarRuleA)
-        CalendarTables.ComputeDayStarB("癸亥", 12, 15)
-        Assert.Equal({1, 7, 1}, {AlmanacRules.StarIndexA, AlmanacRules.StarIndexB, AlmanacRules.CurrentDay})
+        CalendarTables.ComputeYearStar(2026, 12, 15)
+        CalendarTables.ComputeMonthStar("午", "子")
+        Assert.True(CalendarTables.DescendingDayStars And Not CalendarTables.AscendingDayStars)
+        CalendarTables.ComputeDescendingDayStar("癸亥", 12, 15)
+        Assert.Equal({1, 7, 1}, {AlmanacRules.YearStar, AlmanacRules.MonthStar, AlmanacRules.DayStar})
     End Sub
 
     <Fact>
@@ -27,7 +27,7 @@ Public Class CalendarTests
         Assert.True(CalendarTables.IsLeapMonth)
         Assert.Equal({6, 12}, {CalendarTables.LunarMonth, CalendarTables.LunarDay})
         Assert.Equal("乙巳癸未丙午", String.Join("", CalendarTables.干支.Skip(1).Take(4)) & CalendarTables.DayPillars(0))
-        Assert.Equal(29, AlmanacRules.TermMonth)
+        Assert.Equal(29, AlmanacRules.LunarMonthDays)
         Assert.Equal("2025年闰六月十二", LunarCalendar.FormatLunarDate(2025, 8, 5))
         ComputeDay(2025, 8, 23)
         Assert.False(CalendarTables.IsLeapMonth)
@@ -52,19 +52,19 @@ Public Class CalendarTests
     <Fact>
     Public Sub DayAndHourStarsRiseFrom冬至AndFallFrom夏至()
         ComputeDay(2026, 12, 16)
-        CalendarTables.ComputeDateStar(2026, 12, 16)
-        Assert.True(CalendarTables.UseStarRuleA And Not CalendarTables.UseStarRuleB)
-        CalendarTables.ComputeDayStarA("甲子", 12, 16)
-        Assert.Equal(1, AlmanacRules.CurrentDay)
+        CalendarTables.ComputeYearStar(2026, 12, 16)
+        Assert.True(CalendarTables.AscendingDayStars And Not CalendarTables.DescendingDayStars)
+        CalendarTables.ComputeAscendingDayStar("甲子", 12, 16)
+        Assert.Equal(1, AlmanacRules.DayStar)
         CalendarTables.年 = 2027
-        CalendarTables.ComputeDayStarA("甲子", 2, 14)
-        Assert.Equal(7, AlmanacRules.CurrentDay)
+        CalendarTables.ComputeAscendingDayStar("甲子", 2, 14)
+        Assert.Equal(7, AlmanacRules.DayStar)
         ' 1882's 冬至 甲子 falls on 1883-01-20, so 1883-01-01 is the 221st day of the falling half.
         CalendarTables.年 = 1883
-        CalendarTables.ComputeDateStar(1883, 1, 1)
-        Assert.True(CalendarTables.UseStarRuleB)
-        CalendarTables.ComputeDayStarB("乙巳", 1, 1)
-        Assert.Equal(4, AlmanacRules.CurrentDay)
+        CalendarTables.ComputeYearStar(1883, 1, 1)
+        Assert.True(CalendarTables.DescendingDayStars)
+        CalendarTables.ComputeDescendingDayStar("乙巳", 1, 1)
+        Assert.Equal(4, AlmanacRules.DayStar)
         CalendarTables.年 = 2026
         Assert.Equal("子三 丑二", CalendarTables.GetDayBranchNote("亥", 12, 15))
         Assert.Equal("子一 丑二", CalendarTables.GetDayBranchNote("子", 12, 22))

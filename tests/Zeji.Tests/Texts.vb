@@ -84,8 +84,8 @@ Public Class MarriageTests
         ' A 29-day month has no 三十.
         ComputeDay(2025, 8, 5)
         CalendarTables.UpdateLunarInfo(2025, 6)
-        Assert.Equal("癸亥", AlmanacRules.ai(29))
-        Assert.Equal("", AlmanacRules.ai(30) & "")
+        Assert.Equal("癸亥", AlmanacRules.LunarMonthPillars(29))
+        Assert.Equal("", AlmanacRules.LunarMonthPillars(30) & "")
     End Sub
 End Class
 
