@@ -25,12 +25,12 @@ Partial Class AuspiciousDayForm
         Me.components = New System.ComponentModel.Container
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(AuspiciousDayForm))
         Me.BalloonTips = New System.Windows.Forms.ToolTip(Me.components)
-        Me.GanzhiLabel = New System.Windows.Forms.Label
-        Me.ConflictLabel = New System.Windows.Forms.Label
-        Me.AdviceLabel = New System.Windows.Forms.Label
-        Me.SuitableLabel = New System.Windows.Forms.Label
-        Me.TipLabel = New System.Windows.Forms.Label
-        Me.HintLabel = New System.Windows.Forms.Label
+        Me.NextDayArrow = New System.Windows.Forms.Label
+        Me.PreviousDayArrow = New System.Windows.Forms.Label
+        Me.NextMonthArrow = New System.Windows.Forms.Label
+        Me.PreviousMonthArrow = New System.Windows.Forms.Label
+        Me.NextYearArrow = New System.Windows.Forms.Label
+        Me.PreviousYearArrow = New System.Windows.Forms.Label
         Me.HelpHints = New System.Windows.Forms.HelpProvider
         Me.MainMenu = New System.Windows.Forms.MenuStrip
         Me.Menu_Zeji = New System.Windows.Forms.ToolStripMenuItem
@@ -204,120 +204,120 @@ Partial Class AuspiciousDayForm
         Me.Label35 = New System.Windows.Forms.Label
         Me.Label36 = New System.Windows.Forms.Label
         Me.Label37 = New System.Windows.Forms.Label
-        Me.YearLabel = New System.Windows.Forms.Label
-        Me.MonthLabel = New System.Windows.Forms.Label
-        Me.DayLabel = New System.Windows.Forms.Label
-        Me.WeekdayLabel = New System.Windows.Forms.Label
-        Me.LunarDateLabel = New System.Windows.Forms.Label
-        Me.LunarPanel = New System.Windows.Forms.Panel
-        Me.FortuneLabel = New System.Windows.Forms.Label
-        Me.AvoidLabel = New System.Windows.Forms.Label
-        Me.ZodiacLabel = New System.Windows.Forms.Label
+        Me.JoyGodDirectionLabel = New System.Windows.Forms.Label
+        Me.FortuneGodCaption = New System.Windows.Forms.Label
+        Me.WealthGodCaption = New System.Windows.Forms.Label
+        Me.JoyGodCaption = New System.Windows.Forms.Label
+        Me.DirectionsCaption = New System.Windows.Forms.Label
+        Me.DatePanel = New System.Windows.Forms.Panel
+        Me.YearCaption = New System.Windows.Forms.Label
+        Me.MonthCaption = New System.Windows.Forms.Label
+        Me.DayCaption = New System.Windows.Forms.Label
         Me.YearBox = New System.Windows.Forms.ComboBox
         Me.MonthBox = New System.Windows.Forms.ComboBox
         Me.DayBox = New System.Windows.Forms.ComboBox
         Me.CalcButton = New System.Windows.Forms.Button
-        Me.ResultPanel = New System.Windows.Forms.Panel
-        Me.FooterLabel = New System.Windows.Forms.Label
+        Me.MonthNotePanel = New System.Windows.Forms.Panel
+        Me.MonthNoteLabel = New System.Windows.Forms.Label
         Me.MainMenu.SuspendLayout()
         Me.Panel1.SuspendLayout()
         Me.Panel2.SuspendLayout()
         Me.Panel3.SuspendLayout()
         Me.Panel4.SuspendLayout()
         Me.Panel5.SuspendLayout()
-        Me.LunarPanel.SuspendLayout()
-        Me.ResultPanel.SuspendLayout()
+        Me.DatePanel.SuspendLayout()
+        Me.MonthNotePanel.SuspendLayout()
         Me.SuspendLayout()
         '
-        'GanzhiLabel
+        'NextDayArrow
         '
-        Me.GanzhiLabel.AutoSize = True
-        Me.GanzhiLabel.BackColor = System.Drawing.Color.Transparent
-        Me.GanzhiLabel.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.GanzhiLabel.Font = New System.Drawing.Font("Microsoft YaHei", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.GanzhiLabel.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.GanzhiLabel.Location = New System.Drawing.Point(172, 62)
-        Me.GanzhiLabel.Name = "Label50"
-        Me.GanzhiLabel.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.GanzhiLabel.Size = New System.Drawing.Size(26, 22)
-        Me.GanzhiLabel.TabIndex = 83
-        Me.GanzhiLabel.Text = "→"
-        Me.BalloonTips.SetToolTip(Me.GanzhiLabel, "增加日期")
+        Me.NextDayArrow.AutoSize = True
+        Me.NextDayArrow.BackColor = System.Drawing.Color.Transparent
+        Me.NextDayArrow.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.NextDayArrow.Font = New System.Drawing.Font("Microsoft YaHei", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.NextDayArrow.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.NextDayArrow.Location = New System.Drawing.Point(172, 62)
+        Me.NextDayArrow.Name = "Label50"
+        Me.NextDayArrow.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.NextDayArrow.Size = New System.Drawing.Size(26, 22)
+        Me.NextDayArrow.TabIndex = 83
+        Me.NextDayArrow.Text = "→"
+        Me.BalloonTips.SetToolTip(Me.NextDayArrow, "增加日期")
         '
-        'ConflictLabel
+        'PreviousDayArrow
         '
-        Me.ConflictLabel.AutoSize = True
-        Me.ConflictLabel.BackColor = System.Drawing.Color.Transparent
-        Me.ConflictLabel.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.ConflictLabel.Font = New System.Drawing.Font("Microsoft YaHei", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.ConflictLabel.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.ConflictLabel.Location = New System.Drawing.Point(144, 62)
-        Me.ConflictLabel.Name = "Label49"
-        Me.ConflictLabel.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.ConflictLabel.Size = New System.Drawing.Size(26, 22)
-        Me.ConflictLabel.TabIndex = 82
-        Me.ConflictLabel.Text = "←"
-        Me.BalloonTips.SetToolTip(Me.ConflictLabel, "减少日期")
+        Me.PreviousDayArrow.AutoSize = True
+        Me.PreviousDayArrow.BackColor = System.Drawing.Color.Transparent
+        Me.PreviousDayArrow.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.PreviousDayArrow.Font = New System.Drawing.Font("Microsoft YaHei", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.PreviousDayArrow.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.PreviousDayArrow.Location = New System.Drawing.Point(144, 62)
+        Me.PreviousDayArrow.Name = "Label49"
+        Me.PreviousDayArrow.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.PreviousDayArrow.Size = New System.Drawing.Size(26, 22)
+        Me.PreviousDayArrow.TabIndex = 82
+        Me.PreviousDayArrow.Text = "←"
+        Me.BalloonTips.SetToolTip(Me.PreviousDayArrow, "减少日期")
         '
-        'AdviceLabel
+        'NextMonthArrow
         '
-        Me.AdviceLabel.AutoSize = True
-        Me.AdviceLabel.BackColor = System.Drawing.Color.Transparent
-        Me.AdviceLabel.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.AdviceLabel.Font = New System.Drawing.Font("Microsoft YaHei", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.AdviceLabel.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.AdviceLabel.Location = New System.Drawing.Point(172, 35)
-        Me.AdviceLabel.Name = "Label48"
-        Me.AdviceLabel.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.AdviceLabel.Size = New System.Drawing.Size(26, 22)
-        Me.AdviceLabel.TabIndex = 81
-        Me.AdviceLabel.Text = "→"
-        Me.BalloonTips.SetToolTip(Me.AdviceLabel, "增加月份")
+        Me.NextMonthArrow.AutoSize = True
+        Me.NextMonthArrow.BackColor = System.Drawing.Color.Transparent
+        Me.NextMonthArrow.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.NextMonthArrow.Font = New System.Drawing.Font("Microsoft YaHei", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.NextMonthArrow.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.NextMonthArrow.Location = New System.Drawing.Point(172, 35)
+        Me.NextMonthArrow.Name = "Label48"
+        Me.NextMonthArrow.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.NextMonthArrow.Size = New System.Drawing.Size(26, 22)
+        Me.NextMonthArrow.TabIndex = 81
+        Me.NextMonthArrow.Text = "→"
+        Me.BalloonTips.SetToolTip(Me.NextMonthArrow, "增加月份")
         '
-        'SuitableLabel
+        'PreviousMonthArrow
         '
-        Me.SuitableLabel.AutoSize = True
-        Me.SuitableLabel.BackColor = System.Drawing.Color.Transparent
-        Me.SuitableLabel.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.SuitableLabel.Font = New System.Drawing.Font("Microsoft YaHei", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.SuitableLabel.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.SuitableLabel.Location = New System.Drawing.Point(144, 35)
-        Me.SuitableLabel.Name = "Label47"
-        Me.SuitableLabel.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.SuitableLabel.Size = New System.Drawing.Size(26, 22)
-        Me.SuitableLabel.TabIndex = 80
-        Me.SuitableLabel.Text = "←"
-        Me.BalloonTips.SetToolTip(Me.SuitableLabel, "减少月份")
+        Me.PreviousMonthArrow.AutoSize = True
+        Me.PreviousMonthArrow.BackColor = System.Drawing.Color.Transparent
+        Me.PreviousMonthArrow.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.PreviousMonthArrow.Font = New System.Drawing.Font("Microsoft YaHei", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.PreviousMonthArrow.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.PreviousMonthArrow.Location = New System.Drawing.Point(144, 35)
+        Me.PreviousMonthArrow.Name = "Label47"
+        Me.PreviousMonthArrow.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.PreviousMonthArrow.Size = New System.Drawing.Size(26, 22)
+        Me.PreviousMonthArrow.TabIndex = 80
+        Me.PreviousMonthArrow.Text = "←"
+        Me.BalloonTips.SetToolTip(Me.PreviousMonthArrow, "减少月份")
         '
-        'TipLabel
+        'NextYearArrow
         '
-        Me.TipLabel.AutoSize = True
-        Me.TipLabel.BackColor = System.Drawing.Color.Transparent
-        Me.TipLabel.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.TipLabel.Font = New System.Drawing.Font("Microsoft YaHei", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.TipLabel.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.TipLabel.Location = New System.Drawing.Point(172, 7)
-        Me.TipLabel.Name = "Label46"
-        Me.TipLabel.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.TipLabel.Size = New System.Drawing.Size(26, 22)
-        Me.TipLabel.TabIndex = 79
-        Me.TipLabel.Text = "→"
-        Me.BalloonTips.SetToolTip(Me.TipLabel, "增加年份")
+        Me.NextYearArrow.AutoSize = True
+        Me.NextYearArrow.BackColor = System.Drawing.Color.Transparent
+        Me.NextYearArrow.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.NextYearArrow.Font = New System.Drawing.Font("Microsoft YaHei", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.NextYearArrow.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.NextYearArrow.Location = New System.Drawing.Point(172, 7)
+        Me.NextYearArrow.Name = "Label46"
+        Me.NextYearArrow.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.NextYearArrow.Size = New System.Drawing.Size(26, 22)
+        Me.NextYearArrow.TabIndex = 79
+        Me.NextYearArrow.Text = "→"
+        Me.BalloonTips.SetToolTip(Me.NextYearArrow, "增加年份")
         '
-        'HintLabel
+        'PreviousYearArrow
         '
-        Me.HintLabel.AutoSize = True
-        Me.HintLabel.BackColor = System.Drawing.Color.Transparent
-        Me.HintLabel.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.HintLabel.Font = New System.Drawing.Font("Microsoft YaHei", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.HintLabel.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.HintLabel.Location = New System.Drawing.Point(144, 7)
-        Me.HintLabel.Name = "Label45"
-        Me.HintLabel.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.HintLabel.Size = New System.Drawing.Size(26, 22)
-        Me.HintLabel.TabIndex = 78
-        Me.HintLabel.Text = "←"
-        Me.BalloonTips.SetToolTip(Me.HintLabel, "减少年份")
+        Me.PreviousYearArrow.AutoSize = True
+        Me.PreviousYearArrow.BackColor = System.Drawing.Color.Transparent
+        Me.PreviousYearArrow.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.PreviousYearArrow.Font = New System.Drawing.Font("Microsoft YaHei", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.PreviousYearArrow.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.PreviousYearArrow.Location = New System.Drawing.Point(144, 7)
+        Me.PreviousYearArrow.Name = "Label45"
+        Me.PreviousYearArrow.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.PreviousYearArrow.Size = New System.Drawing.Size(26, 22)
+        Me.PreviousYearArrow.TabIndex = 78
+        Me.PreviousYearArrow.Text = "←"
+        Me.BalloonTips.SetToolTip(Me.PreviousYearArrow, "减少年份")
         '
         'HelpHints
         '
@@ -1746,11 +1746,11 @@ Partial Class AuspiciousDayForm
         Me.Panel5.Controls.Add(Me.Label35)
         Me.Panel5.Controls.Add(Me.Label36)
         Me.Panel5.Controls.Add(Me.Label37)
-        Me.Panel5.Controls.Add(Me.YearLabel)
-        Me.Panel5.Controls.Add(Me.MonthLabel)
-        Me.Panel5.Controls.Add(Me.DayLabel)
-        Me.Panel5.Controls.Add(Me.WeekdayLabel)
-        Me.Panel5.Controls.Add(Me.LunarDateLabel)
+        Me.Panel5.Controls.Add(Me.JoyGodDirectionLabel)
+        Me.Panel5.Controls.Add(Me.FortuneGodCaption)
+        Me.Panel5.Controls.Add(Me.WealthGodCaption)
+        Me.Panel5.Controls.Add(Me.JoyGodCaption)
+        Me.Panel5.Controls.Add(Me.DirectionsCaption)
         Me.Panel5.Cursor = System.Windows.Forms.Cursors.Default
         Me.Panel5.ForeColor = System.Drawing.SystemColors.WindowText
         Me.Panel5.Location = New System.Drawing.Point(0, 445)
@@ -1816,126 +1816,126 @@ Partial Class AuspiciousDayForm
         Me.Label37.TabIndex = 30
         Me.Label37.Text = "西北"
         '
-        'YearLabel
+        'JoyGodDirectionLabel
         '
-        Me.YearLabel.AutoSize = True
-        Me.YearLabel.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
-        Me.YearLabel.Cursor = System.Windows.Forms.Cursors.Default
-        Me.YearLabel.Font = New System.Drawing.Font("Microsoft YaHei", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.YearLabel.ForeColor = System.Drawing.Color.Red
-        Me.YearLabel.Location = New System.Drawing.Point(215, 2)
-        Me.YearLabel.Name = "Label20"
-        Me.YearLabel.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.YearLabel.Size = New System.Drawing.Size(37, 20)
-        Me.YearLabel.TabIndex = 29
-        Me.YearLabel.Text = "西北"
+        Me.JoyGodDirectionLabel.AutoSize = True
+        Me.JoyGodDirectionLabel.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.JoyGodDirectionLabel.Cursor = System.Windows.Forms.Cursors.Default
+        Me.JoyGodDirectionLabel.Font = New System.Drawing.Font("Microsoft YaHei", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.JoyGodDirectionLabel.ForeColor = System.Drawing.Color.Red
+        Me.JoyGodDirectionLabel.Location = New System.Drawing.Point(215, 2)
+        Me.JoyGodDirectionLabel.Name = "Label20"
+        Me.JoyGodDirectionLabel.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.JoyGodDirectionLabel.Size = New System.Drawing.Size(37, 20)
+        Me.JoyGodDirectionLabel.TabIndex = 29
+        Me.JoyGodDirectionLabel.Text = "西北"
         '
-        'MonthLabel
+        'FortuneGodCaption
         '
-        Me.MonthLabel.AutoSize = True
-        Me.MonthLabel.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
-        Me.MonthLabel.Cursor = System.Windows.Forms.Cursors.Default
-        Me.MonthLabel.Font = New System.Drawing.Font("Microsoft YaHei", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.MonthLabel.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.MonthLabel.Location = New System.Drawing.Point(113, 40)
-        Me.MonthLabel.Name = "Label19"
-        Me.MonthLabel.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.MonthLabel.Size = New System.Drawing.Size(65, 20)
-        Me.MonthLabel.TabIndex = 28
-        Me.MonthLabel.Text = "福神方位"
+        Me.FortuneGodCaption.AutoSize = True
+        Me.FortuneGodCaption.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.FortuneGodCaption.Cursor = System.Windows.Forms.Cursors.Default
+        Me.FortuneGodCaption.Font = New System.Drawing.Font("Microsoft YaHei", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.FortuneGodCaption.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.FortuneGodCaption.Location = New System.Drawing.Point(113, 40)
+        Me.FortuneGodCaption.Name = "Label19"
+        Me.FortuneGodCaption.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.FortuneGodCaption.Size = New System.Drawing.Size(65, 20)
+        Me.FortuneGodCaption.TabIndex = 28
+        Me.FortuneGodCaption.Text = "福神方位"
         '
-        'DayLabel
+        'WealthGodCaption
         '
-        Me.DayLabel.AutoSize = True
-        Me.DayLabel.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
-        Me.DayLabel.Cursor = System.Windows.Forms.Cursors.Default
-        Me.DayLabel.Font = New System.Drawing.Font("Microsoft YaHei", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.DayLabel.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.DayLabel.Location = New System.Drawing.Point(113, 21)
-        Me.DayLabel.Name = "Label18"
-        Me.DayLabel.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.DayLabel.Size = New System.Drawing.Size(65, 20)
-        Me.DayLabel.TabIndex = 27
-        Me.DayLabel.Text = "财神方位"
+        Me.WealthGodCaption.AutoSize = True
+        Me.WealthGodCaption.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.WealthGodCaption.Cursor = System.Windows.Forms.Cursors.Default
+        Me.WealthGodCaption.Font = New System.Drawing.Font("Microsoft YaHei", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.WealthGodCaption.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.WealthGodCaption.Location = New System.Drawing.Point(113, 21)
+        Me.WealthGodCaption.Name = "Label18"
+        Me.WealthGodCaption.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.WealthGodCaption.Size = New System.Drawing.Size(65, 20)
+        Me.WealthGodCaption.TabIndex = 27
+        Me.WealthGodCaption.Text = "财神方位"
         '
-        'WeekdayLabel
+        'JoyGodCaption
         '
-        Me.WeekdayLabel.AutoSize = True
-        Me.WeekdayLabel.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
-        Me.WeekdayLabel.Cursor = System.Windows.Forms.Cursors.Default
-        Me.WeekdayLabel.Font = New System.Drawing.Font("Microsoft YaHei", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.WeekdayLabel.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.WeekdayLabel.Location = New System.Drawing.Point(113, 2)
-        Me.WeekdayLabel.Name = "Label17"
-        Me.WeekdayLabel.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.WeekdayLabel.Size = New System.Drawing.Size(65, 20)
-        Me.WeekdayLabel.TabIndex = 26
-        Me.WeekdayLabel.Text = "喜神方位"
+        Me.JoyGodCaption.AutoSize = True
+        Me.JoyGodCaption.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.JoyGodCaption.Cursor = System.Windows.Forms.Cursors.Default
+        Me.JoyGodCaption.Font = New System.Drawing.Font("Microsoft YaHei", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.JoyGodCaption.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.JoyGodCaption.Location = New System.Drawing.Point(113, 2)
+        Me.JoyGodCaption.Name = "Label17"
+        Me.JoyGodCaption.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.JoyGodCaption.Size = New System.Drawing.Size(65, 20)
+        Me.JoyGodCaption.TabIndex = 26
+        Me.JoyGodCaption.Text = "喜神方位"
         '
-        'LunarDateLabel
+        'DirectionsCaption
         '
-        Me.LunarDateLabel.AutoSize = True
-        Me.LunarDateLabel.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
-        Me.LunarDateLabel.Cursor = System.Windows.Forms.Cursors.Default
-        Me.LunarDateLabel.Font = New System.Drawing.Font("LiSu", 26.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.LunarDateLabel.ForeColor = System.Drawing.Color.Red
-        Me.LunarDateLabel.Location = New System.Drawing.Point(10, 24)
-        Me.LunarDateLabel.Name = "Label16"
-        Me.LunarDateLabel.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.LunarDateLabel.Size = New System.Drawing.Size(89, 35)
-        Me.LunarDateLabel.TabIndex = 25
-        Me.LunarDateLabel.Text = "吉方"
+        Me.DirectionsCaption.AutoSize = True
+        Me.DirectionsCaption.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.DirectionsCaption.Cursor = System.Windows.Forms.Cursors.Default
+        Me.DirectionsCaption.Font = New System.Drawing.Font("LiSu", 26.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.DirectionsCaption.ForeColor = System.Drawing.Color.Red
+        Me.DirectionsCaption.Location = New System.Drawing.Point(10, 24)
+        Me.DirectionsCaption.Name = "Label16"
+        Me.DirectionsCaption.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.DirectionsCaption.Size = New System.Drawing.Size(89, 35)
+        Me.DirectionsCaption.TabIndex = 25
+        Me.DirectionsCaption.Text = "吉方"
         '
-        'LunarPanel
+        'DatePanel
         '
-        Me.LunarPanel.Controls.Add(Me.FortuneLabel)
-        Me.LunarPanel.Controls.Add(Me.AvoidLabel)
-        Me.LunarPanel.Controls.Add(Me.GanzhiLabel)
-        Me.LunarPanel.Controls.Add(Me.ZodiacLabel)
-        Me.LunarPanel.Controls.Add(Me.ConflictLabel)
-        Me.LunarPanel.Controls.Add(Me.YearBox)
-        Me.LunarPanel.Controls.Add(Me.AdviceLabel)
-        Me.LunarPanel.Controls.Add(Me.MonthBox)
-        Me.LunarPanel.Controls.Add(Me.SuitableLabel)
-        Me.LunarPanel.Controls.Add(Me.DayBox)
-        Me.LunarPanel.Controls.Add(Me.TipLabel)
-        Me.LunarPanel.Controls.Add(Me.CalcButton)
-        Me.LunarPanel.Controls.Add(Me.HintLabel)
-        Me.LunarPanel.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!)
-        Me.LunarPanel.Location = New System.Drawing.Point(342, 24)
-        Me.LunarPanel.Name = "Panel1"
-        Me.LunarPanel.Size = New System.Drawing.Size(238, 143)
-        Me.LunarPanel.TabIndex = 72
+        Me.DatePanel.Controls.Add(Me.YearCaption)
+        Me.DatePanel.Controls.Add(Me.MonthCaption)
+        Me.DatePanel.Controls.Add(Me.NextDayArrow)
+        Me.DatePanel.Controls.Add(Me.DayCaption)
+        Me.DatePanel.Controls.Add(Me.PreviousDayArrow)
+        Me.DatePanel.Controls.Add(Me.YearBox)
+        Me.DatePanel.Controls.Add(Me.NextMonthArrow)
+        Me.DatePanel.Controls.Add(Me.MonthBox)
+        Me.DatePanel.Controls.Add(Me.PreviousMonthArrow)
+        Me.DatePanel.Controls.Add(Me.DayBox)
+        Me.DatePanel.Controls.Add(Me.NextYearArrow)
+        Me.DatePanel.Controls.Add(Me.CalcButton)
+        Me.DatePanel.Controls.Add(Me.PreviousYearArrow)
+        Me.DatePanel.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!)
+        Me.DatePanel.Location = New System.Drawing.Point(342, 24)
+        Me.DatePanel.Name = "Panel1"
+        Me.DatePanel.Size = New System.Drawing.Size(238, 143)
+        Me.DatePanel.TabIndex = 72
         '
-        'FortuneLabel
+        'YearCaption
         '
-        Me.FortuneLabel.AutoSize = True
-        Me.FortuneLabel.Font = New System.Drawing.Font("Microsoft YaHei", 9.0!)
-        Me.FortuneLabel.Location = New System.Drawing.Point(30, 9)
-        Me.FortuneLabel.Name = "Label1"
-        Me.FortuneLabel.Size = New System.Drawing.Size(32, 17)
-        Me.FortuneLabel.TabIndex = 71
-        Me.FortuneLabel.Text = "年："
+        Me.YearCaption.AutoSize = True
+        Me.YearCaption.Font = New System.Drawing.Font("Microsoft YaHei", 9.0!)
+        Me.YearCaption.Location = New System.Drawing.Point(30, 9)
+        Me.YearCaption.Name = "Label1"
+        Me.YearCaption.Size = New System.Drawing.Size(32, 17)
+        Me.YearCaption.TabIndex = 71
+        Me.YearCaption.Text = "年："
         '
-        'AvoidLabel
+        'MonthCaption
         '
-        Me.AvoidLabel.AutoSize = True
-        Me.AvoidLabel.Font = New System.Drawing.Font("Microsoft YaHei", 9.0!)
-        Me.AvoidLabel.Location = New System.Drawing.Point(30, 38)
-        Me.AvoidLabel.Name = "Label2"
-        Me.AvoidLabel.Size = New System.Drawing.Size(32, 17)
-        Me.AvoidLabel.TabIndex = 72
-        Me.AvoidLabel.Text = "月："
+        Me.MonthCaption.AutoSize = True
+        Me.MonthCaption.Font = New System.Drawing.Font("Microsoft YaHei", 9.0!)
+        Me.MonthCaption.Location = New System.Drawing.Point(30, 38)
+        Me.MonthCaption.Name = "Label2"
+        Me.MonthCaption.Size = New System.Drawing.Size(32, 17)
+        Me.MonthCaption.TabIndex = 72
+        Me.MonthCaption.Text = "月："
         '
-        'ZodiacLabel
+        'DayCaption
         '
-        Me.ZodiacLabel.AutoSize = True
-        Me.ZodiacLabel.Font = New System.Drawing.Font("Microsoft YaHei", 9.0!)
-        Me.ZodiacLabel.Location = New System.Drawing.Point(30, 65)
-        Me.ZodiacLabel.Name = "Label3"
-        Me.ZodiacLabel.Size = New System.Drawing.Size(32, 17)
-        Me.ZodiacLabel.TabIndex = 66
-        Me.ZodiacLabel.Text = "日："
+        Me.DayCaption.AutoSize = True
+        Me.DayCaption.Font = New System.Drawing.Font("Microsoft YaHei", 9.0!)
+        Me.DayCaption.Location = New System.Drawing.Point(30, 65)
+        Me.DayCaption.Name = "Label3"
+        Me.DayCaption.Size = New System.Drawing.Size(32, 17)
+        Me.DayCaption.TabIndex = 66
+        Me.DayCaption.Text = "日："
         '
         'YearBox
         '
@@ -1994,39 +1994,39 @@ Partial Class AuspiciousDayForm
         Me.CalcButton.TextAlign = System.Drawing.ContentAlignment.TopCenter
         Me.CalcButton.UseVisualStyleBackColor = False
         '
-        'ResultPanel
+        'MonthNotePanel
         '
-        Me.ResultPanel.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
-        Me.ResultPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.ResultPanel.Controls.Add(Me.FooterLabel)
-        Me.ResultPanel.Cursor = System.Windows.Forms.Cursors.Default
-        Me.ResultPanel.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.ResultPanel.Location = New System.Drawing.Point(341, 152)
-        Me.ResultPanel.Name = "Picture6"
-        Me.ResultPanel.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.ResultPanel.Size = New System.Drawing.Size(242, 378)
-        Me.ResultPanel.TabIndex = 73
-        Me.ResultPanel.TabStop = True
+        Me.MonthNotePanel.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.MonthNotePanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.MonthNotePanel.Controls.Add(Me.MonthNoteLabel)
+        Me.MonthNotePanel.Cursor = System.Windows.Forms.Cursors.Default
+        Me.MonthNotePanel.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.MonthNotePanel.Location = New System.Drawing.Point(341, 152)
+        Me.MonthNotePanel.Name = "Picture6"
+        Me.MonthNotePanel.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.MonthNotePanel.Size = New System.Drawing.Size(242, 378)
+        Me.MonthNotePanel.TabIndex = 73
+        Me.MonthNotePanel.TabStop = True
         '
-        'FooterLabel
+        'MonthNoteLabel
         '
-        Me.FooterLabel.BackColor = System.Drawing.Color.Transparent
-        Me.FooterLabel.Cursor = System.Windows.Forms.Cursors.Default
-        Me.FooterLabel.Font = New System.Drawing.Font("Microsoft YaHei", 9.0!)
-        Me.FooterLabel.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.FooterLabel.Location = New System.Drawing.Point(0, 1)
-        Me.FooterLabel.Name = "Label51"
-        Me.FooterLabel.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.FooterLabel.Size = New System.Drawing.Size(240, 373)
-        Me.FooterLabel.TabIndex = 62
+        Me.MonthNoteLabel.BackColor = System.Drawing.Color.Transparent
+        Me.MonthNoteLabel.Cursor = System.Windows.Forms.Cursors.Default
+        Me.MonthNoteLabel.Font = New System.Drawing.Font("Microsoft YaHei", 9.0!)
+        Me.MonthNoteLabel.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.MonthNoteLabel.Location = New System.Drawing.Point(0, 1)
+        Me.MonthNoteLabel.Name = "Label51"
+        Me.MonthNoteLabel.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.MonthNoteLabel.Size = New System.Drawing.Size(240, 373)
+        Me.MonthNoteLabel.TabIndex = 62
         '
         'AuspiciousDayForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(584, 530)
-        Me.Controls.Add(Me.ResultPanel)
-        Me.Controls.Add(Me.LunarPanel)
+        Me.Controls.Add(Me.MonthNotePanel)
+        Me.Controls.Add(Me.DatePanel)
         Me.Controls.Add(Me.Panel5)
         Me.Controls.Add(Me.Panel4)
         Me.Controls.Add(Me.Panel3)
@@ -2050,9 +2050,9 @@ Partial Class AuspiciousDayForm
         Me.Panel4.PerformLayout()
         Me.Panel5.ResumeLayout(False)
         Me.Panel5.PerformLayout()
-        Me.LunarPanel.ResumeLayout(False)
-        Me.LunarPanel.PerformLayout()
-        Me.ResultPanel.ResumeLayout(False)
+        Me.DatePanel.ResumeLayout(False)
+        Me.DatePanel.PerformLayout()
+        Me.MonthNotePanel.ResumeLayout(False)
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

@@ -42,27 +42,27 @@ Partial Friend Class AuspiciousDayForm
     Friend WithEvents HourNameMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CalendarData As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents TitleLabel As System.Windows.Forms.Label
-    Public WithEvents YearLabel As System.Windows.Forms.Label
-    Public WithEvents MonthLabel As System.Windows.Forms.Label
-    Public WithEvents DayLabel As System.Windows.Forms.Label
-    Public WithEvents WeekdayLabel As System.Windows.Forms.Label
-    Public WithEvents LunarDateLabel As System.Windows.Forms.Label
-    Friend WithEvents LunarPanel As System.Windows.Forms.Panel
-    Friend WithEvents FortuneLabel As System.Windows.Forms.Label
-    Friend WithEvents AvoidLabel As System.Windows.Forms.Label
-    Public WithEvents GanzhiLabel As System.Windows.Forms.Label
-    Friend WithEvents ZodiacLabel As System.Windows.Forms.Label
-    Public WithEvents ConflictLabel As System.Windows.Forms.Label
+    Public WithEvents JoyGodDirectionLabel As System.Windows.Forms.Label
+    Public WithEvents FortuneGodCaption As System.Windows.Forms.Label
+    Public WithEvents WealthGodCaption As System.Windows.Forms.Label
+    Public WithEvents JoyGodCaption As System.Windows.Forms.Label
+    Public WithEvents DirectionsCaption As System.Windows.Forms.Label
+    Friend WithEvents DatePanel As System.Windows.Forms.Panel
+    Friend WithEvents YearCaption As System.Windows.Forms.Label
+    Friend WithEvents MonthCaption As System.Windows.Forms.Label
+    Public WithEvents NextDayArrow As System.Windows.Forms.Label
+    Friend WithEvents DayCaption As System.Windows.Forms.Label
+    Public WithEvents PreviousDayArrow As System.Windows.Forms.Label
     Public WithEvents YearBox As System.Windows.Forms.ComboBox
-    Public WithEvents AdviceLabel As System.Windows.Forms.Label
+    Public WithEvents NextMonthArrow As System.Windows.Forms.Label
     Public WithEvents MonthBox As System.Windows.Forms.ComboBox
-    Public WithEvents SuitableLabel As System.Windows.Forms.Label
+    Public WithEvents PreviousMonthArrow As System.Windows.Forms.Label
     Public WithEvents DayBox As System.Windows.Forms.ComboBox
-    Public WithEvents TipLabel As System.Windows.Forms.Label
+    Public WithEvents NextYearArrow As System.Windows.Forms.Label
     Public WithEvents CalcButton As System.Windows.Forms.Button
-    Public WithEvents HintLabel As System.Windows.Forms.Label
-    Public WithEvents ResultPanel As System.Windows.Forms.Panel
-    Public WithEvents FooterLabel As System.Windows.Forms.Label
+    Public WithEvents PreviousYearArrow As System.Windows.Forms.Label
+    Public WithEvents MonthNotePanel As System.Windows.Forms.Panel
+    Public WithEvents MonthNoteLabel As System.Windows.Forms.Label
     ''' <summary>
     ''' Shown instead of a result when a date other than today is chosen and AppSettings.大事不宜 is not
     ''' set.
@@ -71,8 +71,8 @@ Partial Friend Class AuspiciousDayForm
 
     Private Sub OnCalcButtonClick(sender As Object, e As EventArgs) Handles CalcButton.Click
         ' Holds the day rating text. It is set from the ratio and may be overridden to 不吉 below.
-        Dim i As String = ""
-        cal2()
+        Dim rating As String = ""
+        ReadDateBoxes()
         AlmanacRules.ResetEntries()
         ' Hour and minute come from the current clock time, not the chosen date. They feed
         ' ComputeMonthInfo below.
@@ -84,7 +84,7 @@ Partial Friend Class AuspiciousDayForm
         Dim d As Date
         Try
             ' An impossible date such as February 30 throws here. The message is shown and nothing
-            ' is displayed, but cal2 and ResetEntries have already run.
+            ' is displayed, but ReadDateBoxes and ResetEntries have already run.
             d = CDate(CalendarTables.年 & "-" & CalendarTables.月 & "-" & CalendarTables.日)
         Catch
             MessageBox.Show("日期不对，请重新输入。")
@@ -225,26 +225,23 @@ Partial Friend Class AuspiciousDayForm
             ' The three ranges cover every ratio, so the rating is never left empty once this
             ' block has run.
             If ratio >= 2 Then
-                i = "大吉"
+                rating = "大吉"
             End If
             If ratio < 2 And ratio >= 1 Then
-                i = "中吉"
+                rating = "中吉"
             End If
             If ratio < 1 Then
-                i = "平日"
+                rating = "平日"
             End If
 
-            Dim tdd As Date
             Dim s As String
             Try
                 ' Or, unlike OrElse, evaluates every check even after one is already true. So all
                 ' of them run before the label fields below are read.
                 Dim isBadDay As Boolean = AlmanacRules.IsYangGongTaboo(CalendarTables.LunarMonth, CalendarTables.LunarDay) Or AlmanacRules.IsTenEvilDay(CalendarTables.干支(1), CalendarTables.LunarMonth, dayPillar) Or AlmanacRules.IsUpShuo(CalendarTables.干支(1), dayPillar) Or AlmanacRules.IsFourSeparation(CalendarTables.月, CalendarTables.日) Or AlmanacRules.IsFourExtinction(CalendarTables.月, CalendarTables.日) Or AlmanacRules.IsYearBreak(CalendarTables.干支(2), CalendarTables.干支(6)) Or AlmanacRules.IsMonthBreak(CalendarTables.干支(4), CalendarTables.干支(6))
-                ' This is the same date parsed earlier, now used for the eclipse check.
-                tdd = CDate(CalendarTables.年 & "-" & CalendarTables.月 & "-" & CalendarTables.日)
                 ' A bad day overrides the ratio rating. The avoid text is replaced by the joined
                 ' labels plus "，大事不宜。", the suitable list is cleared, and the rating becomes 不吉.
-                If isBadDay Or AlmanacRules.IsEclipseDate(tdd) Then
+                If isBadDay Or AlmanacRules.IsEclipseDate(d) Then
                     s = "日值"
                     If AlmanacRules.YearBreakLabel <> "" Then s &= AlmanacRules.YearBreakLabel & "、"
                     If AlmanacRules.MonthBreakLabel <> "" Then s &= AlmanacRules.MonthBreakLabel & "、"
@@ -258,7 +255,7 @@ Partial Friend Class AuspiciousDayForm
                     If Strings.Right(s, 1) = "、" Then s = Strings.Left(s, Len(s) - 1)
                     AlmanacRules.DayEntries(CalendarTables.LunarDay) = s & "，大事不宜。"
                     AlmanacRules.SuitableEntries(CalendarTables.LunarDay) = ""
-                    i = "不吉"
+                    rating = "不吉"
                 End If
             Catch
                 MessageBox.Show("日期不对，请重新输入。")
@@ -276,17 +273,17 @@ Partial Friend Class AuspiciousDayForm
             Label19.Text = CalendarTables.WeekdayNames(weekdayIndex)
             Label18.Text = dayPillar & "日(" & AlmanacTaboos.GetGanzhiPhrase(dayPillar) & ")"
 
-            Label23.Text = i
+            Label23.Text = rating
             ' Rating colours: 大吉 and 中吉 are red, 平日 is dark red, and 不吉 is black.
-            If i = "大吉" Or i = "中吉" Then Label23.ForeColor = Color.Red
-            If i = "平日" Then Label23.ForeColor = Color.DarkRed
-            If i = "不吉" Then Label23.ForeColor = Color.Black
+            If rating = "大吉" Or rating = "中吉" Then Label23.ForeColor = Color.Red
+            If rating = "平日" Then Label23.ForeColor = Color.DarkRed
+            If rating = "不吉" Then Label23.ForeColor = Color.Black
             ' The clashing zodiac is derived from the day branch.
             Label22.Text = "属" & CalendarTables.GetZodiacAnimal(CalendarTables.GetClashBranch(CalendarTables.干支(6))) & "犯冲"
             Label29.Text = AlmanacRules.SuitableEntries(CalendarTables.LunarDay)
             Label28.Text = AlmanacRules.DayEntries(CalendarTables.LunarDay)
             Label32.Text = AlmanacRules.GetHourSlotsByBranch(CalendarTables.干支(6))
-            YearLabel.Text = MarriageCalendar.GetStemCompassDirection(CalendarTables.干支(5))
+            JoyGodDirectionLabel.Text = MarriageCalendar.GetStemCompassDirection(CalendarTables.干支(5))
             Label37.Text = MarriageCalendar.GetStemDirection(CalendarTables.干支(5))
             Label36.Text = MarriageCalendar.GetStemSideDirection(CalendarTables.干支(5))
             Label16.Text = CalendarTables.MansionNames(AlmanacRules.DayMansion)
@@ -314,7 +311,7 @@ Partial Friend Class AuspiciousDayForm
             Label2.Text = CalendarTables.DayNote1
             Label1.Text = CalendarTables.DayNote2
             CalendarTables.ComputeMonthNote(CalendarTables.月, CalendarTables.LunarMonth)
-            FooterLabel.Text = CalendarTables.MonthNote
+            MonthNoteLabel.Text = CalendarTables.MonthNote
         End If
     End Sub
 
@@ -333,7 +330,7 @@ Partial Friend Class AuspiciousDayForm
         LunarCalendar.LoadCalendarData()
         CalendarTables.InitDates()
         CalendarTables.InitLaterDates()
-        IO.Directory.CreateDirectory(AppSettings.tv)
+        IO.Directory.CreateDirectory(AppSettings.DatabaseFolder)
         DatabaseSetup.EnsureDatabase()
         _statusMessage = "未注册版本只能查询当天的日期。"
         For year As Short = 1883 To 2060
@@ -359,7 +356,7 @@ Partial Friend Class AuspiciousDayForm
     ''' <summary>
     ''' Reads the three date boxes into CalendarTables.年, 月 and 日.
     ''' </summary>
-    Private Sub cal2()
+    Private Sub ReadDateBoxes()
         CalendarTables.年 = Val(YearBox.Text)
         CalendarTables.月 = Val(MonthBox.Text)
         CalendarTables.日 = Val(DayBox.Text)
@@ -369,21 +366,21 @@ Partial Friend Class AuspiciousDayForm
     ''' The arrows beside the date boxes: ← and → step the date in the boxes one year (beside 年),
     ''' one month (beside 月) or one day (beside 日) back or on, always to a real date.
     ''' </summary>
-    Private Sub OnDateArrowClick(sender As Object, e As EventArgs) Handles HintLabel.Click, TipLabel.Click, SuitableLabel.Click, AdviceLabel.Click, ConflictLabel.Click, GanzhiLabel.Click
+    Private Sub OnDateArrowClick(sender As Object, e As EventArgs) Handles PreviousYearArrow.Click, NextYearArrow.Click, PreviousMonthArrow.Click, NextMonthArrow.Click, PreviousDayArrow.Click, NextDayArrow.Click
         Dim d As Date
-        cal2()
+        ReadDateBoxes()
         Try
             d = CDate(CalendarTables.年 & "-" & CalendarTables.月 & "-" & CalendarTables.日)
         Catch
             MessageBox.Show("日期不对，请重新输入。")
             Return
         End Try
-        If sender Is HintLabel Then d = d.AddYears(-1)
-        If sender Is TipLabel Then d = d.AddYears(1)
-        If sender Is SuitableLabel Then d = d.AddMonths(-1)
-        If sender Is AdviceLabel Then d = d.AddMonths(1)
-        If sender Is ConflictLabel Then d = d.AddDays(-1)
-        If sender Is GanzhiLabel Then d = d.AddDays(1)
+        If sender Is PreviousYearArrow Then d = d.AddYears(-1)
+        If sender Is NextYearArrow Then d = d.AddYears(1)
+        If sender Is PreviousMonthArrow Then d = d.AddMonths(-1)
+        If sender Is NextMonthArrow Then d = d.AddMonths(1)
+        If sender Is PreviousDayArrow Then d = d.AddDays(-1)
+        If sender Is NextDayArrow Then d = d.AddDays(1)
         YearBox.Text = d.Year
         MonthBox.Text = d.Month
         DayBox.Text = d.Day

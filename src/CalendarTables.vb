@@ -5,7 +5,7 @@
 ''' </summary>
 Partial Module CalendarTables
     ''' <summary>
-    ''' The chosen date (set by the form's cal2) and the clock time.
+    ''' The chosen date (set by the form's ReadDateBoxes) and the clock time.
     ''' </summary>
     Public 年, 月, 日, 時, 分 As Short
     ''' <summary>

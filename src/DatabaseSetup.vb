@@ -14,7 +14,7 @@ Module DatabaseSetup
         ' A drive root such as "C:\" already ends with a separator, so a backslash is added only
         ' to longer paths.
         sourcePath = IIf(Len(My.Application.Info.DirectoryPath) > 3, My.Application.Info.DirectoryPath + "\", My.Application.Info.DirectoryPath) + "ZijiCld.mdb"
-        DatabasePath = System.IO.Path.Combine(AppSettings.tv, "zjC6ale1ndar1.mdb")
+        DatabasePath = System.IO.Path.Combine(AppSettings.DatabaseFolder, "zjC6ale1ndar1.mdb")
         ' The unpacked copy is created only when it is missing, and an existing copy is never
         ' replaced.
         If System.IO.File.Exists(DatabasePath) = False Then

@@ -12,8 +12,8 @@ Friend Module TestSupport
     ''' </summary>
     Public Sub StartModules()
         If started Then Return
-        AppSettings.tv = IO.Path.Combine(IO.Path.GetTempPath(), "zeji-tests-" & Guid.NewGuid().ToString("N"))
-        IO.Directory.CreateDirectory(AppSettings.tv)
+        AppSettings.DatabaseFolder = IO.Path.Combine(IO.Path.GetTempPath(), "zeji-tests-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(AppSettings.DatabaseFolder)
         LunarCalendar.LoadCalendarData()
         CalendarTables.InitDates()
         CalendarTables.InitLaterDates()
@@ -128,13 +128,13 @@ Public Class AlmanacWindowTests
         Using window As AuspiciousDayForm = StartWindow()
             Dim click = Sub(arrow As Label) window.GetType().GetMethod("InvokeOnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(window, {arrow, EventArgs.Empty})
             window.YearBox.Text = "2026" : window.MonthBox.Text = "12" : window.DayBox.Text = "31"
-            click(window.GanzhiLabel)
+            click(window.NextDayArrow)
             Assert.Equal({"2027", "1", "1"}, {window.YearBox.Text, window.MonthBox.Text, window.DayBox.Text})
             window.YearBox.Text = "2026" : window.MonthBox.Text = "3" : window.DayBox.Text = "31"
-            click(window.SuitableLabel)
+            click(window.PreviousMonthArrow)
             Assert.Equal({"2026", "2", "28"}, {window.YearBox.Text, window.MonthBox.Text, window.DayBox.Text})
             window.MonthBox.Text = "2" : window.DayBox.Text = "30"
-            Assert.Equal("日期不对，请重新输入。", MessageOf(Sub() click(window.TipLabel)))
+            Assert.Equal("日期不对，请重新输入。", MessageOf(Sub() click(window.NextYearArrow)))
             Assert.Equal({"2026", "2", "30"}, {window.YearBox.Text, window.MonthBox.Text, window.DayBox.Text})
         End Using
     End Sub

@@ -35,9 +35,9 @@ Public Class TextTests
         StartModules()
         Dim source As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "ZijiCld.mdb")
         Dim kept As String = source & ".kept"
-        Dim folder As String = AppSettings.tv
-        AppSettings.tv = IO.Path.Combine(folder, "unpack")
-        IO.Directory.CreateDirectory(AppSettings.tv)
+        Dim folder As String = AppSettings.DatabaseFolder
+        AppSettings.DatabaseFolder = IO.Path.Combine(folder, "unpack")
+        IO.Directory.CreateDirectory(AppSettings.DatabaseFolder)
         IO.File.Move(source, kept)
         Try
             Assert.Equal("找不到数据库文件。", MessageOf(Sub() DatabaseSetup.EnsureDatabase()))
@@ -49,14 +49,14 @@ Public Class TextTests
         Finally
             IO.File.Delete(source)
             IO.File.Move(kept, source)
-            AppSettings.tv = folder
+            AppSettings.DatabaseFolder = folder
         End Try
     End Sub
 
     <Fact>
     Public Sub PackingOverALargerFileLeavesJustTheNewArchive()
         StartModules()
-        Dim source As String = IO.Path.Combine(AppSettings.tv, "pack.db")
+        Dim source As String = IO.Path.Combine(AppSettings.DatabaseFolder, "pack.db")
         IO.File.WriteAllText(source, "textbook")
         DatabaseSetup.CompressDatabase(source, source & ".new")
         IO.File.WriteAllBytes(source & ".gz", New Byte(4095) {})
