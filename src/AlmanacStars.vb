@@ -113,12 +113,12 @@ Partial Module AlmanacStars
     Public HeavenlyThiefDay As Boolean
 
     ''' <summary>
-    ''' Months 2, 5, 8 and 11 match a branch (申, 亥, 寅, 巳), while the other months match a stem. A_1
+    ''' Months 2, 5, 8 and 11 match a branch (申, 亥, 寅, 巳), while the other months match a stem. sign
     ''' must therefore be the kind the caller's rule asks for. Month numbers outside 1 to 12 always
     ''' return False.
     ''' </summary>
-    Public Function IsNumberedStemA(ByRef A_0 As Short, ByRef A_1 As String) As Boolean
-        If (A_0 = 1 And A_1 = "丁") Or (A_0 = 2 And A_1 = "申") Or (A_0 = 3 And A_1 = "壬") Or (A_0 = 4 And A_1 = "辛") Or (A_0 = 5 And A_1 = "亥") Or (A_0 = 6 And A_1 = "甲") Or (A_0 = 7 And A_1 = "癸") Or (A_0 = 8 And A_1 = "寅") Or (A_0 = 9 And A_1 = "丙") Or (A_0 = 10 And A_1 = "乙") Or (A_0 = 11 And A_1 = "巳") Or (A_0 = 12 And A_1 = "庚") Then
+    Public Function IsNumberedStemA(ByRef month As Short, ByRef sign As String) As Boolean
+        If (month = 1 And sign = "丁") Or (month = 2 And sign = "申") Or (month = 3 And sign = "壬") Or (month = 4 And sign = "辛") Or (month = 5 And sign = "亥") Or (month = 6 And sign = "甲") Or (month = 7 And sign = "癸") Or (month = 8 And sign = "寅") Or (month = 9 And sign = "丙") Or (month = 10 And sign = "乙") Or (month = 11 And sign = "巳") Or (month = 12 And sign = "庚") Then
             Return True
         Else
             Return False
@@ -129,8 +129,8 @@ Partial Module AlmanacStars
     ''' Months with the same remainder mod 4 share one stem. Months 1, 5 and 9 give 丙, and months 2,
     ''' 6 and 10 give 甲.
     ''' </summary>
-    Public Function IsTriadicStem(ByRef A_0 As Short, ByRef A_1 As String) As Boolean
-        If ((A_0 = 1 Or A_0 = 5 Or A_0 = 9) And A_1 = "丙") Or ((A_0 = 3 Or A_0 = 7 Or A_0 = 11) And A_1 = "壬") Or ((A_0 = 2 Or A_0 = 6 Or A_0 = 10) And A_1 = "甲") Or ((A_0 = 4 Or A_0 = 8 Or A_0 = 12) And A_1 = "庚") Then
+    Public Function IsTriadicStem(ByRef month As Short, ByRef sign As String) As Boolean
+        If ((month = 1 Or month = 5 Or month = 9) And sign = "丙") Or ((month = 3 Or month = 7 Or month = 11) And sign = "壬") Or ((month = 2 Or month = 6 Or month = 10) And sign = "甲") Or ((month = 4 Or month = 8 Or month = 12) And sign = "庚") Then
             Return True
         Else
             Return False
@@ -141,10 +141,10 @@ Partial Module AlmanacStars
     ''' As in IsNumberedStemA, months 2, 5, 8 and 11 expect a branch (巳, 寅, 亥, 申) and the other
     ''' months expect a stem.
     ''' </summary>
-    Public Function IsNumberedStemB(ByRef A_0 As Short, ByRef A_1 As String) As Boolean
+    Public Function IsNumberedStemB(ByRef month As Short, ByRef sign As String) As Boolean
         ' This still pairs each month with its own value without parentheses, because VB's And
         ' binds tighter than Or. And and Or do not short-circuit, so every comparison runs.
-        If A_0 = 1 And A_1 = "壬" Or A_0 = 2 And A_1 = "巳" Or A_0 = 3 And A_1 = "丁" Or A_0 = 4 And A_1 = "丙" Or A_0 = 5 And A_1 = "寅" Or A_0 = 6 And A_1 = "己" Or A_0 = 7 And A_1 = "戊" Or A_0 = 8 And A_1 = "亥" Or A_0 = 9 And A_1 = "辛" Or A_0 = 10 And A_1 = "庚" Or A_0 = 11 And A_1 = "申" Or A_0 = 12 And A_1 = "乙" Then
+        If month = 1 And sign = "壬" Or month = 2 And sign = "巳" Or month = 3 And sign = "丁" Or month = 4 And sign = "丙" Or month = 5 And sign = "寅" Or month = 6 And sign = "己" Or month = 7 And sign = "戊" Or month = 8 And sign = "亥" Or month = 9 And sign = "辛" Or month = 10 And sign = "庚" Or month = 11 And sign = "申" Or month = 12 And sign = "乙" Then
             Return True
         Else
             Return False
@@ -155,18 +155,18 @@ Partial Module AlmanacStars
     ''' This uses the same month groups as IsTriadicStem but maps each group to a different stem.
     ''' Months 1, 5 and 9 give 辛.
     ''' </summary>
-    Public Function IsTriadicStemB(ByRef A_0 As Short, ByRef A_1 As String) As Boolean
-        If (A_0 = 1 Or A_0 = 5 Or A_0 = 9) And A_1 = "辛" Or (A_0 = 3 Or A_0 = 7 Or A_0 = 11) And A_1 = "丁" Or (A_0 = 2 Or A_0 = 6 Or A_0 = 10) And A_1 = "己" Or (A_0 = 4 Or A_0 = 8 Or A_0 = 12) And A_1 = "乙" Then
+    Public Function IsTriadicStemB(ByRef month As Short, ByRef sign As String) As Boolean
+        If (month = 1 Or month = 5 Or month = 9) And sign = "辛" Or (month = 3 Or month = 7 Or month = 11) And sign = "丁" Or (month = 2 Or month = 6 Or month = 10) And sign = "己" Or (month = 4 Or month = 8 Or month = 12) And sign = "乙" Then
             Return True
         Else
             Return False
         End If
     End Function
 
-    Public Function IsNumberedBranch(ByRef A_0 As Short, ByRef A_1 As String) As Boolean
+    Public Function IsNumberedBranch(ByRef month As Short, ByRef branch As String) As Boolean
         ' Counting 子 as 0, the branch index is (month + 9) mod 12. Month 1 gives 戌 and month 3
         ' gives 子.
-        If A_0 = 12 And A_1 = "酉" Or A_0 = 11 And A_1 = "申" Or A_0 = 10 And A_1 = "未" Or A_0 = 9 And A_1 = "午" Or A_0 = 8 And A_1 = "巳" Or A_0 = 7 And A_1 = "辰" Or A_0 = 6 And A_1 = "卯" Or A_0 = 5 And A_1 = "寅" Or A_0 = 4 And A_1 = "丑" Or A_0 = 3 And A_1 = "子" Or A_0 = 2 And A_1 = "亥" Or A_0 = 1 And A_1 = "戌" Then
+        If month = 12 And branch = "酉" Or month = 11 And branch = "申" Or month = 10 And branch = "未" Or month = 9 And branch = "午" Or month = 8 And branch = "巳" Or month = 7 And branch = "辰" Or month = 6 And branch = "卯" Or month = 5 And branch = "寅" Or month = 4 And branch = "丑" Or month = 3 And branch = "子" Or month = 2 And branch = "亥" Or month = 1 And branch = "戌" Then
             Return True
         Else
             Return False
@@ -177,8 +177,8 @@ Partial Module AlmanacStars
     ''' Months six apart share a branch. Counting 子 as 0, the index is (2m + 5) mod 12. Month 1
     ''' gives 未 and month 4 gives 丑.
     ''' </summary>
-    Public Function IsSixBranchPairA(ByRef A_0 As Short, ByRef A_1 As String) As Boolean
-        If (A_0 = 1 Or A_0 = 7) And A_1 = "未" Or (A_0 = 2 Or A_0 = 8) And A_1 = "酉" Or (A_0 = 3 Or A_0 = 9) And A_1 = "亥" Or (A_0 = 4 Or A_0 = 10) And A_1 = "丑" Or (A_0 = 5 Or A_0 = 11) And A_1 = "卯" Or (A_0 = 6 Or A_0 = 12) And A_1 = "巳" Then
+    Public Function IsSixBranchPairA(ByRef month As Short, ByRef branch As String) As Boolean
+        If (month = 1 Or month = 7) And branch = "未" Or (month = 2 Or month = 8) And branch = "酉" Or (month = 3 Or month = 9) And branch = "亥" Or (month = 4 Or month = 10) And branch = "丑" Or (month = 5 Or month = 11) And branch = "卯" Or (month = 6 Or month = 12) And branch = "巳" Then
             Return True
         Else
             Return False
@@ -189,17 +189,17 @@ Partial Module AlmanacStars
     ''' This is always three branches after IsSixBranchPairA, with index (2m + 8) mod 12. Month 1
     ''' gives 戌 and month 2 gives 子.
     ''' </summary>
-    Public Function IsSixBranchPairB(ByRef A_0 As Short, ByRef A_1 As String) As Boolean
-        If (A_0 = 1 Or A_0 = 7) And A_1 = "戌" Or (A_0 = 2 Or A_0 = 8) And A_1 = "子" Or (A_0 = 3 Or A_0 = 9) And A_1 = "寅" Or (A_0 = 4 Or A_0 = 10) And A_1 = "辰" Or (A_0 = 5 Or A_0 = 11) And A_1 = "午" Or (A_0 = 6 Or A_0 = 12) And A_1 = "申" Then
+    Public Function IsSixBranchPairB(ByRef month As Short, ByRef branch As String) As Boolean
+        If (month = 1 Or month = 7) And branch = "戌" Or (month = 2 Or month = 8) And branch = "子" Or (month = 3 Or month = 9) And branch = "寅" Or (month = 4 Or month = 10) And branch = "辰" Or (month = 5 Or month = 11) And branch = "午" Or (month = 6 Or month = 12) And branch = "申" Then
             Return True
         Else
             Return False
         End If
     End Function
 
-    Public Function IsReverseBranch(ByRef A_0 As Short, ByRef A_1 As String) As Boolean
+    Public Function IsReverseBranch(ByRef month As Short, ByRef branch As String) As Boolean
         ' Counting 子 as 0, the branch index is month mod 12. Month 1 gives 丑 and month 12 gives 子.
-        If A_0 = 12 And A_1 = "子" Or A_0 = 11 And A_1 = "亥" Or A_0 = 10 And A_1 = "戌" Or A_0 = 9 And A_1 = "酉" Or A_0 = 8 And A_1 = "申" Or A_0 = 7 And A_1 = "未" Or A_0 = 6 And A_1 = "午" Or A_0 = 5 And A_1 = "巳" Or A_0 = 4 And A_1 = "辰" Or A_0 = 3 And A_1 = "卯" Or A_0 = 2 And A_1 = "寅" Or A_0 = 1 And A_1 = "丑" Then
+        If month = 12 And branch = "子" Or month = 11 And branch = "亥" Or month = 10 And branch = "戌" Or month = 9 And branch = "酉" Or month = 8 And branch = "申" Or month = 7 And branch = "未" Or month = 6 And branch = "午" Or month = 5 And branch = "巳" Or month = 4 And branch = "辰" Or month = 3 And branch = "卯" Or month = 2 And branch = "寅" Or month = 1 And branch = "丑" Then
             Return True
         Else
             Return False
@@ -209,8 +209,8 @@ Partial Module AlmanacStars
     ''' <summary>
     ''' The index is (2m + 4) mod 12. Month 1 gives 午 and month 4 gives 子.
     ''' </summary>
-    Public Function IsSixBranchPairC(ByRef A_0 As Short, ByRef A_1 As String) As Boolean
-        If (A_0 = 1 Or A_0 = 7) And A_1 = "午" Or (A_0 = 2 Or A_0 = 8) And A_1 = "申" Or (A_0 = 3 Or A_0 = 9) And A_1 = "戌" Or (A_0 = 4 Or A_0 = 10) And A_1 = "子" Or (A_0 = 5 Or A_0 = 11) And A_1 = "寅" Or (A_0 = 6 Or A_0 = 12) And A_1 = "辰" Then
+    Public Function IsSixBranchPairC(ByRef month As Short, ByRef branch As String) As Boolean
+        If (month = 1 Or month = 7) And branch = "午" Or (month = 2 Or month = 8) And branch = "申" Or (month = 3 Or month = 9) And branch = "戌" Or (month = 4 Or month = 10) And branch = "子" Or (month = 5 Or month = 11) And branch = "寅" Or (month = 6 Or month = 12) And branch = "辰" Then
             Return True
         Else
             Return False
@@ -221,8 +221,8 @@ Partial Module AlmanacStars
     ''' The index is (2m + 2) mod 12, which is two branches before IsSixBranchPairC. Month 1 gives 辰
     ''' and month 4 gives 戌.
     ''' </summary>
-    Public Function IsSixBranchPairD(ByRef A_0 As Short, ByRef A_1 As String) As Boolean
-        If (A_0 = 1 Or A_0 = 7) And A_1 = "辰" Or (A_0 = 2 Or A_0 = 8) And A_1 = "午" Or (A_0 = 3 Or A_0 = 9) And A_1 = "申" Or (A_0 = 4 Or A_0 = 10) And A_1 = "戌" Or (A_0 = 5 Or A_0 = 11) And A_1 = "子" Or (A_0 = 6 Or A_0 = 12) And A_1 = "寅" Then
+    Public Function IsSixBranchPairD(ByRef month As Short, ByRef branch As String) As Boolean
+        If (month = 1 Or month = 7) And branch = "辰" Or (month = 2 Or month = 8) And branch = "午" Or (month = 3 Or month = 9) And branch = "申" Or (month = 4 Or month = 10) And branch = "戌" Or (month = 5 Or month = 11) And branch = "子" Or (month = 6 Or month = 12) And branch = "寅" Then
             Return True
         Else
             Return False
@@ -232,17 +232,17 @@ Partial Module AlmanacStars
     ''' <summary>
     ''' The branch comes first and the stem second, which is the reverse of the month-number checks.
     ''' </summary>
-    Public Function IsStemBranchTriad(ByRef A_0 As String, ByRef A_1 As String) As Boolean
-        If ((A_0 = "子" Or A_0 = "辰" Or A_0 = "申") And A_1 = "壬") Or ((A_0 = "丑" Or A_0 = "巳" Or A_0 = "酉") And A_1 = "庚") Or ((A_0 = "寅" Or A_0 = "午" Or A_0 = "戌") And A_1 = "丙") Or ((A_0 = "卯" Or A_0 = "未" Or A_0 = "亥") And A_1 = "甲") Then
+    Public Function IsStemBranchTriad(ByRef monthBranch As String, ByRef dayStem As String) As Boolean
+        If ((monthBranch = "子" Or monthBranch = "辰" Or monthBranch = "申") And dayStem = "壬") Or ((monthBranch = "丑" Or monthBranch = "巳" Or monthBranch = "酉") And dayStem = "庚") Or ((monthBranch = "寅" Or monthBranch = "午" Or monthBranch = "戌") And dayStem = "丙") Or ((monthBranch = "卯" Or monthBranch = "未" Or monthBranch = "亥") And dayStem = "甲") Then
             Return True
         Else
             Return False
         End If
     End Function
 
-    Public Function IsReverseBranchB(ByRef A_0 As Short, ByRef A_1 As String) As Boolean
+    Public Function IsReverseBranchB(ByRef month As Short, ByRef branch As String) As Boolean
         ' This is one branch behind IsReverseBranch. Month 1 gives 子 and month 12 gives 亥.
-        If A_0 = 12 And A_1 = "亥" Or A_0 = 11 And A_1 = "戌" Or A_0 = 10 And A_1 = "酉" Or A_0 = 9 And A_1 = "申" Or A_0 = 8 And A_1 = "未" Or A_0 = 7 And A_1 = "午" Or A_0 = 6 And A_1 = "巳" Or A_0 = 5 And A_1 = "辰" Or A_0 = 4 And A_1 = "卯" Or A_0 = 3 And A_1 = "寅" Or A_0 = 2 And A_1 = "丑" Or A_0 = 1 And A_1 = "子" Then
+        If month = 12 And branch = "亥" Or month = 11 And branch = "戌" Or month = 10 And branch = "酉" Or month = 9 And branch = "申" Or month = 8 And branch = "未" Or month = 7 And branch = "午" Or month = 6 And branch = "巳" Or month = 5 And branch = "辰" Or month = 4 And branch = "卯" Or month = 3 And branch = "寅" Or month = 2 And branch = "丑" Or month = 1 And branch = "子" Then
             Return True
         Else
             Return False
@@ -252,34 +252,34 @@ Partial Module AlmanacStars
     ''' <summary>
     ''' This list overlaps with IsSixtyCycleSecondHalf: 甲子, 乙丑, 丁卯, 戊辰 and 庚戌 pass both checks.
     ''' </summary>
-    Public Function IsSixtyCycleFirstHalf(ByRef A_0 As String) As Boolean
-        If A_0 = "甲子" Or A_0 = "乙丑" Or A_0 = "丙寅" Or A_0 = "丁卯" Or A_0 = "戊辰" Or A_0 = "己卯" Or A_0 = "庚辰" Or A_0 = "辛巳" Or A_0 = "壬午" Or A_0 = "癸未" Or A_0 = "己酉" Or A_0 = "庚戌" Or A_0 = "辛亥" Or A_0 = "壬子" Or A_0 = "癸丑" Then
+    Public Function IsSixtyCycleFirstHalf(ByRef dayPillar As String) As Boolean
+        If dayPillar = "甲子" Or dayPillar = "乙丑" Or dayPillar = "丙寅" Or dayPillar = "丁卯" Or dayPillar = "戊辰" Or dayPillar = "己卯" Or dayPillar = "庚辰" Or dayPillar = "辛巳" Or dayPillar = "壬午" Or dayPillar = "癸未" Or dayPillar = "己酉" Or dayPillar = "庚戌" Or dayPillar = "辛亥" Or dayPillar = "壬子" Or dayPillar = "癸丑" Then
             Return True
         Else
             Return False
         End If
     End Function
 
-    Public Function IsSixtyCycleSecondHalf(ByRef A_0 As String) As Boolean
-        If A_0 = "甲子" Or A_0 = "乙丑" Or A_0 = "丁卯" Or A_0 = "戊辰" Or A_0 = "辛未" Or A_0 = "己丑" Or A_0 = "辛卯" Or A_0 = "甲午" Or A_0 = "乙未" Or A_0 = "丙申" Or A_0 = "丁酉" Or A_0 = "丙午" Or A_0 = "丁未" Or A_0 = "戊申" Or A_0 = "庚戌" Or A_0 = "乙酉" Or A_0 = "乙卯" Or A_0 = "丙辰" Or A_0 = "丁巳" Or A_0 = "戊午" Or A_0 = "己未" Or A_0 = "辛酉" Or A_0 = "癸亥" Then
+    Public Function IsSixtyCycleSecondHalf(ByRef dayPillar As String) As Boolean
+        If dayPillar = "甲子" Or dayPillar = "乙丑" Or dayPillar = "丁卯" Or dayPillar = "戊辰" Or dayPillar = "辛未" Or dayPillar = "己丑" Or dayPillar = "辛卯" Or dayPillar = "甲午" Or dayPillar = "乙未" Or dayPillar = "丙申" Or dayPillar = "丁酉" Or dayPillar = "丙午" Or dayPillar = "丁未" Or dayPillar = "戊申" Or dayPillar = "庚戌" Or dayPillar = "乙酉" Or dayPillar = "乙卯" Or dayPillar = "丙辰" Or dayPillar = "丁巳" Or dayPillar = "戊午" Or dayPillar = "己未" Or dayPillar = "辛酉" Or dayPillar = "癸亥" Then
             Return True
         Else
             Return False
         End If
     End Function
 
-    Public Function IsNumberedBranchB(ByRef A_0 As Short, ByRef A_1 As String) As Boolean
+    Public Function IsNumberedBranchB(ByRef month As Short, ByRef branch As String) As Boolean
         ' Counting 子 as 0, the branch index is (month + 3) mod 12. Month 1 gives 辰 and month 9
         ' gives 子.
-        If A_0 = 1 And A_1 = "辰" Or A_0 = 2 And A_1 = "巳" Or A_0 = 3 And A_1 = "午" Or A_0 = 4 And A_1 = "未" Or A_0 = 5 And A_1 = "申" Or A_0 = 6 And A_1 = "酉" Or A_0 = 7 And A_1 = "戌" Or A_0 = 8 And A_1 = "亥" Or A_0 = 9 And A_1 = "子" Or A_0 = 10 And A_1 = "丑" Or A_0 = 11 And A_1 = "寅" Or A_0 = 12 And A_1 = "卯" Then
+        If month = 1 And branch = "辰" Or month = 2 And branch = "巳" Or month = 3 And branch = "午" Or month = 4 And branch = "未" Or month = 5 And branch = "申" Or month = 6 And branch = "酉" Or month = 7 And branch = "戌" Or month = 8 And branch = "亥" Or month = 9 And branch = "子" Or month = 10 And branch = "丑" Or month = 11 And branch = "寅" Or month = 12 And branch = "卯" Then
             Return True
         Else
             Return False
         End If
     End Function
 
-    Public Function IsStemBranchPairSet(ByRef A_0 As String, ByRef A_1 As String) As Boolean
-        If ((A_0 = "寅" Or A_0 = "卯" Or A_0 = "辰") And (A_1 = "甲" Or A_1 = "乙")) Or ((A_0 = "巳" Or A_0 = "午" Or A_0 = "未") And (A_1 = "丙" Or A_1 = "丁")) Or ((A_0 = "申" Or A_0 = "酉" Or A_0 = "戌") And (A_1 = "庚" Or A_1 = "辛")) Or ((A_0 = "亥" Or A_0 = "子" Or A_0 = "丑") And (A_1 = "壬" Or A_1 = "癸")) Then
+    Public Function IsStemBranchPairSet(ByRef monthBranch As String, ByRef dayStem As String) As Boolean
+        If ((monthBranch = "寅" Or monthBranch = "卯" Or monthBranch = "辰") And (dayStem = "甲" Or dayStem = "乙")) Or ((monthBranch = "巳" Or monthBranch = "午" Or monthBranch = "未") And (dayStem = "丙" Or dayStem = "丁")) Or ((monthBranch = "申" Or monthBranch = "酉" Or monthBranch = "戌") And (dayStem = "庚" Or dayStem = "辛")) Or ((monthBranch = "亥" Or monthBranch = "子" Or monthBranch = "丑") And (dayStem = "壬" Or dayStem = "癸")) Then
             Return True
         Else
             Return False
@@ -287,20 +287,20 @@ Partial Module AlmanacStars
     End Function
 
     ''' <summary>
-    ''' A_1 is a full two-character sixty-cycle pair, not a single stem. Each season's three
+    ''' dayPillar is a full two-character sixty-cycle pair, not a single stem. Each season's three
     ''' branches match one pair; for example, 午 matches 甲午.
     ''' </summary>
-    Public Function IsStemBranchPairSetB(ByRef A_0 As String, ByRef A_1 As String) As Boolean
-        If ((A_0 = "寅" Or A_0 = "卯" Or A_0 = "辰") And A_1 = "戊寅") Or ((A_0 = "巳" Or A_0 = "午" Or A_0 = "未") And A_1 = "甲午") Or ((A_0 = "申" Or A_0 = "酉" Or A_0 = "戌") And A_1 = "戊申") Or ((A_0 = "亥" Or A_0 = "子" Or A_0 = "丑") And A_1 = "甲子") Then
+    Public Function IsStemBranchPairSetB(ByRef monthBranch As String, ByRef dayPillar As String) As Boolean
+        If ((monthBranch = "寅" Or monthBranch = "卯" Or monthBranch = "辰") And dayPillar = "戊寅") Or ((monthBranch = "巳" Or monthBranch = "午" Or monthBranch = "未") And dayPillar = "甲午") Or ((monthBranch = "申" Or monthBranch = "酉" Or monthBranch = "戌") And dayPillar = "戊申") Or ((monthBranch = "亥" Or monthBranch = "子" Or monthBranch = "丑") And dayPillar = "甲子") Then
             Return True
         Else
             Return False
         End If
     End Function
 
-    Public Function IsNumberedBranchC(ByRef A_0 As Short, ByRef A_1 As String) As Boolean
+    Public Function IsNumberedBranchC(ByRef month As Short, ByRef branch As String) As Boolean
         ' Months six apart share a branch. Months 2 and 3, and likewise 8 and 9, all give 巳.
-        If A_0 = 1 And A_1 = "午" Or A_0 = 2 And A_1 = "巳" Or A_0 = 3 And A_1 = "巳" Or A_0 = 4 And A_1 = "未" Or A_0 = 5 And A_1 = "酉" Or A_0 = 6 And A_1 = "亥" Or A_0 = 7 And A_1 = "午" Or A_0 = 8 And A_1 = "巳" Or A_0 = 9 And A_1 = "巳" Or A_0 = 10 And A_1 = "未" Or A_0 = 11 And A_1 = "酉" Or A_0 = 12 And A_1 = "亥" Then
+        If month = 1 And branch = "午" Or month = 2 And branch = "巳" Or month = 3 And branch = "巳" Or month = 4 And branch = "未" Or month = 5 And branch = "酉" Or month = 6 And branch = "亥" Or month = 7 And branch = "午" Or month = 8 And branch = "巳" Or month = 9 And branch = "巳" Or month = 10 And branch = "未" Or month = 11 And branch = "酉" Or month = 12 And branch = "亥" Then
             Return True
         Else
             Return False
