@@ -283,14 +283,14 @@ Partial Friend Class AuspiciousDayForm
             Label29.Text = AlmanacRules.SuitableEntries(CalendarTables.LunarDay)
             Label28.Text = AlmanacRules.DayEntries(CalendarTables.LunarDay)
             Label32.Text = AlmanacRules.GetHourSlotsByBranch(CalendarTables.干支(6))
-            JoyGodDirectionLabel.Text = MarriageCalendar.GetStemCompassDirection(CalendarTables.干支(5))
-            Label37.Text = MarriageCalendar.GetStemDirection(CalendarTables.干支(5))
-            Label36.Text = MarriageCalendar.GetStemSideDirection(CalendarTables.干支(5))
+            JoyGodDirectionLabel.Text = MarriageCalendar.GetJoyGodDirection(CalendarTables.干支(5))
+            Label37.Text = MarriageCalendar.GetWealthGodDirection(CalendarTables.干支(5))
+            Label36.Text = MarriageCalendar.GetFortuneGodDirection(CalendarTables.干支(5))
             Label16.Text = CalendarTables.MansionNames(AlmanacRules.DayMansion)
             Label14.Text = CalendarTables.DayOfficer
             Label26.Text = AlmanacStars.GoodStars
             Label24.Text = AlmanacStars.BadStars
-            Label34.Text = MarriageCalendar.GetPillarDirection(dayPillar)
+            Label34.Text = MarriageCalendar.GetNobleGodDirection(dayPillar)
             Label12.Text = CalendarTables.MansionNames(AlmanacRules.MonthMansion)
             ' Runs before YearStar is read on the next line, so keep this order.
             CalendarTables.ComputeYearStar(CalendarTables.年, CalendarTables.月, CalendarTables.日)

@@ -10,40 +10,40 @@ Module MarriageCalendar
     ''' conditions are independent Ifs, so if a value were ever listed twice, the last matching line
     ''' would win.
     ''' </summary>
-    Public Function GetStemDirection(ByRef A_0 As String) As String
+    Public Function GetWealthGodDirection(ByRef stem As String) As String
         Dim org As String = ""
-        If A_0 = "甲" Or A_0 = "乙" Then org = "东南"
-        If A_0 = "丙" Or A_0 = "丁" Then org = "正西"
-        If A_0 = "戊" Or A_0 = "己" Then org = "正北"
-        If A_0 = "庚" Or A_0 = "辛" Then org = "正东"
-        If A_0 = "壬" Or A_0 = "癸" Then org = "正南"
+        If stem = "甲" Or stem = "乙" Then org = "东南"
+        If stem = "丙" Or stem = "丁" Then org = "正西"
+        If stem = "戊" Or stem = "己" Then org = "正北"
+        If stem = "庚" Or stem = "辛" Then org = "正东"
+        If stem = "壬" Or stem = "癸" Then org = "正南"
         Return org
     End Function
 
-    Public Function GetStemCompassDirection(ByRef A_0 As String) As String
+    Public Function GetJoyGodDirection(ByRef stem As String) As String
         Dim org As String = ""
         ' Stems are paired five apart here: 甲 is 1st and 己 is 6th, 乙 is 2nd and 庚 is 7th.
-        ' GetStemDirection instead pairs neighbouring stems.
-        If A_0 = "甲" Or A_0 = "己" Then org = "东北"
-        If A_0 = "乙" Or A_0 = "庚" Then org = "西北"
-        If A_0 = "丙" Or A_0 = "辛" Then org = "西南"
-        If A_0 = "丁" Or A_0 = "壬" Then org = "正南"
-        If A_0 = "戊" Or A_0 = "癸" Then org = "东南"
+        ' GetWealthGodDirection instead pairs neighbouring stems.
+        If stem = "甲" Or stem = "己" Then org = "东北"
+        If stem = "乙" Or stem = "庚" Then org = "西北"
+        If stem = "丙" Or stem = "辛" Then org = "西南"
+        If stem = "丁" Or stem = "壬" Then org = "正南"
+        If stem = "戊" Or stem = "癸" Then org = "东南"
         Return org
     End Function
 
     ''' <summary>
     ''' Most stems are paired, but 戊, 己, 壬 and 癸 each get their own direction.
     ''' </summary>
-    Public Function GetStemSideDirection(ByRef A_0 As String) As String
+    Public Function GetFortuneGodDirection(ByRef stem As String) As String
         Dim org As String = ""
-        If A_0 = "甲" Or A_0 = "乙" Then org = "东南"
-        If A_0 = "丙" Or A_0 = "丁" Then org = "正东"
-        If A_0 = "戊" Then org = "正北"
-        If A_0 = "己" Then org = "正南"
-        If A_0 = "庚" Or A_0 = "辛" Then org = "西南"
-        If A_0 = "壬" Then org = "西北"
-        If A_0 = "癸" Then org = "正西"
+        If stem = "甲" Or stem = "乙" Then org = "东南"
+        If stem = "丙" Or stem = "丁" Then org = "正东"
+        If stem = "戊" Then org = "正北"
+        If stem = "己" Then org = "正南"
+        If stem = "庚" Or stem = "辛" Then org = "西南"
+        If stem = "壬" Then org = "西北"
+        If stem = "癸" Then org = "正西"
         Return org
     End Function
 
@@ -51,16 +51,16 @@ Module MarriageCalendar
     ''' <summary>
     ''' Together these lists cover all 60 pillars of the sexagenary cycle.
     ''' </summary>
-    Public Function GetPillarDirection(ByRef A_0 As String) As String
+    Public Function GetNobleGodDirection(ByRef pillar As String) As String
         Dim org As String = ""
-        If A_0 = "丙戌" Or A_0 = "丙申" Or A_0 = "丁亥" Or A_0 = "丙子" Or A_0 = "丙寅" Or A_0 = "丁巳" Or A_0 = "丙辰" Then org = "正西"
-        If A_0 = "辛未" Or A_0 = "辛亥" Then org = "正南"
-        If A_0 = "乙巳" Or A_0 = "乙丑" Or A_0 = "己丑" Then org = "正北"
-        If A_0 = "癸丑" Or A_0 = "壬寅" Or A_0 = "壬午" Or A_0 = "癸亥" Or A_0 = "壬戌" Or A_0 = "壬子" Or A_0 = "癸卯" Or A_0 = "壬辰" Or A_0 = "壬申" Or A_0 = "癸未" Then org = "正东"
-        If A_0 = "己卯" Or A_0 = "庚申" Or A_0 = "己未" Or A_0 = "戊午" Or A_0 = "甲申" Or A_0 = "己酉" Or A_0 = "甲辰" Or A_0 = "乙酉" Or A_0 = "戊申" Or A_0 = "甲午" Or A_0 = "己巳" Or A_0 = "乙卯" Or A_0 = "己亥" Or A_0 = "乙未" Or A_0 = "乙亥" Or A_0 = "庚午" Or A_0 = "庚戌" Then org = "西南"
-        If A_0 = "丁未" Or A_0 = "丙午" Or A_0 = "丁酉" Or A_0 = "丁丑" Or A_0 = "丁卯" Then org = "西北"
-        If A_0 = "戊戌" Or A_0 = "戊子" Or A_0 = "戊寅" Or A_0 = "甲寅" Or A_0 = "庚子" Or A_0 = "庚寅" Or A_0 = "辛巳" Or A_0 = "甲子" Or A_0 = "辛酉" Or A_0 = "庚辰" Or A_0 = "辛丑" Or A_0 = "辛卯" Or A_0 = "甲戌" Or A_0 = "戊辰" Then org = "东北"
-        If A_0 = "癸巳" Or A_0 = "癸酉" Then org = "东南"
+        If pillar = "丙戌" Or pillar = "丙申" Or pillar = "丁亥" Or pillar = "丙子" Or pillar = "丙寅" Or pillar = "丁巳" Or pillar = "丙辰" Then org = "正西"
+        If pillar = "辛未" Or pillar = "辛亥" Then org = "正南"
+        If pillar = "乙巳" Or pillar = "乙丑" Or pillar = "己丑" Then org = "正北"
+        If pillar = "癸丑" Or pillar = "壬寅" Or pillar = "壬午" Or pillar = "癸亥" Or pillar = "壬戌" Or pillar = "壬子" Or pillar = "癸卯" Or pillar = "壬辰" Or pillar = "壬申" Or pillar = "癸未" Then org = "正东"
+        If pillar = "己卯" Or pillar = "庚申" Or pillar = "己未" Or pillar = "戊午" Or pillar = "甲申" Or pillar = "己酉" Or pillar = "甲辰" Or pillar = "乙酉" Or pillar = "戊申" Or pillar = "甲午" Or pillar = "己巳" Or pillar = "乙卯" Or pillar = "己亥" Or pillar = "乙未" Or pillar = "乙亥" Or pillar = "庚午" Or pillar = "庚戌" Then org = "西南"
+        If pillar = "丁未" Or pillar = "丙午" Or pillar = "丁酉" Or pillar = "丁丑" Or pillar = "丁卯" Then org = "西北"
+        If pillar = "戊戌" Or pillar = "戊子" Or pillar = "戊寅" Or pillar = "甲寅" Or pillar = "庚子" Or pillar = "庚寅" Or pillar = "辛巳" Or pillar = "甲子" Or pillar = "辛酉" Or pillar = "庚辰" Or pillar = "辛丑" Or pillar = "辛卯" Or pillar = "甲戌" Or pillar = "戊辰" Then org = "东北"
+        If pillar = "癸巳" Or pillar = "癸酉" Then org = "东南"
         Return org
     End Function
 
@@ -68,17 +68,17 @@ Module MarriageCalendar
     ''' The nine groups also cover all 60 pillars. The last group returns "在天" instead of a compass
     ''' direction, so callers must not assume the result is a direction.
     ''' </summary>
-    Public Function GetPillarPosition(ByRef A_0 As String) As String
+    Public Function GetPillarPosition(ByRef pillar As String) As String
         Dim org As String = ""
-        If A_0 = "丁丑" Or A_0 = "戊寅" Or A_0 = "己卯" Or A_0 = "庚辰" Or A_0 = "辛巳" Then org = "正西"
-        If A_0 = "丙寅" Or A_0 = "丁卯" Or A_0 = "戊辰" Or A_0 = "己巳" Or A_0 = "庚午" Then org = "正南"
-        If A_0 = "戊子" Or A_0 = "己丑" Or A_0 = "庚寅" Or A_0 = "辛卯" Or A_0 = "壬辰" Then org = "正北"
-        If A_0 = "乙卯" Or A_0 = "丙辰" Or A_0 = "丁巳" Or A_0 = "戊午" Or A_0 = "己未" Then org = "正东"
-        If A_0 = "辛未" Or A_0 = "壬申" Or A_0 = "癸酉" Or A_0 = "甲戌" Or A_0 = "乙亥" Or A_0 = "丙子" Then org = "西南"
-        If A_0 = "壬午" Or A_0 = "癸未" Or A_0 = "甲申" Or A_0 = "乙酉" Or A_0 = "丙戌" Or A_0 = "丁亥" Then org = "西北"
-        If A_0 = "己酉" Or A_0 = "庚戌" Or A_0 = "辛亥" Or A_0 = "壬子" Or A_0 = "癸丑" Or A_0 = "甲寅" Then org = "东北"
-        If A_0 = "甲子" Or A_0 = "乙丑" Or A_0 = "庚申" Or A_0 = "辛酉" Or A_0 = "壬戌" Or A_0 = "癸亥" Then org = "东南"
-        If A_0 = "癸巳" Or A_0 = "甲午" Or A_0 = "乙未" Or A_0 = "丙申" Or A_0 = "丁酉" Or A_0 = "戊戌" Or A_0 = "己亥" Or A_0 = "庚子" Or A_0 = "辛丑" Or A_0 = "壬寅" Or A_0 = "癸卯" Or A_0 = "甲辰" Or A_0 = "乙巳" Or A_0 = "丙午" Or A_0 = "丁未" Or A_0 = "戊申" Then org = "在天"
+        If pillar = "丁丑" Or pillar = "戊寅" Or pillar = "己卯" Or pillar = "庚辰" Or pillar = "辛巳" Then org = "正西"
+        If pillar = "丙寅" Or pillar = "丁卯" Or pillar = "戊辰" Or pillar = "己巳" Or pillar = "庚午" Then org = "正南"
+        If pillar = "戊子" Or pillar = "己丑" Or pillar = "庚寅" Or pillar = "辛卯" Or pillar = "壬辰" Then org = "正北"
+        If pillar = "乙卯" Or pillar = "丙辰" Or pillar = "丁巳" Or pillar = "戊午" Or pillar = "己未" Then org = "正东"
+        If pillar = "辛未" Or pillar = "壬申" Or pillar = "癸酉" Or pillar = "甲戌" Or pillar = "乙亥" Or pillar = "丙子" Then org = "西南"
+        If pillar = "壬午" Or pillar = "癸未" Or pillar = "甲申" Or pillar = "乙酉" Or pillar = "丙戌" Or pillar = "丁亥" Then org = "西北"
+        If pillar = "己酉" Or pillar = "庚戌" Or pillar = "辛亥" Or pillar = "壬子" Or pillar = "癸丑" Or pillar = "甲寅" Then org = "东北"
+        If pillar = "甲子" Or pillar = "乙丑" Or pillar = "庚申" Or pillar = "辛酉" Or pillar = "壬戌" Or pillar = "癸亥" Then org = "东南"
+        If pillar = "癸巳" Or pillar = "甲午" Or pillar = "乙未" Or pillar = "丙申" Or pillar = "丁酉" Or pillar = "戊戌" Or pillar = "己亥" Or pillar = "庚子" Or pillar = "辛丑" Or pillar = "壬寅" Or pillar = "癸卯" Or pillar = "甲辰" Or pillar = "乙巳" Or pillar = "丙午" Or pillar = "丁未" Or pillar = "戊申" Then org = "在天"
         Return org
     End Function
 
@@ -86,20 +86,20 @@ Module MarriageCalendar
     ''' The result is a Chinese numeral word, with "正" standing for the first month. Neighbouring
     ''' branches swap numbers: 寅 gives 二 while 卯 gives 正.
     ''' </summary>
-    Public Function GetBranchNumber(ByRef A_0 As String) As String
+    Public Function GetBranchNumber(ByRef branch As String) As String
         Dim org As String = ""
-        If A_0 = "子" Then org = "十二"
-        If A_0 = "丑" Then org = "十一"
-        If A_0 = "寅" Then org = "二"
-        If A_0 = "卯" Then org = "正"
-        If A_0 = "辰" Then org = "四"
-        If A_0 = "巳" Then org = "三"
-        If A_0 = "午" Then org = "六"
-        If A_0 = "未" Then org = "五"
-        If A_0 = "申" Then org = "八"
-        If A_0 = "酉" Then org = "七"
-        If A_0 = "戌" Then org = "十"
-        If A_0 = "亥" Then org = "九"
+        If branch = "子" Then org = "十二"
+        If branch = "丑" Then org = "十一"
+        If branch = "寅" Then org = "二"
+        If branch = "卯" Then org = "正"
+        If branch = "辰" Then org = "四"
+        If branch = "巳" Then org = "三"
+        If branch = "午" Then org = "六"
+        If branch = "未" Then org = "五"
+        If branch = "申" Then org = "八"
+        If branch = "酉" Then org = "七"
+        If branch = "戌" Then org = "十"
+        If branch = "亥" Then org = "九"
         Return org
     End Function
 
@@ -108,20 +108,20 @@ Module MarriageCalendar
     ''' (11) + 7 = 18, and 18 mod 12 = 6, which is 午. The mapping is not its own inverse: 子→未 but
     ''' 未→寅.
     ''' </summary>
-    Public Function GetOppositeBranch(ByRef A_0 As String) As String
+    Public Function GetOppositeBranch(ByRef branch As String) As String
         Dim org As String = ""
-        If A_0 = "子" Then org = "未"
-        If A_0 = "丑" Then org = "申"
-        If A_0 = "寅" Then org = "酉"
-        If A_0 = "卯" Then org = "戌"
-        If A_0 = "辰" Then org = "亥"
-        If A_0 = "巳" Then org = "子"
-        If A_0 = "午" Then org = "丑"
-        If A_0 = "未" Then org = "寅"
-        If A_0 = "申" Then org = "卯"
-        If A_0 = "酉" Then org = "辰"
-        If A_0 = "戌" Then org = "巳"
-        If A_0 = "亥" Then org = "午"
+        If branch = "子" Then org = "未"
+        If branch = "丑" Then org = "申"
+        If branch = "寅" Then org = "酉"
+        If branch = "卯" Then org = "戌"
+        If branch = "辰" Then org = "亥"
+        If branch = "巳" Then org = "子"
+        If branch = "午" Then org = "丑"
+        If branch = "未" Then org = "寅"
+        If branch = "申" Then org = "卯"
+        If branch = "酉" Then org = "辰"
+        If branch = "戌" Then org = "巳"
+        If branch = "亥" Then org = "午"
         Return org
     End Function
 
@@ -129,20 +129,20 @@ Module MarriageCalendar
     ''' The pairs are symmetric, so applying this twice returns the input. Counting 子 as 0, each
     ''' pair sums to 3 modulo 12. For example, 辰 4 + 亥 11 = 15.
     ''' </summary>
-    Public Function GetPairedBranch(ByRef A_0 As String) As String
+    Public Function GetPairedBranch(ByRef branch As String) As String
         Dim org As String = ""
-        If A_0 = "子" Then org = "卯"
-        If A_0 = "丑" Then org = "寅"
-        If A_0 = "寅" Then org = "丑"
-        If A_0 = "卯" Then org = "子"
-        If A_0 = "辰" Then org = "亥"
-        If A_0 = "巳" Then org = "戌"
-        If A_0 = "午" Then org = "酉"
-        If A_0 = "未" Then org = "申"
-        If A_0 = "申" Then org = "未"
-        If A_0 = "酉" Then org = "午"
-        If A_0 = "戌" Then org = "巳"
-        If A_0 = "亥" Then org = "辰"
+        If branch = "子" Then org = "卯"
+        If branch = "丑" Then org = "寅"
+        If branch = "寅" Then org = "丑"
+        If branch = "卯" Then org = "子"
+        If branch = "辰" Then org = "亥"
+        If branch = "巳" Then org = "戌"
+        If branch = "午" Then org = "酉"
+        If branch = "未" Then org = "申"
+        If branch = "申" Then org = "未"
+        If branch = "酉" Then org = "午"
+        If branch = "戌" Then org = "巳"
+        If branch = "亥" Then org = "辰"
         Return org
     End Function
 
@@ -150,7 +150,7 @@ Module MarriageCalendar
     ''' Months 3, 8, 9 and 11 use all 13 slots, month 6 uses 11, and the rest use 12. Any month
     ''' outside 1 to 12 leaves every slot empty, so FindMarriageDays reports that no days suit.
     ''' </summary>
-    Public Sub FillMonthPillars(ByRef A_0 As Short)
+    Public Sub FillMonthPillars(ByRef month As Short)
         Dim X As Short = 0
         ' MonthPillars is module-level and keeps its contents between calls. Without this reset, a
         ' short month would inherit entries from a longer one. For example, month 3 followed by
@@ -159,7 +159,7 @@ Module MarriageCalendar
         For X = 0 To 12
             MonthPillars(X) = ""
         Next
-        Select Case A_0
+        Select Case month
             Case Is = 1
                 MonthPillars(0) = "丙子"
                 MonthPillars(1) = "丙寅"
@@ -322,21 +322,22 @@ Module MarriageCalendar
         End Select
     End Sub
 
-    Public Function FindMarriageDays(ByRef A_0 As Short, ByRef A_1 As String, ByRef A_2 As String) As String
+    Public Function FindMarriageDays(ByRef month As Short, ByRef groomBranch As String, ByRef brideBranch As String) As String
         Dim org As String = ""
         ' This fills MonthPillars again on every call, which clears the "1" marks left by the
         ' previous search.
-        FillMonthPillars(A_0)
+        FillMonthPillars(month)
         Dim X As Short = 0
         For X = 0 To 12
             If MonthPillars(X) = "" Then Continue For
-            ' Mid(…, 2, 1) takes the second character, the branch, of a two-character pillar. A_1
-            ' and A_2 must each be a single branch character. If any one of the eight checks is
-            ' true, the slot is excluded, so both partners are tested on equal terms.
-            Dim sddf As Boolean = CalendarTables.IsClashingPair(Mid(MonthPillars(X), 2, 1), A_1) Or CalendarTables.IsHarmingPair(Mid(MonthPillars(X), 2, 1), A_1) Or CalendarTables.IsClashingPair(Mid(MonthPillars(X), 2, 1), A_2) Or CalendarTables.IsHarmingPair(Mid(MonthPillars(X), 2, 1), A_2) Or AlmanacStars.ArePairedBranchesA(A_1, Mid(MonthPillars(X), 2, 1)) Or AlmanacStars.ArePairedBranchesB(A_1, Mid(MonthPillars(X), 2, 1)) Or AlmanacStars.ArePairedBranchesA(A_2, Mid(MonthPillars(X), 2, 1)) Or AlmanacStars.ArePairedBranchesB(A_2, Mid(MonthPillars(X), 2, 1))
+            ' Mid(…, 2, 1) takes the second character, the branch, of a two-character pillar.
+            ' groomBranch and brideBranch must each be a single branch character. If any one of the
+            ' eight checks is true, the slot is excluded, so both partners are tested on equal
+            ' terms.
+            Dim unsuitable As Boolean = CalendarTables.IsClashingPair(Mid(MonthPillars(X), 2, 1), groomBranch) Or CalendarTables.IsHarmingPair(Mid(MonthPillars(X), 2, 1), groomBranch) Or CalendarTables.IsClashingPair(Mid(MonthPillars(X), 2, 1), brideBranch) Or CalendarTables.IsHarmingPair(Mid(MonthPillars(X), 2, 1), brideBranch) Or AlmanacStars.ArePairedBranchesA(groomBranch, Mid(MonthPillars(X), 2, 1)) Or AlmanacStars.ArePairedBranchesB(groomBranch, Mid(MonthPillars(X), 2, 1)) Or AlmanacStars.ArePairedBranchesA(brideBranch, Mid(MonthPillars(X), 2, 1)) Or AlmanacStars.ArePairedBranchesB(brideBranch, Mid(MonthPillars(X), 2, 1))
             ' A marked slot is overwritten with "1" rather than cleared. It stops matching a real
             ' day pillar, but is still not empty, so the emptiness test below does not skip it.
-            If sddf = True Then MonthPillars(X) = "1"
+            If unsuitable = True Then MonthPillars(X) = "1"
         Next
         ' Days run from 1 to 30, so AlmanacRules.LunarMonthPillars and CalendarTables.LunarDayNames
         ' must accept indexes 1 through 30.
@@ -360,12 +361,12 @@ Module MarriageCalendar
     ''' Three consecutive branches starting from 寅 share each direction, so all twelve branches are
     ''' covered.
     ''' </summary>
-    Public Function GetBranchDirection(ByRef A_0 As String) As String
+    Public Function GetBranchDirection(ByRef branch As String) As String
         Dim org As String = ""
-        If A_0 = "寅" Or A_0 = "卯" Or A_0 = "辰" Then org = "向西"
-        If A_0 = "巳" Or A_0 = "午" Or A_0 = "未" Then org = "向北"
-        If A_0 = "申" Or A_0 = "酉" Or A_0 = "戌" Then org = "向东"
-        If A_0 = "亥" Or A_0 = "子" Or A_0 = "丑" Then org = "向南"
+        If branch = "寅" Or branch = "卯" Or branch = "辰" Then org = "向西"
+        If branch = "巳" Or branch = "午" Or branch = "未" Then org = "向北"
+        If branch = "申" Or branch = "酉" Or branch = "戌" Then org = "向东"
+        If branch = "亥" Or branch = "子" Or branch = "丑" Then org = "向南"
         Return org
     End Function
 
