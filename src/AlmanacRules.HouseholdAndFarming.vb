@@ -27,7 +27,7 @@ Partial Module AlmanacRules
         ' This depends only on star flags that must already be set. At least one of the first two
         ' flags has to be on, and all seven blocking flags off. The two arguments must also
         ' differ.
-        If (AlmanacStars.FourFallenMain Or AlmanacStars.GreatSmallEmptyDay) And (Not AlmanacStars.HeavenlyPlague) And (Not AlmanacStars.DoubleMourning) And (Not AlmanacStars.ReceiveDeath) And (Not AlmanacStars.HeavenEarthTurnSha) And (Not AlmanacStars.MoonBreak) And (Not AlmanacStars.RuleFlag63) And (Not AlmanacStars.RuleFlag64) And (monthBranch <> dayBranch) Then Activities &= "合寿木 开生坟 "
+        If (AlmanacStars.FourFallenMain Or AlmanacStars.GreatSmallEmptyDay) And (Not AlmanacStars.HeavenlyPlague) And (Not AlmanacStars.DoubleMourning) And (Not AlmanacStars.ReceiveDeath) And (Not AlmanacStars.HeavenEarthTurnSha) And (Not AlmanacStars.MoonBreak) And (Not AlmanacStars.WoodCallSha) And (Not AlmanacStars.WoodMarrowSha) And (monthBranch <> dayBranch) Then Activities &= "合寿木 开生坟 "
     End Sub
 
     Public Sub AddFarming(ByRef dayPillar As String)

@@ -67,154 +67,154 @@ Partial Module AlmanacRules
         Select Case CalendarTables.StemPolarity(pillar)
             Case "阳"
                 ' Within a table the two flags alternate on days two apart and repeat every six
-                ' days. For example, in months 1 and 7, days 4, 10, 16, 22 and 28 set RuleFlag99,
+                ' days. For example, in months 1 and 7, days 4, 10, 16, 22 and 28 set UpWuDay,
                 ' and days 6, 12, 18, 24 and 30 set DownWuDay.
                 If monthNo = 1 Or monthNo = 7 Then
-                    If dayNo = 4 Then DayEntries(4) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 4 Then DayEntries(4) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 6 Then DayEntries(6) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 10 Then DayEntries(10) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 10 Then DayEntries(10) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 12 Then DayEntries(12) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 16 Then DayEntries(16) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 16 Then DayEntries(16) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 18 Then DayEntries(18) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 22 Then DayEntries(22) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 22 Then DayEntries(22) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 24 Then DayEntries(24) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 28 Then DayEntries(28) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 28 Then DayEntries(28) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 30 Then DayEntries(30) = t : AlmanacStars.DownWuDay = True
                 End If
                 If monthNo = 2 Or monthNo = 8 Then
-                    If dayNo = 3 Then DayEntries(3) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 3 Then DayEntries(3) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 5 Then DayEntries(5) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 9 Then DayEntries(9) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 9 Then DayEntries(9) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 11 Then DayEntries(11) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 15 Then DayEntries(15) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 15 Then DayEntries(15) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 17 Then DayEntries(17) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 21 Then DayEntries(21) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 21 Then DayEntries(21) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 23 Then DayEntries(23) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 27 Then DayEntries(27) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 27 Then DayEntries(27) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 29 Then DayEntries(29) = t : AlmanacStars.DownWuDay = True
                 End If
                 If monthNo = 3 Or monthNo = 9 Then
-                    If dayNo = 2 Then DayEntries(2) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 2 Then DayEntries(2) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 4 Then DayEntries(4) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 8 Then DayEntries(8) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 8 Then DayEntries(8) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 10 Then DayEntries(10) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 14 Then DayEntries(14) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 14 Then DayEntries(14) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 16 Then DayEntries(16) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 20 Then DayEntries(20) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 20 Then DayEntries(20) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 22 Then DayEntries(22) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 26 Then DayEntries(26) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 26 Then DayEntries(26) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 28 Then DayEntries(28) = t : AlmanacStars.DownWuDay = True
                 End If
                 If monthNo = 4 Or monthNo = 10 Then
-                    If dayNo = 1 Then DayEntries(1) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 1 Then DayEntries(1) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 3 Then DayEntries(3) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 7 Then DayEntries(7) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 7 Then DayEntries(7) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 9 Then DayEntries(9) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 13 Then DayEntries(13) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 13 Then DayEntries(13) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 15 Then DayEntries(15) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 19 Then DayEntries(19) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 19 Then DayEntries(19) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 21 Then DayEntries(21) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 25 Then DayEntries(25) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 25 Then DayEntries(25) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 27 Then DayEntries(27) = t : AlmanacStars.DownWuDay = True
                 End If
                 If monthNo = 5 Or monthNo = 11 Then
-                    If dayNo = 6 Then DayEntries(6) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 6 Then DayEntries(6) = t : AlmanacStars.UpWuDay = True
                     ' These lines are not in day order, but at most one of them can match a given
                     ' dayNo, so their order has no effect.
                     If dayNo = 2 Then DayEntries(2) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 12 Then DayEntries(12) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 12 Then DayEntries(12) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 8 Then DayEntries(8) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 18 Then DayEntries(18) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 18 Then DayEntries(18) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 14 Then DayEntries(14) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 24 Then DayEntries(24) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 24 Then DayEntries(24) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 20 Then DayEntries(20) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 30 Then DayEntries(30) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 30 Then DayEntries(30) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 26 Then DayEntries(26) = t : AlmanacStars.DownWuDay = True
                 End If
                 If monthNo = 6 Or monthNo = 12 Then
-                    If dayNo = 5 Then DayEntries(5) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 5 Then DayEntries(5) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 1 Then DayEntries(1) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 11 Then DayEntries(11) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 11 Then DayEntries(11) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 7 Then DayEntries(7) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 17 Then DayEntries(17) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 17 Then DayEntries(17) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 13 Then DayEntries(13) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 23 Then DayEntries(23) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 23 Then DayEntries(23) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 19 Then DayEntries(19) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 29 Then DayEntries(29) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 29 Then DayEntries(29) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 25 Then DayEntries(25) = t : AlmanacStars.DownWuDay = True
                 End If
                 Exit Select
             Case "阴"
                 If monthNo = 1 Or monthNo = 7 Then
-                    If dayNo = 1 Then DayEntries(1) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 1 Then DayEntries(1) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 3 Then DayEntries(3) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 7 Then DayEntries(7) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 7 Then DayEntries(7) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 9 Then DayEntries(9) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 13 Then DayEntries(13) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 13 Then DayEntries(13) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 15 Then DayEntries(15) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 19 Then DayEntries(19) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 19 Then DayEntries(19) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 21 Then DayEntries(21) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 25 Then DayEntries(25) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 25 Then DayEntries(25) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 27 Then DayEntries(27) = t : AlmanacStars.DownWuDay = True
                 End If
                 If monthNo = 2 Or monthNo = 8 Then
-                    If dayNo = 6 Then DayEntries(6) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 6 Then DayEntries(6) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 2 Then DayEntries(2) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 12 Then DayEntries(12) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 12 Then DayEntries(12) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 8 Then DayEntries(8) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 18 Then DayEntries(18) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 18 Then DayEntries(18) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 14 Then DayEntries(14) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 24 Then DayEntries(24) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 24 Then DayEntries(24) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 20 Then DayEntries(20) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 30 Then DayEntries(30) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 30 Then DayEntries(30) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 26 Then DayEntries(26) = t : AlmanacStars.DownWuDay = True
                 End If
                 If monthNo = 3 Or monthNo = 9 Then
-                    If dayNo = 5 Then DayEntries(5) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 5 Then DayEntries(5) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 1 Then DayEntries(1) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 11 Then DayEntries(11) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 11 Then DayEntries(11) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 7 Then DayEntries(7) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 17 Then DayEntries(17) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 17 Then DayEntries(17) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 13 Then DayEntries(13) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 23 Then DayEntries(23) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 23 Then DayEntries(23) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 19 Then DayEntries(19) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 29 Then DayEntries(29) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 29 Then DayEntries(29) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 25 Then DayEntries(25) = t : AlmanacStars.DownWuDay = True
                 End If
                 If monthNo = 4 Or monthNo = 10 Then
-                    If dayNo = 4 Then DayEntries(4) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 4 Then DayEntries(4) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 6 Then DayEntries(6) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 10 Then DayEntries(10) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 10 Then DayEntries(10) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 12 Then DayEntries(12) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 16 Then DayEntries(16) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 16 Then DayEntries(16) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 18 Then DayEntries(18) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 22 Then DayEntries(22) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 22 Then DayEntries(22) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 24 Then DayEntries(24) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 28 Then DayEntries(28) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 28 Then DayEntries(28) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 30 Then DayEntries(30) = t : AlmanacStars.DownWuDay = True
                 End If
                 If monthNo = 5 Or monthNo = 11 Then
-                    If dayNo = 3 Then DayEntries(3) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 3 Then DayEntries(3) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 5 Then DayEntries(5) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 9 Then DayEntries(9) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 9 Then DayEntries(9) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 11 Then DayEntries(11) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 15 Then DayEntries(15) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 15 Then DayEntries(15) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 17 Then DayEntries(17) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 21 Then DayEntries(21) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 21 Then DayEntries(21) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 23 Then DayEntries(23) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 27 Then DayEntries(27) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 27 Then DayEntries(27) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 29 Then DayEntries(29) = t : AlmanacStars.DownWuDay = True
                 End If
                 If monthNo = 6 Or monthNo = 12 Then
-                    If dayNo = 2 Then DayEntries(2) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 2 Then DayEntries(2) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 4 Then DayEntries(4) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 8 Then DayEntries(8) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 8 Then DayEntries(8) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 10 Then DayEntries(10) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 14 Then DayEntries(14) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 14 Then DayEntries(14) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 16 Then DayEntries(16) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 20 Then DayEntries(20) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 20 Then DayEntries(20) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 22 Then DayEntries(22) = t : AlmanacStars.DownWuDay = True
-                    If dayNo = 26 Then DayEntries(26) = t : AlmanacStars.RuleFlag99 = True
+                    If dayNo = 26 Then DayEntries(26) = t : AlmanacStars.UpWuDay = True
                     If dayNo = 28 Then DayEntries(28) = t : AlmanacStars.DownWuDay = True
                 End If
                 Exit Select

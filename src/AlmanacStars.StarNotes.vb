@@ -97,7 +97,7 @@ Partial Module AlmanacStars
         End If
         If IsMonthBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "圣心 "
-            RuleFlag21 = True
+            SacredHeart = True
         End If
         If IsMonthBranchCycleMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             GoodStars += "五富 "
@@ -133,7 +133,7 @@ Partial Module AlmanacStars
         End If
         If IsBranchPairOpposition(CalendarTables.干支(4), CalendarTables.干支(6)) Then
             GoodStars += "六合 "
-            RuleFlag30 = True
+            SixHarmony = True
         End If
         ' Three arguments: 干支(4), the 干支(6) entry alone, and the joined 干支(5) & 干支(6). The branch
         ' is passed twice, alone and inside the joined value.
@@ -148,7 +148,7 @@ Partial Module AlmanacStars
         ' The only good-star test that reads 干支(1); it is compared against the 干支(5) entry.
         If IsStemPairMatch(CalendarTables.干支(1), CalendarTables.干支(5)) Then
             GoodStars += "岁德 "
-            RuleFlag33 = True
+            YearVirtue = True
         End If
         ' Two joined values are compared here: 干支(3) & 干支(4) against 干支(5) & 干支(6).
         If IsPillarPairMatch2(CalendarTables.干支(3) & CalendarTables.干支(4), CalendarTables.干支(5) & CalendarTables.干支(6)) Then
@@ -226,7 +226,7 @@ Partial Module AlmanacStars
         End If
         If IsBranchForMonthNine(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "白虎 "
-            RuleFlag47 = True
+            WhiteTiger = True
         End If
         If IsBranchForMonthTen(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "玄武 "
@@ -293,11 +293,11 @@ Partial Module AlmanacStars
         ' alone.
         If MatchesPillarCombination(CalendarTables.LunarMonth, CalendarTables.干支(5), CalendarTables.干支(5) & CalendarTables.干支(6), CalendarTables.干支(6)) Then
             BadStars += "木呼煞 "
-            RuleFlag63 = True
+            WoodCallSha = True
         End If
         If MatchesIndexedBranchH(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "木髓煞 "
-            RuleFlag64 = True
+            WoodMarrowSha = True
         End If
         If IsSpecialPillarA(CalendarTables.干支(5) & CalendarTables.干支(6)) Then
             BadStars += "魁罡 "
@@ -335,7 +335,7 @@ Partial Module AlmanacStars
         ' take LunarMonth with one entry.
         If IsPunishmentPair(CalendarTables.干支(4), CalendarTables.干支(6)) Then
             BadStars += "荒鞠 "
-            RuleFlag73 = True
+            BarrenDay = True
         End If
         If IsSixBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "小红沙 "
@@ -343,11 +343,11 @@ Partial Module AlmanacStars
         End If
         If IsPairedBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "黄沙 "
-            RuleFlag75 = True
+            YellowSand = True
         End If
         If IsOppositeBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "六不成 "
-            RuleFlag76 = True
+            SixFailures = True
         End If
         If IsTriadBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "神隔 "
@@ -359,7 +359,7 @@ Partial Module AlmanacStars
         End If
         If IsHourBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "朱雀 "
-            RuleFlag79 = True
+            VermilionBird = True
         End If
         If IsHarmonyPair(CalendarTables.干支(4), CalendarTables.干支(6)) Then
             BadStars += "鲁班杀 "
@@ -371,11 +371,11 @@ Partial Module AlmanacStars
         End If
         If IsFlowBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "木马杀 "
-            RuleFlag82 = True
+            WoodenHorseSha = True
         End If
         If IsHarmPair(CalendarTables.干支(4), CalendarTables.干支(6)) Then
             BadStars += "万砍杀 "
-            RuleFlag83 = True
+            TenThousandCutsSha = True
         End If
         If IsHarmonicBranchMatch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "殃败 "
@@ -383,7 +383,7 @@ Partial Module AlmanacStars
         End If
         If IsTravelingStarByMonth(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "雷公 "
-            RuleFlag85 = True
+            ThunderGod = True
         End If
         If IsSeasonalTriadPair(CalendarTables.干支(4), CalendarTables.干支(6)) Then
             BadStars += "五虚 "
@@ -425,7 +425,7 @@ Partial Module AlmanacStars
         ' this date when this runs.
         If IsSpecialDayOfMonth(AlmanacRules.LunarMonthDays, CalendarTables.LunarDay) Then
             BadStars += "水痕 "
-            RuleFlag95 = True
+            WaterMark = True
         End If
         ' 四不祥日 depends only on LunarDay.
         If IsSpecialDayNumber(CalendarTables.LunarDay) Then
@@ -458,13 +458,13 @@ Partial Module AlmanacStars
         If IsSpecialPillarSetB(CalendarTables.干支(5) & CalendarTables.干支(6)) Then
             BadStars += "白虎入中宫 "
         End If
-        ' FireStarDay, RuleFlag99, DownWuDay, MoonTabooDay, LongShortStarDay and RedMouthDay are
+        ' FireStarDay, UpWuDay, DownWuDay, MoonTabooDay, LongShortStarDay and RedMouthDay are
         ' read here but never set by this routine. Whatever sets them must run before it, or these
         ' six names are left out of BadStars.
         If FireStarDay Then
             BadStars += "火星日 "
         End If
-        If RuleFlag99 Then
+        If UpWuDay Then
             BadStars += "上兀日 "
         End If
         If DownWuDay Then

@@ -26,7 +26,7 @@ Partial Module AlmanacStars
     Public MoonWealth As Boolean
     Public MoonGrace As Boolean
     Public MotherGranary As Boolean
-    Public RuleFlag21 As Boolean
+    Public SacredHeart As Boolean
     Public FiveRiches As Boolean
     Public AbundantBlessing As Boolean
     Public HiddenVirtue As Boolean
@@ -35,10 +35,10 @@ Partial Module AlmanacStars
     Public BenefitAfter As Boolean
     Public KeySafety As Boolean
     Public PostHorse As Boolean
-    Public RuleFlag30 As Boolean
+    Public SixHarmony As Boolean
     Public GreatRedSand As Boolean
     Public HeavenlyAuspice As Boolean
-    Public RuleFlag33 As Boolean
+    Public YearVirtue As Boolean
     Public FiveHarmony As Boolean
     Public HeavenlyDipper As Boolean
     Public HeavenlyClerk As Boolean
@@ -52,7 +52,7 @@ Partial Module AlmanacStars
     Public FourFallenSide As Boolean
     Public GreatLoss As Boolean
     Public MinorLoss As Boolean
-    Public RuleFlag47 As Boolean
+    Public WhiteTiger As Boolean
     Public BlackTortoise As Boolean
     Public GouChen As Boolean
     Public DrapedHemp As Boolean
@@ -68,8 +68,8 @@ Partial Module AlmanacStars
     Public EarthPlague As Boolean
     Public EarthTaboo As Boolean
     Public GreatSmallEmptyDay As Boolean
-    Public RuleFlag63 As Boolean
-    Public RuleFlag64 As Boolean
+    Public WoodCallSha As Boolean
+    Public WoodMarrowSha As Boolean
     Public KuiGang As Boolean
     Public BreakCrowdDay As Boolean
     Public HeavenlyDog As Boolean
@@ -78,19 +78,19 @@ Partial Module AlmanacStars
     Public MoonFire As Boolean
     Public MoonLoathe As Boolean
     Public MoonSha As Boolean
-    Public RuleFlag73 As Boolean
+    Public BarrenDay As Boolean
     Public MinorRedSand As Boolean
-    Public RuleFlag75 As Boolean
-    Public RuleFlag76 As Boolean
+    Public YellowSand As Boolean
+    Public SixFailures As Boolean
     Public GodBarrier As Boolean
     Public PersonBarrier As Boolean
-    Public RuleFlag79 As Boolean
+    Public VermilionBird As Boolean
     Public LuBanSha As Boolean
     Public AxeSha As Boolean
-    Public RuleFlag82 As Boolean
-    Public RuleFlag83 As Boolean
+    Public WoodenHorseSha As Boolean
+    Public TenThousandCutsSha As Boolean
     Public CalamityDefeat As Boolean
-    Public RuleFlag85 As Boolean
+    Public ThunderGod As Boolean
     Public FiveVoid As Boolean
     Public DryFish As Boolean
     Public EightSeats As Boolean
@@ -100,11 +100,11 @@ Partial Module AlmanacStars
     Public FourSeasonsGreatTomb As Boolean
     Public ApproachDay As Boolean
     Public RiverKui As Boolean
-    Public RuleFlag95 As Boolean
+    Public WaterMark As Boolean
     Public FourUnluckyDays As Boolean
     Public FireStarDay As Boolean
     Public FourReverseDay As Boolean
-    Public RuleFlag99 As Boolean
+    Public UpWuDay As Boolean
     Public DownWuDay As Boolean
     Public MoonTabooDay As Boolean
     Public LongShortStarDay As Boolean

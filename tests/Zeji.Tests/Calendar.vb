@@ -120,8 +120,8 @@ Public Class CalendarTests
                     AlmanacRules.ResetEntries()
                     AlmanacRules.ApplyYinYangEntries(stem, month, day)
                     Dim expected As String = stem & month & "/" & day & (day Mod 6 = first) & (day Mod 6 = (first + 2) Mod 6)
-                    Assert.Equal(expected, stem & month & "/" & day & AlmanacStars.RuleFlag99 & AlmanacStars.DownWuDay)
-                    Assert.Equal(AlmanacStars.RuleFlag99 Or AlmanacStars.DownWuDay, AlmanacRules.DayEntries(day) IsNot Nothing)
+                    Assert.Equal(expected, stem & month & "/" & day & AlmanacStars.UpWuDay & AlmanacStars.DownWuDay)
+                    Assert.Equal(AlmanacStars.UpWuDay Or AlmanacStars.DownWuDay, AlmanacRules.DayEntries(day) IsNot Nothing)
                 Next
             Next
         Next
