@@ -280,7 +280,7 @@ Partial Module AlmanacStars
             BadStars += "土瘟 "
             EarthPlague = True
         End If
-        ' LunarMonth and LunarDay go in together. 土忌 and 大小空亡日 depend on both values, not on ah.
+        ' LunarMonth and LunarDay go in together. 土忌 and 大小空亡日 depend on both values, not on 干支.
         If MatchesNumberPairA(CalendarTables.LunarMonth, CalendarTables.LunarDay) Then
             BadStars += "土忌 "
             EarthTaboo = True

@@ -110,7 +110,7 @@ Partial Friend Class AuspiciousDayForm
             Dim weekdayIndex As Short = (CalendarTables.MonthFirstWeekday + CalendarTables.日 - 1) Mod 7
             If weekdayIndex = 0 Then weekdayIndex = 7
             LunarCalendar.ComputeMonthInfo(CalendarTables.年, CalendarTables.月, CalendarTables.日, CalendarTables.時, CalendarTables.分)
-            CalendarTables.ApplyMonthOverride(CalendarTables.LunarYear, CalendarTables.LunarMonth, CalendarTables.IsLeapMonth)
+            CalendarTables.SetLunarMonthDays(CalendarTables.LunarYear, CalendarTables.LunarMonth, CalendarTables.IsLeapMonth)
             AlmanacRules.ApplyMonthDayEntries(CalendarTables.LunarMonth, CalendarTables.LunarDay)
             AlmanacRules.ApplyYinYangEntries(CalendarTables.干支(1), CalendarTables.LunarMonth, CalendarTables.LunarDay)
             AlmanacRules.ApplyFavorableDayEntries(CalendarTables.LunarMonth, CalendarTables.LunarDay)
@@ -390,9 +390,9 @@ Partial Friend Class AuspiciousDayForm
     ''' Shows the hour table of the day on show.
     ''' </summary>
     Private Sub Label3_Click(sender As Object, e As EventArgs) Handles Label3.Click
-        Dim viewer As New SearchForm
+        Dim viewer As New TextViewerForm
         viewer.Text = CalendarTables.干支(5) & CalendarTables.干支(6) & "日时辰吉凶"
-        viewer.n.Text = AlmanacTaboos.GetHourFortune(CalendarTables.干支(5) & CalendarTables.干支(6))
+        viewer.ContentBox.Text = AlmanacTaboos.GetHourFortune(CalendarTables.干支(5) & CalendarTables.干支(6))
         viewer.Show()
     End Sub
 

@@ -268,7 +268,7 @@ Partial Module CalendarTables
     ''' fixed lists below, and ordinary months read the table. The ByRef parameters are only read,
     ''' never assigned, so the caller's variables come back unchanged.
     ''' </summary>
-    Sub ApplyMonthOverride(ByRef year As Short, ByRef month As Short, ByRef isLeapMonth As Boolean)
+    Sub SetLunarMonthDays(ByRef year As Short, ByRef month As Short, ByRef isLeapMonth As Boolean)
         ' If isLeapMonth is True but the pair matches neither list, nothing is assigned.
         ' AlmanacRules.LunarMonthDays then keeps whatever value it held before the call, so every
         ' leap month a caller may ask for has to be listed.

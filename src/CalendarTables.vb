@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The name tables and the day-level computations that the form, LunarCalendar.ComputeMonthInfo
-''' and the rule modules read. The month-length table and ApplyMonthOverride are the other part of
+''' and the rule modules read. The month-length table and SetLunarMonthDays are the other part of
 ''' this module, in CalendarTables.MonthLengths.vb.
 ''' </summary>
 Partial Module CalendarTables
@@ -162,7 +162,7 @@ Partial Module CalendarTables
     ''' </summary>
     Public Sub UpdateLunarInfo(ByVal lunarYear As Short, ByVal lunarMonth As Short)
         Dim first As Date = DateSerial(年, 月, 日).AddDays(1 - LunarDay)
-        ApplyMonthOverride(lunarYear, lunarMonth, IsLeapMonth)
+        SetLunarMonthDays(lunarYear, lunarMonth, IsLeapMonth)
         ReDim AlmanacRules.LunarMonthPillars(30)
         For k As Short = 1 To AlmanacRules.LunarMonthDays
             AlmanacRules.LunarMonthPillars(k) = AlmanacTaboos.GanzhiNames(PillarNumber(first.AddDays(k - 1)))

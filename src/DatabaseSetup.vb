@@ -88,48 +88,49 @@ Module DatabaseSetup
             Throw New FileNotFoundException
         End If
 
-        Dim rfs As FileStream = Nothing
-        Dim s As GZipStream = Nothing
-        Dim sFileBS As FileStream = Nothing
+        Dim source As FileStream = Nothing
+        Dim gzip As GZipStream = Nothing
+        Dim target As FileStream = Nothing
         Try
-            rfs = New FileStream(gzFile, FileMode.Open, FileAccess.Read)
-            s = New GZipStream(rfs, CompressionMode.Decompress, True)
+            source = New FileStream(gzFile, FileMode.Open, FileAccess.Read)
+            gzip = New GZipStream(source, CompressionMode.Decompress, True)
             Dim lengthBytes As Byte() = New Byte(4) {}
             ' The last four bytes of a gzip file hold the uncompressed length modulo 2^32, in
             ' little-endian order.
-            Dim position As Integer = CInt(rfs.Length) - 4
-            rfs.Position = position
-            rfs.Read(lengthBytes, 0, 4)
+            Dim position As Integer = CInt(source.Length) - 4
+            source.Position = position
+            source.Read(lengthBytes, 0, 4)
             ' The position is rewound because the GZipStream reads from the same FileStream.
-            rfs.Position = 0
-            Dim l As Integer = BitConverter.ToInt32(lengthBytes, 0)
-            ' The array has l + 101 elements, so a 100-byte read starting at offset l still fits.
-            Dim bb As Byte() = New Byte(l + 100) {}
+            source.Position = 0
+            Dim length As Integer = BitConverter.ToInt32(lengthBytes, 0)
+            ' The array has length + 101 elements, so a 100-byte read starting at offset length
+            ' still fits.
+            Dim buffer As Byte() = New Byte(length + 100) {}
             Dim offset As Integer = 0
             Dim totalcount As Integer = 0
             While (True)
-                Dim bytesRead As Integer = s.Read(bb, offset, 100)
+                Dim bytesRead As Integer = gzip.Read(buffer, offset, 100)
                 If bytesRead = 0 Then
                     Exit While
                 End If
                 offset += bytesRead
                 totalcount += bytesRead
             End While
-            sFileBS = New FileStream(sFile, FileMode.Create)
-            sFileBS.Write(bb, 0, totalcount)
-            sFileBS.Flush()
+            target = New FileStream(sFile, FileMode.Create)
+            target.Write(buffer, 0, totalcount)
+            target.Flush()
 
         Catch ex As ApplicationException
             MessageBox.Show(ex.Message, "处理数据库文件出错", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            If rfs IsNot Nothing Then
-                rfs.Close()
+            If source IsNot Nothing Then
+                source.Close()
             End If
-            If s IsNot Nothing Then
-                s.Close()
+            If gzip IsNot Nothing Then
+                gzip.Close()
             End If
-            If sFileBS IsNot Nothing Then
-                sFileBS.Close()
+            If target IsNot Nothing Then
+                target.Close()
             End If
         End Try
     End Sub

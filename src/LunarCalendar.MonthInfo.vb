@@ -23,11 +23,11 @@ Partial Module LunarCalendar
         ' At January or December the neighbouring month falls in another calendar year, so both
         ' year and month are wrapped.
         If months(1) = 0 Then
-            months(1) = "12"
+            months(1) = 12
             years(1) = years(1) - 1
         End If
         If months(3) = 13 Then
-            months(3) = "1"
+            months(3) = 1
             years(3) = years(3) + 1
         End If
         indexes(1) = MonthIndex(years(1), months(1)) '获得公历月对应的月索引号
@@ -76,9 +76,9 @@ Partial Module LunarCalendar
         termMinute(2) = DataValues(7)
         If DataValues(13) = 1 Then isLeap(2) = True Else isLeap(2) = False
 
-        CalendarTables.DayNote1 = "节气:" & CalendarTables.MonthTermNames(month) & CType(termDay(1), String) & "日" & CType(termHour(1), String) & ":" & CType(termMinute(1), String) '置节气信息字符串
+        CalendarTables.DayNote1 = "节气:" & CalendarTables.MonthTermNames(month) & termDay(1) & "日" & termHour(1) & ":" & termMinute(1) '置节气信息字符串
 
-        CalendarTables.DayNote2 = " 中气:" & CalendarTables.MidTermNames(month) & CType(midTermDay, String) & "日" & CType(midTermHour, String) & ":" & CType(midTermMinute, String) '置中气信息字符串
+        CalendarTables.DayNote2 = " 中气:" & CalendarTables.MidTermNames(month) & midTermDay & "日" & midTermHour & ":" & midTermMinute '置中气信息字符串
 
         If month = 2 Then AlmanacRules.SpringStartDay = termDay(1)
         If month = 3 Then AlmanacRules.SpringEquinoxDay = midTermDay
@@ -308,8 +308,8 @@ Partial Module LunarCalendar
         If afterStart = 1 And lunarMonth = 12 And month = 2 Then lunarYear = year - 1 '如果是腊月，则年必须减1
         If beforeStart = 1 And lunarMonth = 1 Then lunarYear = lunarYear + 1 '上年腊月之后农历年加1
 
-        ' LunarDay is kept after the call as the day number of the last formatted date.
-        LunarDay = dayNumber
+        ' FormattedLunarDay is kept after the call as the day number of the last formatted date.
+        FormattedLunarDay = dayNumber
 
         If leapFlag = 1 Then
             FormatLunarDate = lunarYear.ToString & "年闰" & CalendarTables.LunarMonthNames(lunarMonth) & "月" & CalendarTables.LunarDayNames(dayNumber)

@@ -1,7 +1,7 @@
 Module LunarCalendar
     Public DataTermName As String
     Public MonthMidTermDay As Short
-    Public LunarDay As Short
+    Public FormattedLunarDay As Short
     ''' <summary>
     ''' Declares the upper bound, so 2150 lines, indexed 0 to 2149.
     ''' </summary>

@@ -2,7 +2,7 @@ Module TextbookViewer
 
     Public Sub ShowTextbook(ByRef title As String, ByRef textName As String)
         Dim content As String = "" '获取到的内容
-        Dim viewer As New SearchForm
+        Dim viewer As New TextViewerForm
         Dim connectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DatabaseSetup.DatabasePath & ";Jet OLEDB:Database Password=<database-password>;"
         Dim query As String = "SELECT Ttext from textbook WHERE TName = ? " '查询语句
         Using connection As New OleDbConnection(connectionString)
@@ -26,7 +26,7 @@ Module TextbookViewer
             End Try
         End Using
         viewer.Text = title
-        viewer.n.Text = content & vbCrLf
+        viewer.ContentBox.Text = content & vbCrLf
         viewer.Show()
 
     End Sub

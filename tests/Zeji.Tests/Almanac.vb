@@ -30,7 +30,7 @@ Friend Module TestSupport
         AlmanacRules.ResetEntries()
         CalendarTables.FillDayPillars(year, month)
         LunarCalendar.ComputeMonthInfo(year, month, day, hour, minute)
-        CalendarTables.ApplyMonthOverride(CalendarTables.LunarYear, CalendarTables.LunarMonth, CalendarTables.IsLeapMonth)
+        CalendarTables.SetLunarMonthDays(CalendarTables.LunarYear, CalendarTables.LunarMonth, CalendarTables.IsLeapMonth)
     End Sub
 
     Friend Function StartWindow() As AuspiciousDayForm
@@ -67,8 +67,8 @@ Friend Module TestSupport
     ''' <summary>
     ''' Closes and returns the text viewer that an action opened.
     ''' </summary>
-    Public Function TakeViewer() As SearchForm
-        Dim viewer As SearchForm = Application.OpenForms.OfType(Of SearchForm)().Last()
+    Public Function TakeViewer() As TextViewerForm
+        Dim viewer As TextViewerForm = Application.OpenForms.OfType(Of TextViewerForm)().Last()
         viewer.Close()
         Return viewer
     End Function
@@ -144,10 +144,10 @@ Public Class AlmanacWindowTests
         Using window As AuspiciousDayForm = StartWindow()
             Dim dayPillar As String = AlmanacTaboos.GanzhiNames(CalendarTables.PillarNumber(Today))
             window.GetType().GetMethod("OnRefreshClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(window, {window, EventArgs.Empty})
-            Dim viewer As SearchForm = TakeViewer()
+            Dim viewer As TextViewerForm = TakeViewer()
             Assert.StartsWith(dayPillar, viewer.Text)
-            Assert.Equal(AlmanacTaboos.GetHourFortune(dayPillar), viewer.n.Text)
-            Assert.StartsWith("子时：", viewer.n.Text)
+            Assert.Equal(AlmanacTaboos.GetHourFortune(dayPillar), viewer.ContentBox.Text)
+            Assert.StartsWith("子时：", viewer.ContentBox.Text)
         End Using
     End Sub
 

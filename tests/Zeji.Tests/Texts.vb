@@ -19,14 +19,14 @@ Public Class TextTests
         Using window As AuspiciousDayForm = StartWindow()
             AddText("Menu_Zerifa", "择日先看年月。")
             window.Menu_Zerifa.PerformClick()
-            Dim viewer As SearchForm = TakeViewer()
+            Dim viewer As TextViewerForm = TakeViewer()
             Assert.Equal("择日之法", viewer.Text)
-            Assert.Equal("择日先看年月。" & vbCrLf, viewer.n.Text)
-            Assert.True(viewer.n.ReadOnly)
+            Assert.Equal("择日先看年月。" & vbCrLf, viewer.ContentBox.Text)
+            Assert.True(viewer.ContentBox.ReadOnly)
             window.MenuItem1.PerformClick()
             viewer = TakeViewer()
             Assert.Equal("弟子规", viewer.Text)
-            Assert.Equal(vbCrLf, viewer.n.Text)
+            Assert.Equal(vbCrLf, viewer.ContentBox.Text)
         End Using
     End Sub
 
