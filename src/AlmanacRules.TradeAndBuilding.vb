@@ -97,9 +97,9 @@ Partial Module AlmanacRules
             Then Activities += "盖屋 "
     End Sub
     Public Sub CheckBreakGround(ByRef dayPillar As String, ByRef officer As String)
-        ' This reads the AlmanacStars flags and CalendarTables.Entries as they stand. They must
-        ' already hold values for the same day, or the result mixes days. Days where entries 4 and
-        ' 6 are equal are excluded.
+        ' This reads the AlmanacStars flags and CalendarTables.干支 as they stand. They must
+        ' already hold values for the same day, or the result mixes days. Days where 干支(4) and
+        ' 干支(6) are equal are excluded.
         If (dayPillar = "甲子" Or dayPillar = "癸酉" Or dayPillar = "戊寅" Or dayPillar = "己卯" Or dayPillar = "庚辰" Or dayPillar = "辛巳" Or dayPillar = "甲申" Or dayPillar = "丙戌" Or dayPillar = "甲午" Or dayPillar = "丙申" Or dayPillar = "戊戌" Or dayPillar = "己亥" Or dayPillar = "庚子" Or dayPillar = "甲辰" Or dayPillar = "癸丑") And (officer = "除" Or officer = "定" Or officer = "执" Or officer = "成" Or officer = "开") And (AlmanacStars.HeavenlyGrace Or AlmanacStars.HeavenlyVirtue Or AlmanacStars.MoonVirtue) And Not AlmanacStars.EarthPalace And Not AlmanacStars.EarthPlague And Not AlmanacStars.EarthTaboo And Not AlmanacStars.HeavenEarthTurnSha And Not CalendarTables.干支(4) = CalendarTables.干支(6) Then
             Activities += "动土 开基 " : End If
         ' None of these three names are in the list above, so this check never conflicts with it.
