@@ -148,7 +148,7 @@ Partial Module AlmanacStars
     ''' <summary>
     ''' Six-month cycle stepping back two branches each month: 酉, 未, 巳, 卯, 丑, 亥.
     ''' </summary>
-    Public Function IsMonthBranchMatch2(ByRef month As Short, ByRef branch As String) As Boolean
+    Public Function IsPersonBarrierBranch(ByRef month As Short, ByRef branch As String) As Boolean
         If (month = 1 And branch = "酉") Or (month = 2 And branch = "未") Or (month = 3 And branch = "巳") Or _
             (month = 4 And branch = "卯") Or (month = 5 And branch = "丑") Or (month = 6 And branch = "亥") Or _
             (month = 7 And branch = "酉") Or (month = 8 And branch = "未") Or (month = 9 And branch = "巳") Or _

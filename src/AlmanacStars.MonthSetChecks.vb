@@ -63,11 +63,11 @@ Partial Module AlmanacStars
     ''' Stems repeat: months 3, 9 and 12 all take 己, 4 and 10 take 壬, 5 and 11 take 癸; 丙 and 丁 never
     ''' match.
     ''' </summary>
-    Public Function IsMonthStemMatch2(ByRef month As Short, ByRef stem As String) As Boolean
+    Public Function IsRepeatStem(ByRef month As Short, ByRef stem As String) As Boolean
         If (month = 1 And stem = "庚") Or (month = 2 And stem = "辛") Or (month = 3 And stem = "己") Or (month = 4 And stem = "壬") Or (month = 5 And stem = "癸") Or (month = 6 And stem = "戊") Or (month = 7 And stem = "甲") Or (month = 8 And stem = "乙") Or (month = 9 And stem = "己") Or (month = 10 And stem = "壬") Or (month = 11 And stem = "癸") Or (month = 12 And stem = "己") Then
-            IsMonthStemMatch2 = True
+            IsRepeatStem = True
         Else
-            IsMonthStemMatch2 = False
+            IsRepeatStem = False
         End If
     End Function
 

@@ -4,15 +4,15 @@ Partial Module AlmanacStars
     ''' a 寅 pillar with a 卯 pillar whose stem is the next one, for example 甲寅 with 乙卯. Inputs must
     ''' match exactly, so extra spaces or other characters give False.
     ''' </summary>
-    Public Function IsPillarPairMatch2(ByRef mz1 As String, ByRef mz2 As String) As Boolean
+    Public Function IsFiveHarmonyPair(ByRef monthPillar As String, ByRef dayPillar As String) As Boolean
         ' In VB, And binds tighter than Or, so each And pair is tested as one unit. Neither
         ' operator short-circuits, which is harmless here because every operand is a plain string
         ' comparison.
-        If mz1 = "甲寅" And mz2 = "乙卯" Or mz1 = "乙卯" And mz2 = "甲寅" _
-      Or mz1 = "戊寅" And mz2 = "己卯" Or mz1 = "己卯" And mz2 = "戊寅" _
-       Or mz1 = "丙寅" And mz2 = "丁卯" Or mz1 = "丁卯" And mz2 = "丙寅" _
-       Or mz1 = "庚寅" And mz2 = "辛卯" Or mz1 = "辛卯" And mz2 = "庚寅" _
-       Or mz1 = "壬寅" And mz2 = "癸卯" Or mz1 = "癸卯" And mz2 = "壬寅" _
+        If monthPillar = "甲寅" And dayPillar = "乙卯" Or monthPillar = "乙卯" And dayPillar = "甲寅" _
+      Or monthPillar = "戊寅" And dayPillar = "己卯" Or monthPillar = "己卯" And dayPillar = "戊寅" _
+       Or monthPillar = "丙寅" And dayPillar = "丁卯" Or monthPillar = "丁卯" And dayPillar = "丙寅" _
+       Or monthPillar = "庚寅" And dayPillar = "辛卯" Or monthPillar = "辛卯" And dayPillar = "庚寅" _
+       Or monthPillar = "壬寅" And dayPillar = "癸卯" Or monthPillar = "癸卯" And dayPillar = "壬寅" _
             Then
             Return True
         Else
@@ -23,8 +23,8 @@ Partial Module AlmanacStars
     ''' The order of the arguments matters. 乙 with 庚 matches, but 庚 with 乙 does not, because 庚 only
     ''' matches 庚. Each first stem has exactly one partner.
     ''' </summary>
-    Public Function IsStemPairMatch(ByRef mz1 As String, ByRef mz2 As String) As Boolean
-        If mz1 = "甲" And mz2 = "甲" Or mz1 = "乙" And mz2 = "庚" Or mz1 = "丙" And mz2 = "丙" Or mz1 = "丁" And mz2 = "壬" Or mz1 = "戊" And mz2 = "壬" Or mz1 = "己" And mz2 = "甲" Or mz1 = "庚" And mz2 = "庚" Or mz1 = "辛" And mz2 = "丙" Or mz1 = "壬" And mz2 = "壬" Or mz1 = "癸" And mz2 = "戊" Then
+    Public Function IsStemPairMatch(ByRef yearStem As String, ByRef dayStem As String) As Boolean
+        If yearStem = "甲" And dayStem = "甲" Or yearStem = "乙" And dayStem = "庚" Or yearStem = "丙" And dayStem = "丙" Or yearStem = "丁" And dayStem = "壬" Or yearStem = "戊" And dayStem = "壬" Or yearStem = "己" And dayStem = "甲" Or yearStem = "庚" And dayStem = "庚" Or yearStem = "辛" And dayStem = "丙" Or yearStem = "壬" And dayStem = "壬" Or yearStem = "癸" And dayStem = "戊" Then
             Return True
         Else
             Return False
@@ -33,19 +33,19 @@ Partial Module AlmanacStars
     ''' <summary>
     ''' Every pair is listed both ways, so swapping the arguments never changes the result.
     ''' </summary>
-    Public Function IsBranchPairOpposition(ByRef mz1 As String, ByRef mz2 As String) As Boolean
-        If mz1 = "寅" And mz2 = "亥" Or mz1 = "卯" And mz2 = "戌" Or mz1 = "辰" And mz2 = "酉" Or mz1 = "巳" And mz2 = "申" Or mz1 = "午" And mz2 = "未" Or mz1 = "未" And mz2 = "午" Or mz1 = "申" And mz2 = "巳" Or mz1 = "酉" And mz2 = "辰" Or mz1 = "戌" And mz2 = "卯" Or mz1 = "亥" And mz2 = "寅" Or mz1 = "子" And mz2 = "丑" Or mz1 = "丑" And mz2 = "子" Then
+    Public Function IsBranchPairOpposition(ByRef monthBranch As String, ByRef dayBranch As String) As Boolean
+        If monthBranch = "寅" And dayBranch = "亥" Or monthBranch = "卯" And dayBranch = "戌" Or monthBranch = "辰" And dayBranch = "酉" Or monthBranch = "巳" And dayBranch = "申" Or monthBranch = "午" And dayBranch = "未" Or monthBranch = "未" And dayBranch = "午" Or monthBranch = "申" And dayBranch = "巳" Or monthBranch = "酉" And dayBranch = "辰" Or monthBranch = "戌" And dayBranch = "卯" Or monthBranch = "亥" And dayBranch = "寅" Or monthBranch = "子" And dayBranch = "丑" Or monthBranch = "丑" And dayBranch = "子" Then
             Return True
         Else
             Return False
         End If
     End Function
     ''' <summary>
-    ''' QH is grouped into runs of three consecutive branches. QZ must be the first branch of QH's
-    ''' run, for example 卯 with 寅 matches but 卯 with 卯 does not.
+    ''' monthBranch is grouped into runs of three consecutive branches. dayBranch must be the first
+    ''' branch of monthBranch's run, for example 卯 with 寅 matches but 卯 with 卯 does not.
     ''' </summary>
-    Public Function IsBranchPairHarmony(ByRef QH As String, ByRef QZ As String) As Boolean
-        If ((QH = "寅" Or QH = "卯" Or QH = "辰") And QZ = "寅") Or ((QH = "巳" Or QH = "午" Or QH = "未") And QZ = "巳") Or ((QH = "申" Or QH = "酉" Or QH = "戌") And QZ = "申") Or ((QH = "亥" Or QH = "子" Or QH = "丑") And QZ = "亥") Then
+    Public Function IsBranchPairHarmony(ByRef monthBranch As String, ByRef dayBranch As String) As Boolean
+        If ((monthBranch = "寅" Or monthBranch = "卯" Or monthBranch = "辰") And dayBranch = "寅") Or ((monthBranch = "巳" Or monthBranch = "午" Or monthBranch = "未") And dayBranch = "巳") Or ((monthBranch = "申" Or monthBranch = "酉" Or monthBranch = "戌") And dayBranch = "申") Or ((monthBranch = "亥" Or monthBranch = "子" Or monthBranch = "丑") And dayBranch = "亥") Then
             Return True
         Else
             Return False
@@ -55,8 +55,8 @@ Partial Module AlmanacStars
     ''' The second argument is checked against the set for the first argument's three-branch group.
     ''' The 申/酉/戌 group accepts four branches, and the other groups accept two.
     ''' </summary>
-    Public Function IsBranchPairClash(ByRef mc1 As String, ByRef mc2 As String) As Boolean
-        If ((mc1 = "寅" Or mc1 = "卯" Or mc1 = "辰") And (mc2 = "亥" Or mc2 = "子")) Or ((mc1 = "巳" Or mc1 = "午" Or mc1 = "未") And (mc2 = "寅" Or mc2 = "卯")) Or ((mc1 = "申" Or mc1 = "酉" Or mc1 = "戌") And (mc2 = "辰" Or mc2 = "戌" Or mc2 = "丑" Or mc2 = "未")) Or ((mc1 = "亥" Or mc1 = "子" Or mc1 = "丑") And (mc2 = "申" Or mc2 = "酉")) Then
+    Public Function IsBranchPairClash(ByRef monthBranch As String, ByRef dayBranch As String) As Boolean
+        If ((monthBranch = "寅" Or monthBranch = "卯" Or monthBranch = "辰") And (dayBranch = "亥" Or dayBranch = "子")) Or ((monthBranch = "巳" Or monthBranch = "午" Or monthBranch = "未") And (dayBranch = "寅" Or dayBranch = "卯")) Or ((monthBranch = "申" Or monthBranch = "酉" Or monthBranch = "戌") And (dayBranch = "辰" Or dayBranch = "戌" Or dayBranch = "丑" Or dayBranch = "未")) Or ((monthBranch = "亥" Or monthBranch = "子" Or monthBranch = "丑") And (dayBranch = "申" Or dayBranch = "酉")) Then
             Return True
         Else
             Return False

@@ -151,7 +151,7 @@ Partial Module AlmanacStars
             YearVirtue = True
         End If
         ' Two joined values are compared here: 干支(3) & 干支(4) against 干支(5) & 干支(6).
-        If IsPillarPairMatch2(CalendarTables.干支(3) & CalendarTables.干支(4), CalendarTables.干支(5) & CalendarTables.干支(6)) Then
+        If IsFiveHarmonyPair(CalendarTables.干支(3) & CalendarTables.干支(4), CalendarTables.干支(5) & CalendarTables.干支(6)) Then
             GoodStars += "五合 "
             FiveHarmony = True
         End If
@@ -353,7 +353,7 @@ Partial Module AlmanacStars
             BadStars += "神隔 "
             GodBarrier = True
         End If
-        If IsMonthBranchMatch2(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
+        If IsPersonBarrierBranch(CalendarTables.LunarMonth, CalendarTables.干支(6)) Then
             BadStars += "人隔 "
             PersonBarrier = True
         End If
@@ -401,7 +401,7 @@ Partial Module AlmanacStars
             BadStars += "血忌 "
             BloodTaboo = True
         End If
-        If IsMonthStemMatch2(CalendarTables.LunarMonth, CalendarTables.干支(5)) Then
+        If IsRepeatStem(CalendarTables.LunarMonth, CalendarTables.干支(5)) Then
             BadStars += "重复 "
             Repeat = True
         End If
